@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dlgFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents mnuRoom As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents RenameThisRoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteThisRoomAndAllItsItemsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents imgMenus As System.Windows.Forms.ImageList
+    Friend WithEvents pnlRoom As System.Windows.Forms.Panel
+    Friend WithEvents txtNameAddress As System.Windows.Forms.TextBox
+    Friend WithEvents pnlSide As System.Windows.Forms.Panel
+    Friend WithEvents lblHeight As System.Windows.Forms.Label
+    Friend WithEvents lblWidth As System.Windows.Forms.Label
+    Friend WithEvents lblLength As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtWidth As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtLength As System.Windows.Forms.TextBox
+    Friend WithEvents txtHeight As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnAddOffset As System.Windows.Forms.Button
+    Friend WithEvents lvwOffsets As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblRoom As System.Windows.Forms.Label
+    Friend WithEvents mnuBuilding As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents RenameBuildingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteBuildingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnDeleteOffset As System.Windows.Forms.Button
+    Friend WithEvents btnEditOffset As System.Windows.Forms.Button
+    Friend WithEvents btnCalcs As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteOpening As System.Windows.Forms.Button
+    Friend WithEvents btnEditOpening As System.Windows.Forms.Button
+    Friend WithEvents btnAddOpening As System.Windows.Forms.Button
+    Friend WithEvents lvwOpenings As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents mnuTasks As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SaveAsMacroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteThisTaskToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddAUnitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddARoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddARoomToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lvwAllTasks As gListviewControl.gListView
+    Friend WithEvents ColumnHeader20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmPriceList
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lvwSections As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtKeywords1 As System.Windows.Forms.TextBox
+    Friend WithEvents grpSearch As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
+    Friend WithEvents txtKeywords5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeywords4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeywords3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeywords2 As System.Windows.Forms.TextBox
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents lblSection As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoFrequent As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoRecent As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoAllUsed As System.Windows.Forms.RadioButton
+    Friend WithEvents chkThisSectionOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents rdoAll As System.Windows.Forms.RadioButton
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents pnlSearch As System.Windows.Forms.Panel
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents popUpToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents chkAllCodes As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuSections As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents HideTheseSectionsInFutureSearchesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowTheseSectionsInFutureSearchesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCodes As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents HideTheseCodesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowTheseCodesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents lstProcessCodes As System.Windows.Forms.CheckedListBox
+    Friend WithEvents grpLoading As System.Windows.Forms.GroupBox
+    Friend WithEvents btnStop As System.Windows.Forms.Button
+    Friend WithEvents lblLoading As System.Windows.Forms.Label
+    Friend WithEvents prgLoading As System.Windows.Forms.ProgressBar
+    Friend WithEvents pnlButtons As System.Windows.Forms.Panel
+    Friend WithEvents btnDrop As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddToEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblCount As System.Windows.Forms.Label
+    Friend WithEvents btnClearSearch As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboPriceList As System.Windows.Forms.ComboBox
+    Friend WithEvents grpSection As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAddSection As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RenameThisSectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteThisSectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddANewCodeToThisSectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditThisCodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

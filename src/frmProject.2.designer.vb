@@ -1,0 +1,51 @@
+Partial Class frmProject
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RegisterIScopeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateTrialToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents EditOpeningStatementsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToPDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyThisEstimateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameThisEstimateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImportAnEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportThisEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteThisEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MakeThisEstimateATemplateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RemoveTemplateStatusFromThisEstimateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents picVideo As System.Windows.Forms.PictureBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnPlayVideo As System.Windows.Forms.Button
+    Friend WithEvents cboVideo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chkComplete As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlRight As System.Windows.Forms.Panel
+    Friend WithEvents chkInProgress As System.Windows.Forms.CheckBox
+    Friend WithEvents MarkThisEstimateAsCompleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkThisEstimateAsInProgressToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MarkThisEstimateAsCompleteToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkThisEstimateAsInProgressToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkTemplate As System.Windows.Forms.CheckBox
+    Friend WithEvents bgwExport As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bgwImport As System.ComponentModel.BackgroundWorker
+    Friend WithEvents cboProjectsType As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlCloud As System.Windows.Forms.Panel
+    Friend WithEvents lvwCloud As gListviewControl.gListView
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmProject
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuProject As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents AddANewProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteThisProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportThisProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportAProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAddEstimate As System.Windows.Forms.Button
+    Friend WithEvents lvwProjects As gListviewControl.gListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents grpSearch As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
+    Friend WithEvents txtKeyWord5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeyWord4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeyWord3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeyWord2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtKeyWord1 As System.Windows.Forms.TextBox
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents MakeThisEstimateATemplateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCancelSearch As System.Windows.Forms.Button
+    Friend WithEvents RemoveTemplateStatusFromThisEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RenameThisEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyThisEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatabaseBackUpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatabaseRestoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddNewEstimateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageMacrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PriceListMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportCraftsmanPriceListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditIndividualItemsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GlobalPreferencesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents VideoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SuggestionBoxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,3 @@
+Public Class frmVideoOnline
+
+End Class
