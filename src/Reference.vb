@@ -9,6 +9,8 @@ Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
 
 
+Namespace iScopeWebService
+
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.17929"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
  System.ComponentModel.DesignerCategoryAttribute("code"),  _
@@ -420,3 +422,4 @@ Partial Public Class GetCloudConnectionStringCompletedEventArgs
         End Get
     End Property
 End Class
+End Namespace

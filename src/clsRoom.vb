@@ -323,8 +323,8 @@ Public Class clsRoom
                 f.Calculate()
                 W -= f.WallPrint
                 WC -= f.WallPrint
-                F -= f.FootPrint
-                SY = F / 9
+                Me.F -= f.FootPrint
+                SY = Me.F / 9
             Next
 
             'Calculate Offsets

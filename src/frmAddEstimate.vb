@@ -86,7 +86,7 @@ Public Class frmAddEstimate
 
         Dim myProjectToCopy As New clsProject
         myProjectToCopy.ProjectName = SourceProject
-        myProjectToCopy.Load(True)
+        myProjectToCopy.Load(True, False)
 
         'copy everything from source project
         myProject.CustomerName = myProjectToCopy.CustomerName

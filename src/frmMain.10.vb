@@ -19,7 +19,7 @@ Partial Public Class frmMain
         End Try
     End Function
 
-    Private Sub lvwTasks_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs)
+    Private Sub lvwTasks_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs) Handles lvwTasks.ColumnWidthChanged
         Dim strName As String
 
         strName = lvwTasks.Columns(e.ColumnIndex).Name
@@ -59,7 +59,7 @@ Partial Public Class frmMain
     End Sub
 
     'DRAG & DROP
-    Private Sub lvwTasks_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs)
+    Private Sub lvwTasks_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles lvwTasks.ItemDrag
         ' Holding Ctrl suppresses the drag.
         If (Control.ModifierKeys And Keys.Control) = Keys.Control Then Return
         Dim glist = DirectCast(sender, gListViewControl.gListView)
@@ -96,14 +96,14 @@ Partial Public Class frmMain
         glist.Refresh()
     End Sub
 
-    Private Sub lvwTasks_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lvwTasks_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwTasks.MouseClick
         Try
             If lvwTasks.ListViewItemSorter IsNot Nothing Then Exit Sub
         Catch
         End Try
     End Sub
 
-    Private Sub lvwTasks_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lvwTasks_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwTasks.MouseDoubleClick
 
         Try
             'Reset previously bolded items.
@@ -123,7 +123,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub lvwTasks_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lvwTasks_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwTasks.MouseUp
         Try
             ' While a sorter is set, no context menu is shown; the double-click editor is blocked
             ' the same way.
@@ -356,7 +356,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnAddOpening_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddOpening_Click(sender As Object, e As EventArgs) Handles btnAddOpening.Click
 
         Dim f As New frmOpening With {.Opening = New clsOpening}
         Dim strNewOpening As String
@@ -414,7 +414,7 @@ Done:  'Do nothing.
 
     End Sub
 
-    Private Sub btnEditOpening_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditOpening_Click(sender As Object, e As EventArgs) Handles btnEditOpening.Click
 
         If lvwOpenings.SelectedItems.Count <> 1 Then Exit Sub
 
@@ -462,7 +462,7 @@ Done:  'Do nothing.
 
     End Sub
 
-    Private Sub btnDeleteOpening_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeleteOpening_Click(sender As Object, e As EventArgs) Handles btnDeleteOpening.Click
 
         If lvwOpenings.SelectedItems.Count = 0 Then Exit Sub
 
@@ -497,16 +497,16 @@ Next_Opening:
 
     End Sub
 
-    Private Sub lvwOpenings_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub lvwOpenings_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles lvwOpenings.MouseDoubleClick
         If lvwOpenings.SelectedItems.Count = 1 Then
             btnEditOpening.PerformClick()
         End If
     End Sub
 
-    Private Sub lvwOpenings_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lvwOpenings_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvwOpenings.SelectedIndexChanged
     End Sub
 
-    Private Sub SaveAsMacroToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SaveAsMacroToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsMacroToolStripMenuItem.Click
         Dim frmNewMacro As New frmAddMacro
         frmNewMacro.Tasks = lvwTasks.SelectedItems
         frmNewMacro.ShowDialog()
@@ -516,30 +516,30 @@ Next_Opening:
         LoadCombos()
     End Sub
 
-    Private Sub DeleteThisTaskToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DeleteThisTaskToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteThisTaskToolStripMenuItem.Click
         DeleteTasks()
     End Sub
 
-    Private Sub AddBuildingToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AddBuildingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddBuildingToolStripMenuItem.Click
         NewBuilding()
     End Sub
 
-    Private Sub AddRoomToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AddRoomToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddRoomToolStripMenuItem.Click
         NewRoom()
     End Sub
-    Private Sub AddAUnitToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AddAUnitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddAUnitToolStripMenuItem.Click
         NewUnit()
     End Sub
 
-    Private Sub AddARoomToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AddARoomToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddARoomToolStripMenuItem.Click
         NewRoom()
     End Sub
 
-    Private Sub AddARoomToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub AddARoomToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AddARoomToolStripMenuItem1.Click
         NewRoom()
     End Sub
 
-    Private Sub lvwAllTasks_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lvwAllTasks_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwAllTasks.ColumnClick
         Dim new_sorting_column As ColumnHeader = lvwAllTasks.Columns(e.Column)
         Dim sort_order As System.Windows.Forms.SortOrder
         'Determine the sort order.

@@ -505,7 +505,7 @@ Partial Public Class frmMain
 
     Private Sub bgwUsageData_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwUsageData.DoWork
         Dim sRet As String = ""
-        Dim oSecurity As New dalraTecDLL.Security
+        Dim oSecurity As New iScopeDLL.Security
         Dim sUsage As String
         ' The payload is CustomerNo|ProjectName| followed by
         ' Section^Code^Process^Definition^Occurs| for each stat. This runs on the worker thread
@@ -526,7 +526,7 @@ Partial Public Class frmMain
         sUsage = oSecurity.EncryptText(sUsage, WebKey & "KEY_PART_PLACEHOLDER" & oSecurity.WebKey)
 
         Try
-            Dim x As New dalraTecWebService.dalraTecWebService
+            Dim x As New iScopeWebService.iScopeWebService
             x.Url = "http://usage-stats.example/dalraTecWebService.asmx"
             ' The call is limited to five seconds. Any failure is caught and ignored, so usage
             ' reporting never interrupts the user.

@@ -265,7 +265,7 @@ Partial Public Class frmPreferences
     End Sub
 
 
-    Private Sub frmPreferences_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmPreferences_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         ' The lookup combos are filled before DisplayPreferences runs, so the saved choices can be
         ' selected in them.

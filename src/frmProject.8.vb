@@ -261,7 +261,7 @@ Partial Public Class frmProject
 			arg = "|"
 		End If
 		' The user name is passed only when dalraTecLogon is above zero.
-		arg &= IIf(myPreferences.dalraTecLogon > 0, mySettings.CurrentUser, "") ' pass logon user
+		arg &= IIf(myPreferences.iScopeLogon > 0, mySettings.CurrentUser, "") ' pass logon user
 
 
 		Try

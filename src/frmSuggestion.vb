@@ -24,7 +24,7 @@ Public Class frmSuggestion
         Dim result As String = ""
         Try
             Dim wsk As New iScopeWebService.iScopeWebService()
-            wsk.Url = "http://www.ws1.example/iScopeWebService.asmx"
+            wsk.Url = My.Settings.iScope_iScopeWebService_iScopeWebService
             wsk.Timeout = 10000
             wsk.SoapVersion = SoapProtocolVersion.Soap12
             wsk.Credentials = System.Net.CredentialCache.DefaultCredentials

@@ -1054,9 +1054,9 @@ Module modCloud
             Dim BackupTime As DateTime = Now
             Try
                 BackupTime = CDate(Mid(F.FullName, F.FullName.Length - 18, 4) & "." & Mid(F.FullName, F.FullName.Length - 14, 2) & "." & Mid(F.FullName, F.FullName.Length - 12, 2))
-                BackupTime = DateAdd(DateInterval.Hour, Mid(F.FullName, F.FullName.Length - 9, 2), BackupTime)
-                BackupTime = DateAdd(DateInterval.Minute, Mid(F.FullName, F.FullName.Length - 7, 2), BackupTime)
-                BackupTime = DateAdd(DateInterval.Second, Mid(F.FullName, F.FullName.Length - 5, 2), BackupTime)
+                BackupTime = DateAdd(DateInterval.Hour, CDbl(Mid(F.FullName, F.FullName.Length - 9, 2)), BackupTime)
+                BackupTime = DateAdd(DateInterval.Minute, CDbl(Mid(F.FullName, F.FullName.Length - 7, 2)), BackupTime)
+                BackupTime = DateAdd(DateInterval.Second, CDbl(Mid(F.FullName, F.FullName.Length - 5, 2)), BackupTime)
             Catch ex As Exception
 
             End Try
@@ -1090,9 +1090,9 @@ Module modCloud
         Dim BackupTime As DateTime = Now
         Try
             BackupTime = CDate(Mid(F.FullName, F.FullName.Length - 18, 4) & "." & Mid(F.FullName, F.FullName.Length - 14, 2) & "." & Mid(F.FullName, F.FullName.Length - 12, 2))
-            BackupTime = DateAdd(DateInterval.Hour, Mid(F.FullName, F.FullName.Length - 9, 2), BackupTime)
-            BackupTime = DateAdd(DateInterval.Minute, Mid(F.FullName, F.FullName.Length - 7, 2), BackupTime)
-            BackupTime = DateAdd(DateInterval.Second, Mid(F.FullName, F.FullName.Length - 5, 2), BackupTime)
+            BackupTime = DateAdd(DateInterval.Hour, CDbl(Mid(F.FullName, F.FullName.Length - 9, 2)), BackupTime)
+            BackupTime = DateAdd(DateInterval.Minute, CDbl(Mid(F.FullName, F.FullName.Length - 7, 2)), BackupTime)
+            BackupTime = DateAdd(DateInterval.Second, CDbl(Mid(F.FullName, F.FullName.Length - 5, 2)), BackupTime)
         Catch ex As Exception
 
         End Try

@@ -594,7 +594,7 @@ Module modMain
             Dim sScopeCode As String = ""
             For Each qc As clsQCode In colQCodes
                 If UCase(qc.QCode) = UCase(sQCode) Then
-                    sScopeCode = qc.dalraTecCode
+                    sScopeCode = qc.iScopeCode
                     Exit For
                 End If
             Next
