@@ -527,7 +527,7 @@ Partial Public Class frmMain
 
         Try
             Dim x As New iScopeWebService.iScopeWebService
-            x.Url = "http://usage-stats.example/dalraTecWebService.asmx"
+            x.Url = My.Settings.iScope_iScopeWebService_iScopeWebService
             ' The call is limited to five seconds. Any failure is caught and ignored, so usage
             ' reporting never interrupts the user.
             x.Timeout = 5000

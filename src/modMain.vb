@@ -14,7 +14,7 @@ Module modMain
     ''' sits at the root of the drive the program runs from.
     ''' </summary>
     Public myPath As String = Left(My.Application.Info.DirectoryPath, 2) & "\brinoRel"
-    Public VideoFTPAddress As String = "ftp://ftp.hostedftp.com/~dalraTec/dalraTec/dalraTecVideos"
+    Public VideoFTPAddress As String = My.Settings.VideoFTPAddress
     Public mySettings As New clsSettings
     Public fMain As frmMain
     Public fPalette As frmPriceListPalette

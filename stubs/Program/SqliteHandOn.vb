@@ -12,7 +12,7 @@ Namespace Global.SqliteHandOn
 
     ''' <summary>
     ''' A connection to the SQLite file named by Data Source. Open fails on a missing file or on a
-    ''' file that is not a database; Dispose closes the readers still open on it.
+    ''' file that is not a database. Its readers keep nothing open on the file (HandOnReader).
     ''' </summary>
     Public MustInherit Class HandOnConnection
         Implements IDisposable
@@ -20,7 +20,6 @@ Namespace Global.SqliteHandOn
         Private ReadOnly _connectionString As String
         Friend ReadOnly Dialect As Dialect
         Friend Sqlite As Mono.Data.Sqlite.SqliteConnection
-        Friend ReadOnly Readers As New List(Of HandOnReader)
 
         Protected Sub New(ByVal connectionString As String, ByVal dialect As Dialect)
             _connectionString = connectionString
@@ -30,8 +29,8 @@ Namespace Global.SqliteHandOn
         Public Sub Open()
             Dim dataSource As String = DataSourceOf(_connectionString)
             If dataSource = "" Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
-            ' The program writes Windows paths; WAL lets a reader stay open while another
-            ' connection writes the same file.
+            ' The program writes Windows paths. WAL lets a connection read while another one (on a
+            ' background worker) writes the same file.
             Dim connection As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & dataSource.Replace("\"c, "/"c) & ";FailIfMissing=True;Journal Mode=WAL")
             Try
                 connection.Open()
@@ -57,9 +56,6 @@ Namespace Global.SqliteHandOn
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each reader As HandOnReader In Readers.ToArray()
-                reader.Close()
-            Next
             If Sqlite IsNot Nothing Then Sqlite.Dispose()
             Sqlite = Nothing
         End Sub
@@ -92,7 +88,7 @@ Namespace Global.SqliteHandOn
 
         ''' <summary>Starts the reader that the caller's reader type wraps.</summary>
         Protected Sub StartReader(ByVal reader As HandOnReader)
-            reader.Start(_connection, Prepare(), _sql)
+            reader.Start(Prepare(), _sql)
         End Sub
 
         Private Function Prepare() As Mono.Data.Sqlite.SqliteCommand
@@ -111,45 +107,78 @@ Namespace Global.SqliteHandOn
 
     End Class
 
-    ''' <summary>Forward-only rows of a command, read by column name or ordinal.</summary>
+    ''' <summary>
+    ''' Forward-only rows of a command, read by column name or ordinal. The rows are fetched when
+    ''' the command runs, so no read stays open on the file: other connections, and this one, can
+    ''' write while the caller is still reading, as on Jet.
+    ''' </summary>
     Public MustInherit Class HandOnReader
 
-        Private _connection As HandOnConnection
-        Private _command As Mono.Data.Sqlite.SqliteCommand
-        Private _reader As Mono.Data.Sqlite.SqliteDataReader
+        Private _names As String()
+        Private _tables As String()
+        Private ReadOnly _rows As New List(Of Object())
+        Private _row As Integer = -1
         Private _sql As String
 
-        Friend Sub Start(ByVal connection As HandOnConnection, ByVal command As Mono.Data.Sqlite.SqliteCommand, ByVal sql As String)
-            Try
-                _reader = command.ExecuteReader()
-            Catch
-                command.Dispose()
-                Throw
-            End Try
-            _connection = connection
-            _command = command
+        Friend Sub Start(ByVal command As Mono.Data.Sqlite.SqliteCommand, ByVal sql As String)
             _sql = sql
-            connection.Readers.Add(Me)
+            Using command
+                Using reader As Mono.Data.Sqlite.SqliteDataReader = command.ExecuteReader()
+                    ReDim _names(reader.FieldCount - 1)
+                    ReDim _tables(reader.FieldCount - 1)
+                    For i As Integer = 0 To reader.FieldCount - 1
+                        _names(i) = reader.GetName(i)
+                    Next
+                    ' The table each column comes from is only needed to tell apart a name that
+                    ' appears twice.
+                    If _names.Distinct(StringComparer.OrdinalIgnoreCase).Count() < _names.Length Then
+                        Dim schema As DataTable = reader.GetSchemaTable()
+                        For i As Integer = 0 To reader.FieldCount - 1
+                            _tables(i) = schema.Rows(i)("BaseTableName").ToString
+                        Next
+                    End If
+                    While reader.Read()
+                        Dim values(reader.FieldCount - 1) As Object
+                        For i As Integer = 0 To reader.FieldCount - 1
+                            values(i) = ValueOf(reader, i)
+                        Next
+                        _rows.Add(values)
+                    End While
+                End Using
+            End Using
         End Sub
 
+        Private Shared Function ValueOf(ByVal reader As Mono.Data.Sqlite.SqliteDataReader, ByVal ordinal As Integer) As Object
+            Try
+                Return reader.GetValue(ordinal)
+            Catch ex As FormatException
+                ' A date column holding culture text (imports write values as text).
+                Dim text As String = reader.GetString(ordinal)
+                Dim value As Date
+                If SqlRewrite.TryParseDate(text, value) Then Return value
+                Return text
+            End Try
+        End Function
+
         Public Function Read() As Boolean
-            Return _reader.Read()
+            _row += 1
+            Return _row < _rows.Count
         End Function
 
         Public ReadOnly Property HasRows As Boolean
             Get
-                Return _reader.HasRows
+                Return _rows.Count > 0
             End Get
         End Property
 
         Public ReadOnly Property FieldCount As Integer
             Get
-                Return _reader.FieldCount
+                Return _names.Length
             End Get
         End Property
 
         Public Function GetName(ByVal ordinal As Integer) As String
-            Return _reader.GetName(ordinal)
+            Return _names(ordinal)
         End Function
 
         Default Public ReadOnly Property Item(ByVal name As String) As Object
@@ -160,24 +189,13 @@ Namespace Global.SqliteHandOn
 
         Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object
             Get
-                Try
-                    Return _reader.GetValue(ordinal)
-                Catch ex As FormatException
-                    ' A date column holding culture text (imports write values as text).
-                    Dim text As String = _reader.GetString(ordinal)
-                    Dim value As Date
-                    If SqlRewrite.TryParseDate(text, value) Then Return value
-                    Return text
-                End Try
+                If _row < 0 OrElse _row >= _rows.Count Then Throw New InvalidOperationException("No data exists for the row/column.")
+                Return _rows(_row)(ordinal)
             End Get
         End Property
 
         Public Sub Close()
-            If _reader Is Nothing Then Exit Sub
-            _reader.Close()
-            _command.Dispose()
-            _connection.Readers.Remove(Me)
-            _reader = Nothing
+            _rows.Clear()
         End Sub
 
         ''' <summary>
@@ -185,8 +203,8 @@ Namespace Global.SqliteHandOn
         ''' "alias.column"; that name finds the one from the alias's table.
         ''' </summary>
         Private Function Ordinal(ByVal name As String) As Integer
-            For i As Integer = 0 To _reader.FieldCount - 1
-                If String.Equals(_reader.GetName(i), name, StringComparison.OrdinalIgnoreCase) Then Return i
+            For i As Integer = 0 To _names.Length - 1
+                If String.Equals(_names(i), name, StringComparison.OrdinalIgnoreCase) Then Return i
             Next
             Dim dot As Integer = name.LastIndexOf("."c)
             If dot > 0 Then
@@ -194,11 +212,10 @@ Namespace Global.SqliteHandOn
                 Dim column As String = name.Substring(dot + 1)
                 Dim table As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(_sql, "\b(?:FROM|JOIN)\s+\[?(\w+)\]?\s+(?:AS\s+)?" & Text.RegularExpressions.Regex.Escape(aliasName) & "\b", Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Dim tableName As String = If(table.Success, table.Groups(1).Value, aliasName)
-                Dim schema As DataTable = _reader.GetSchemaTable()
                 Dim found As Integer = -1
-                For i As Integer = 0 To _reader.FieldCount - 1
-                    If String.Equals(_reader.GetName(i), column, StringComparison.OrdinalIgnoreCase) Then
-                        If found < 0 OrElse String.Equals(schema.Rows(i)("BaseTableName").ToString, tableName, StringComparison.OrdinalIgnoreCase) Then found = i
+                For i As Integer = 0 To _names.Length - 1
+                    If String.Equals(_names(i), column, StringComparison.OrdinalIgnoreCase) Then
+                        If found < 0 OrElse String.Equals(_tables(i), tableName, StringComparison.OrdinalIgnoreCase) Then found = i
                     End If
                 Next
                 If found >= 0 Then Return found
