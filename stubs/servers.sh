@@ -53,12 +53,12 @@ if [ -f "$STUBS/../data/iScope5_Empty.mdb" ]; then
     cp "$STUBS/../data/iScope5_Empty.mdb" "$STUBS/ftp/iScope/"
 fi
 
-EXE=$(ls "$STUBS"/WebService/bin/*/*/WebService.exe 2>/dev/null | head -n 1)
-if [ -z "$EXE" ]; then
+# The web service is built (incrementally) each time it is started.
+if ! listening 8731; then
     dotnet build "$STUBS/WebService/WebService.vbproj" >"$STATE/build.log" 2>&1 ||
         { echo "web service build failed, see $STATE/build.log" >&2; exit 1; }
-    EXE=$(ls "$STUBS"/WebService/bin/*/*/WebService.exe | head -n 1)
 fi
+EXE=$(ls "$STUBS"/WebService/bin/*/net48/WebService.exe | head -n 1)
 
 start smtp 2525 $PY -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$STATE/maildir"
 start ftp 2121 $PY -m pyftpdlib -i 127.0.0.1 -p 2121 -d "$STUBS/ftp"

@@ -184,35 +184,38 @@ Module WebService
     End Function
 
     ''' <summary>
-    ''' Sign-up: "Register|First|Last|Company|Addr1|Addr2|Addr3|Addr4|Email|PCID" gives the customer
-    ''' number, a new one for new details and the known one for a known e-mail. No licence is given.
+    ''' Sign-up: "CustomerNo|First|Last|Company|Addr1|Addr2|Addr3|Addr4|Email|PCID" (CustomerNo 0 when
+    ''' new) gives the customer number: the known one for a known e-mail, else a new one, added to
+    ''' iScopeCustomers and to registrations.txt ("CustomerNo|Email|PCID" lines). No licence is given.
     ''' </summary>
     Function Register(ByVal payload As String) As String
         Dim s As String = Decrypt(payload)
         Dim f() As String = If(s Is Nothing, New String() {}, s.Split("|"c))
-        If f.Length < 10 OrElse f(0) <> "Register" OrElse f(8).Trim = "" Then Return "Error: the registration could not be read"
+        If f.Length <> 10 OrElse Not IsNumeric(f(0)) OrElse f(8).Trim = "" Then Return "Error: the registration could not be read"
 
+        Dim registrations As String = Path.Combine(DataFolder, "registrations.txt")
+        If File.Exists(registrations) Then
+            For Each line As String In File.ReadAllLines(registrations)
+                Dim r() As String = line.Split("|"c)
+                If String.Compare(r(1), f(8).Trim, True) = 0 Then Return r(0)
+            Next
+        End If
+
+        Dim id As Long
         Using cn As New SqliteConnection("Data Source=" & CloudDB)
             cn.Open()
-            Using cmd As New SqliteCommand("SELECT ID FROM iScopeCustomers WHERE Email = ? COLLATE NOCASE", cn)
-                cmd.Parameters.AddWithValue(Nothing, f(8).Trim)
-                Dim known As Object = cmd.ExecuteScalar()
-                If known IsNot Nothing AndAlso Not IsDBNull(known) Then Return CStr(known)
-            End Using
-            Dim id As Long
-            Using cmd As New SqliteCommand("SELECT IFNULL(MAX(ID), 0) + 1 FROM iScopeCustomers", cn)
-                id = CLng(cmd.ExecuteScalar())
-            End Using
-            Using cmd As New SqliteCommand("INSERT INTO iScopeCustomers (ID, FirstName, LastName, CompanyName, Email) VALUES (?, ?, ?, ?, ?)", cn)
-                cmd.Parameters.AddWithValue(Nothing, id)
+            Using cmd As New SqliteCommand("INSERT INTO iScopeCustomers (FirstName, LastName, CompanyName) VALUES (?, ?, ?)", cn)
                 cmd.Parameters.AddWithValue(Nothing, f(1))
                 cmd.Parameters.AddWithValue(Nothing, f(2))
                 cmd.Parameters.AddWithValue(Nothing, f(3))
-                cmd.Parameters.AddWithValue(Nothing, f(8).Trim)
                 cmd.ExecuteNonQuery()
             End Using
-            Return CStr(id)
+            Using cmd As New SqliteCommand("SELECT last_insert_rowid()", cn)
+                id = CLng(cmd.ExecuteScalar())
+            End Using
         End Using
+        File.AppendAllText(registrations, id & "|" & f(8).Trim & "|" & f(9) & vbLf)
+        Return CStr(id)
     End Function
 
     ''' <summary>
