@@ -55,7 +55,7 @@ Partial Public Class frmProject
         Dim FILE_DB As FileInfo
         Dim myDB, LastDB As FileInfo
         Dim di As New IO.DirectoryInfo(myPath)
-        Dim diar1() As IO.FileInfo = di.GetFiles("iScope5_AutoBackup*.mdb")
+        Dim diar1() As IO.FileInfo = di.GetFiles("iScope5_AutoBackUp*.mdb")
         For Each FILE_DB In diar1
             col.Add(FILE_DB, FILE_DB.FullName)
         Next

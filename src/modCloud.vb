@@ -24,7 +24,7 @@ Module modCloud
 
         Dim myWebRequest As System.Net.WebRequest
         Dim myWebResponse As System.Net.WebResponse
-        Dim MyUri As New Uri("http://server1.example/")
+        Dim MyUri As New Uri(My.Settings.iScope_iScopeWebService_iScopeWebService)
 
         ServerAvailable = False
 
@@ -1017,7 +1017,7 @@ Module modCloud
     Public Sub OnlineBackup()
         Dim FilesToGo As IO.FileInfo()
         Dim di As New IO.DirectoryInfo(myPath)
-        FilesToGo = di.GetFiles("iScope5_AutoBackup*.mdb")
+        FilesToGo = di.GetFiles("iScope5_AutoBackUp*.mdb")
         Dim FilesToBackup As New Collection
         For Each aFile As IO.FileInfo In FilesToGo
             FilesToBackup.Add(aFile, aFile.FullName)

@@ -56,7 +56,7 @@ Public Module DataFolder
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then handler(f)
+                                   If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then f.BeginInvoke(handler, f)
                                Next
                            End Sub
         t.Start()
@@ -66,6 +66,36 @@ Public Module DataFolder
             t.Stop()
             t.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>Lets the program's events run until done() or the time is up.</summary>
+    Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 60)
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until done() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>The folder where the local mail server keeps what it receives.</summary>
+    Public ReadOnly Property MailDir As String
+        Get
+            Return Path.Combine(If(Environment.GetEnvironmentVariable("ISCOPE_SERVERS"), "/tmp/iscope-servers"), "maildir", "new")
+        End Get
+    End Property
+
+    ''' <summary>Registers this machine with the web service stand-in and opens the cloud database.</summary>
+    Public Sub Registered()
+        If mySettings.CustomerNo = 0 Then
+            mySettings.FirstName = "Ann" : mySettings.LastName = "Lee" : mySettings.Email = "ann@example.com"
+            Dim r As New frmRegister
+            Answering(AddressOf Dismiss, Sub()
+                                             r.Show()
+                                             r.btnRegister.PerformClick()
+                                         End Sub)
+            r.Dispose()
+        End If
+        Assert.Equal("OK", New frmRegister().GetCloudConnectionString())
     End Sub
 
     ''' <summary>Closes a form with OK (a message box's first button).</summary>

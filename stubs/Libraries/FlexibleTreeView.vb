@@ -620,7 +620,6 @@ Namespace ARMSoft.FlexibleTreeView
         End Sub
 
         Protected Overrides Sub OnDragLeave(ByVal e As EventArgs)
-            Console.WriteLine("DBG leave")
             dropAllowed = False
             Invalidate()
             MyBase.OnDragLeave(e)
@@ -629,7 +628,6 @@ Namespace ARMSoft.FlexibleTreeView
         ' Moves the dragged nodes to DragDropState's place, then raises DragDrop.
         Protected Overrides Sub OnDragDrop(ByVal e As DragEventArgs)
             Dim data As NodeDragData = TryCast(e.Data.GetData(GetType(NodeDragData)), NodeDragData)
-            Console.WriteLine("DBG drop " & (data Is Nothing) & " " & dropAllowed)
             If data Is Nothing OrElse data.Tree IsNot Me OrElse Not dropAllowed Then Return
             dropAllowed = False
 

@@ -1,0 +1,60 @@
+''' <summary>Reports, e-mail and downloads: the PDF report, the e-mailed estimate, videos and the template.</summary>
+Public Class OutputTests
+    Private Shared Function PdfOfSmallEstimate() As String
+        DataFolder.Fresh()
+        myProject = New clsProject
+        myProject.ProjectName = "Report"
+        myProject.PriceList = "Craftsman"
+        myProject.Save()
+        AddBuilding("Report", "House")
+        Dim r As New clsRoom
+        r.Name = "Den" : r.eLength = "10" : r.eWidth = "10" : r.eHeight = "8"
+        InsertRoom("Report", "House", 1, "Den", r)
+        myProject.Load(True, False)
+        myPreferences.PDFSaveFolder = Path.GetTempPath()
+        Dim f As New frmPrint
+        Dim pdf As String = ""
+        Answering(AddressOf Dismiss, Sub() pdf = f.MakePDFReport(False))
+        Return pdf
+    End Function
+
+    <Fact>
+    Public Sub ReportIsWrittenAsPdf()
+        Dim pdf As String = PdfOfSmallEstimate()
+        Assert.True(File.Exists(pdf), pdf)
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+    End Sub
+
+    <Fact>
+    Public Sub EmailedEstimateArrivesWithItsPdf()
+        Dim pdf As String = PdfOfSmallEstimate()
+        myPreferences.EmailSMTPHost = "127.0.0.1"
+        myPreferences.EmailSMTPPort = 2525
+        myPreferences.EmailSMTPUserID = "estimator@example.com"
+        myPreferences.EmailUseiScopeAccount = False
+        Dim before As Integer = If(Directory.Exists(MailDir), Directory.GetFiles(MailDir).Length, 0)
+        Answering(AddressOf Dismiss, Sub() SendEmail("owner@example.com", "", "", pdf))
+        Dim newest = Directory.GetFiles(MailDir).OrderBy(Function(x) File.GetLastWriteTime(x)).Last()
+        Assert.Equal(before + 1, Directory.GetFiles(MailDir).Length)
+        Dim text As String = File.ReadAllText(newest)
+        Assert.Contains("owner@example.com", text)
+        Assert.Contains(Path.GetFileName(pdf), text)
+    End Sub
+
+    <Fact>
+    Public Sub VideosAreListedFromTheFtpServer()
+        DataFolder.Fresh()
+        Dim files As Collection = VideoFiles(VideoFTPAddress)
+        Assert.Equal(1, files.Count)
+        Assert.Equal("1 - Getting Started.mp4", CType(files(1), clsFile).FileName)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateDatabaseIsDownloadedAgain()
+        DataFolder.Fresh()
+        Dim dir As String = myPath.Replace("\", "/")
+        File.Delete(dir & "/iScope5_Empty.mdb")
+        DownloadFile("", "", FTPAddress, myPath, "iScope5_Empty.mdb")
+        Assert.True(New FileInfo(dir & "/iScope5_Empty.mdb").Length > 10000)
+    End Sub
+End Class
