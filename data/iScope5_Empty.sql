@@ -245,5 +245,9 @@ INSERT INTO Processes (Code, Description, Excluded) VALUES
   ('MC', 'Minimum charge', 0), ('R', 'Reinstall', 0), ('REM', 'Remove', 0), ('REP', 'Replace', 0),
   ('RR', 'Remove & replace', 0), ('RS', 'Remove & reinstall', 0);
 
--- Preferences: U1 lists the units offered in the task editor (LoadMeasures).
-INSERT INTO Preferences (ID, PrefData) VALUES ('U1', 'CF|CY|DA|EA|GL|HR|LF|LS|SF|SQ|SY');
+-- Preferences: U1 lists the units offered in the task editor (LoadMeasures); G1 names the
+-- building each new estimate starts with; ECW flags which estimate list columns show (the
+-- first eight: name, street, city, state, created, status, value, bill to); F2 is how many
+-- price list items a search shows before asking whether to stop.
+INSERT INTO Preferences (ID, PrefData) VALUES ('U1', 'CF|CY|DA|EA|GL|HR|LF|LS|SF|SQ|SY'),
+  ('G1', 'Main'), ('ECW', '1|1|1|1|1|1|1|1|0|0|0|0|0|0|0'), ('F2', '500');

@@ -1,0 +1,19 @@
+' Mono compatibility for the program's dialogs, compiled with the program (no outside part stands
+' here). Under Mono's Windows Forms a form shown with ShowDialog that ends by Dispose() or Hide(), as
+' many of the program's dialogs do, leaves the forms that the dialog disabled disabled. The modal
+' form now on top is enabled again, or every form once no modal form is open any more.
+Namespace My
+    Partial Friend Class MyApplication
+        Private Sub MonoDialogs_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+            AddHandler System.Windows.Forms.Application.Idle, AddressOf EnableFormsAfterDialogs
+        End Sub
+
+        Private Shared Sub EnableFormsAfterDialogs(ByVal sender As Object, ByVal e As EventArgs)
+            Dim forms As List(Of Form) = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+            Dim top As Form = forms.LastOrDefault(Function(f) f.Modal)
+            For Each f As Form In If(top Is Nothing, forms, New List(Of Form) From {top})
+                If Not f.Enabled Then f.Enabled = True
+            Next
+        End Sub
+    End Class
+End Namespace
