@@ -110,7 +110,7 @@ Public Class clsProject
         End Get
         Set(ByVal value As Boolean)
             ' If the file is not found, create a new one
-            If Not System.IO.File.Exists(myPath & "\_L") Then System.IO.File.WriteAllText(myPath & "\_L", ProjectName) : Return
+            If Not System.IO.File.Exists(myPath & "\_L") Then System.IO.File.WriteAllText(myPath & "\_L", IIf(value, ProjectName, "")) : Return
 
             ' Read all the saves searches
             Dim allLocks As String = System.IO.File.ReadAllText(myPath & "\_L")
