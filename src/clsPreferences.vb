@@ -35,8 +35,8 @@ Public Class clsPreferences
     ''' 0 not asked yet, 1 sharing off, 2 sharing on.
     ''' </summary>
     Public ShareStats As Integer = 0 'S1
-    Public UsagePercent As Decimal = 0 'T1
-    Public RecentDays As Decimal = 0 'T2
+    Public UsagePercent As Decimal = 1 'T1 (the dialog takes 1 or more)
+    Public RecentDays As Decimal = 1 'T2 (the dialog takes 1 or more)
     Public MaxDisplayCodes As Integer = 0 'F2
     Public StandardDoors As String = "" 'O1
     Public StandardWindows As String = "" 'O2
