@@ -45,11 +45,24 @@ Partial Public Class frmPreferences
             End Try
         End Using
 
+        ' The progress, the estimate's name and Cancel show while it runs; Cancel sets bCancelled.
+        prgUpload.Maximum = Math.Max(colNames.Count, 1)
+        prgUpload.Value = 0
+        prgUpload.Visible = True
+        Label62.Visible = True
+        btnCancel.Visible = True
         ' UpdateEstimateSharedData reads the estimate's tasks itself and needs only its name.
         For Each sName As String In colNames
+            Label62.Text = sName
+            Application.DoEvents()
+            If bCancelled Then Exit For
             Dim p As New clsProject
             p.ProjectName = sName
             modCloud.UpdateEstimateSharedData(p)
+            prgUpload.Value += 1
         Next
+        prgUpload.Visible = False
+        Label62.Visible = False
+        btnCancel.Visible = False
     End Sub
 End Class
