@@ -11,23 +11,10 @@ Public Class frmPriceListPalette
     Private Sub PopulateSections()
         cboSection.Items.Clear()
         lvwItems.Items.Clear()
-        Using conn As New OleDb.OleDbConnection(P_ConnectionString)
-            Try
-                conn.Open()
-            Catch ex As Exception
-                MsgBox("Unable to open database" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                Exit Sub
-            End Try
-            Try
-                Dim cmd As New OleDb.OleDbCommand("SELECT [Section] FROM [Sections] ORDER BY [Section]", conn)
-                Dim rdr As OleDb.OleDbDataReader = cmd.ExecuteReader(CommandBehavior.Default)
-                While rdr.Read()
-                    cboSection.Items.Add(rdr.Item(0))
-                End While
-                rdr.Close()
-            Catch ex As Exception
-            End Try
-        End Using
+        ' colSections holds the sections of the current price list, as LoadSections read them.
+        For Each s As clsSection In colSections
+            cboSection.Items.Add(s.Section)
+        Next
     End Sub
 
     ''' <summary>
