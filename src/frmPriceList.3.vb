@@ -295,6 +295,7 @@ Partial Public Class frmPriceList
                 Catch ex As Exception
                     Dim myCbo As String = CStr(dgr.Cells(3).Value)
                     dgr.Cells(3) = New DataGridViewComboBoxCell
+                    If dgr.Cells.Count > dgvCodes.ColumnCount Then dgr.Cells.RemoveAt(4) ' Mono inserts the new cell; drop the replaced one
                     AddCombo = DirectCast(dgr.Cells(3), DataGridViewComboBoxCell)
                     AddCombo.Items.Add(myCbo)
                     FinalcboProcess = myCbo
@@ -334,6 +335,7 @@ Partial Public Class frmPriceList
         If AddRow = True Then
             dgvCodes.Rows.Add()
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(0) = New DataGridViewTextBoxCell
+            If dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells.Count > dgvCodes.ColumnCount Then dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells.RemoveAt(1) ' as above
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(1).Value = dSection
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Tag = dCode
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(2).Value = Definition
@@ -341,6 +343,7 @@ Partial Public Class frmPriceList
             ' The process is a read-only text cell until a second code with the same definition
             ' turns it into an editable combo.
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(3) = New DataGridViewTextBoxCell
+            If dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells.Count > dgvCodes.ColumnCount Then dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells.RemoveAt(4) ' as above
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(3).Value = Process
             dgvCodes.Rows(dgvCodes.Rows.Count - 1).Cells(3).ReadOnly = True
             ' "c" formats as currency in the current culture.
