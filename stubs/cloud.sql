@@ -108,7 +108,7 @@ CREATE TABLE Shared_With (
 INSERT INTO Config (SMSAddress, SupportEmail, PaypalAnnual, PaypalQuarterly, PaypalMonthly, PaypalDiscounted) VALUES
   ('sms@localhost', 'support@localhost', 'http://127.0.0.1/pay/annual', 'http://127.0.0.1/pay/quarterly', 'http://127.0.0.1/pay/monthly', 'http://127.0.0.1/pay/discounted');
 INSERT INTO EmailAccounts (Product, SMTPHost, SMTPPort, RequireSSL, SMTPUser, SMTPPassword) VALUES
-  ('iScope', '127.0.0.1', 2525, 0, 'estimates@localhost', '');
+  ('iScope', '127.0.0.1', 587, 0, 'estimates@localhost', '');
 INSERT INTO Videos (ID, Title, OnlineLink) VALUES
   (1, 'Getting Started', 'http://127.0.0.1/videos/1'),
   (2, 'Adding Rooms', 'http://127.0.0.1/videos/2'),

@@ -1,5 +1,5 @@
 #!/bin/sh
-# Starts the local servers that stand in for the outside ones: SMTP on 127.0.0.1:2525 (mail kept
+# Starts the local servers that stand in for the outside ones: SMTP on 127.0.0.1:587 (mail kept
 # as a Maildir), anonymous read-only FTP on 127.0.0.1:2121 serving stubs/ftp, and the SOAP web
 # service on 127.0.0.1:8731. "servers.sh stop" stops them.
 # State folder (PIDs, logs, Maildir, web service data): $ISCOPE_SERVERS, default /tmp/iscope-servers.
@@ -60,6 +60,6 @@ if ! listening 8731; then
 fi
 EXE=$(ls "$STUBS"/WebService/bin/*/net48/WebService.exe | head -n 1)
 
-start smtp 2525 $PY -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$STATE/maildir"
+start smtp 587 $PY -m aiosmtpd -n -l 127.0.0.1:587 -c aiosmtpd.handlers.Mailbox "$STATE/maildir"
 start ftp 2121 $PY -m pyftpdlib -i 127.0.0.1 -p 2121 -d "$STUBS/ftp"
 start webservice 8731 mono "$EXE" 8731 "$STATE/webservice-data"

@@ -29,7 +29,7 @@ Public Class OutputTests
     Public Sub EmailedEstimateArrivesWithItsPdf()
         Dim pdf As String = PdfOfSmallEstimate()
         myPreferences.EmailSMTPHost = "127.0.0.1"
-        myPreferences.EmailSMTPPort = 2525
+        myPreferences.EmailSMTPPort = 587
         myPreferences.EmailSMTPUserID = "estimator@example.com"
         myPreferences.EmailUseiScopeAccount = False
         Dim before As Integer = If(Directory.Exists(MailDir), Directory.GetFiles(MailDir).Length, 0)

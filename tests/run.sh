@@ -3,6 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 bash data/build.sh
+export ISCOPE_SERVERS=${ISCOPE_SERVERS:-$(mktemp -d)}
 bash stubs/servers.sh
 trap 'bash stubs/servers.sh stop' EXIT
 export MONO_IOMAP=all LANG=en_US.UTF-8 LC_ALL=en_US.UTF-8

@@ -9,7 +9,7 @@ Module WebService
     Const ProgramWebKey As String = "YOUR_WEB_KEY"
     Const KeyPart As String = "KEY_PART_PLACEHOLDER"
     Const SmtpHost As String = "127.0.0.1"
-    Const SmtpPort As Integer = 2525
+    Const SmtpPort As Integer = 587
 
     Private DataFolder As String
     Private CloudDB As String
