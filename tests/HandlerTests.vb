@@ -118,6 +118,7 @@ Public Class HandlerTests
     <Fact>
     Public Sub RightClickShowsTheTaskMenuWhoseEditAndDeleteActOnTheSelection()
         MakeEstimate("Smith")
+        colCopyTasks.Clear() ' nothing copied yet, as after a start
         myPreferences.DepreciationModel = 1
         Dim f As frmMain = Opened("Smith", "Kitchen")
         Assert.Equal(2, f.lvwTasks.Items.Count)
