@@ -256,13 +256,13 @@ Partial Public Class frmProject
                 End If
                 'Reshow the progress form 
                 fpwExport.Show()
-                ' Unticked partners are removed using the ID held in their Tag. If a removal fails
-                ' it is ignored and that partner is still shared with.
+                ' Unticked partners are removed by their key, the group name and the ID held in
+                ' their Tag. If a removal fails it is ignored and that partner is still shared with.
                 For Each li In frmShare.lvwShareWith.Items
                     If li.Selected = False Then
                         'Remove this guy from the collection
                         Try
-                            colShare.Remove(li.Tag)
+                            colShare.Remove(li.Text & "|" & li.Tag)
                         Catch ex
                         End Try
                     End If

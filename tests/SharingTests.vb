@@ -180,6 +180,75 @@ Public Class SharingTests
     End Sub
 
     <Fact>
+    Public Sub SharedEstimateIsDownloadedIntoAnotherUsersEstimates()
+        DataFolder.Fresh()
+        Dim bob As Integer = Customer("Bob", "bob@example.com")
+        Dim cy As Integer = Customer("Cy", "cy@example.com")
+        Dim ann As Integer = Customer("Ann", "ann@example.com")
+        Dim crew As String = Unique("Crew")
+        Dim other As String = Unique("Other")
+        For Each m In {({other, ann}), ({other, cy}), ({crew, ann}), ({crew, bob})}
+            Cloud("INSERT INTO iScopeShareGroups (GroupName,UserID,ManagedBy,Status) VALUES (?,?,?,1)", m(0), m(1), ann)
+        Next
+        MakeEstimate("Cloud Kitchen")
+
+        ' Ann shares it with her group from the estimate list.
+        Dim offered As New List(Of String)
+        Dim ann1 As frmProject = Started(AddressOf Dismiss)
+        Answering(Sub(d)
+                      If TypeOf d Is frmShareWith Then
+                          Dim s = CType(d, frmShareWith)
+                          For Each li As ListViewItem In s.lvwShareWith.Items
+                              offered.Add(li.Text & "|" & li.SubItems(2).Text)
+                              li.Selected = (li.Text = crew)
+                          Next
+                          s.btnOK.PerformClick()
+                      Else
+                          Dismiss(d)
+                      End If
+                  End Sub,
+                  Sub()
+                      Choose(ann1.lvwProjects, Function(i) i.Text = "Cloud Kitchen")
+                      ann1.UploadThisEstimateToTheCloudToolStripMenuItem.PerformClick()
+                      Pump(Function() CLng(Cloud("SELECT COUNT(*) FROM iScopeShares WHERE GroupName=?", crew)) > 0, 30)
+                  End Sub)
+        ann1.Dispose()
+        Assert.Contains(crew & "|" & bob, offered)
+        Assert.Contains(other & "|" & cy, offered)
+        ' Only the chosen group gets it.
+        Assert.Equal(0L, CLng(Cloud("SELECT COUNT(*) FROM iScopeShares WHERE GroupName=?", other)))
+        Assert.Equal(ann & "|" & bob, Cloud("SELECT DownloadUsers FROM iScopeShares WHERE GroupName=? AND EstimateName='Cloud Kitchen'", crew))
+
+        ' Bob, on a PC of his own, downloads a copy.
+        DataFolder.Fresh()
+        File.Delete(myPath.Replace("\", "/") & "/_L")
+        Assert.Equal(bob, Customer("Bob", "bob@example.com"))
+        Dim done As Boolean
+        Dim bob1 As frmProject = Started(AddressOf Dismiss)
+        Answering(Sub(d)
+                      If d.Text = "Download complete" Then done = True
+                      Dismiss(d)
+                  End Sub,
+                  Sub()
+                      bob1.cboProjectsType.SelectedIndex = 1
+                      Choose(bob1.lvwCloud, Function(i) i.SubItems(1).Text = crew)
+                      Assert.Equal(1, bob1.lvwCloud.SelectedItems.Count)
+                      bob1.DownloadACopyOfThisEstimateToolStripMenuItem.PerformClick()
+                      Pump(Function() done, 30)
+                  End Sub)
+        bob1.Dispose()
+        Assert.True(done)
+
+        LoadProjects()
+        Dim copy As clsProject = colProjects.Cast(Of clsProject).Single(Function(p) p.ProjectName = "Cloud Kitchen")
+        copy.Load(True, False)
+        Assert.False(copy.Locked)
+        Dim kitchen As clsRoom = CType(copy.Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal({"DRY12", "DEMHAUL"}, kitchen.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
+        Assert.Equal(CLng(Cloud("SELECT SerialNo FROM iScopeShares WHERE GroupName=?", crew)), ProjectSerialNo("Cloud Kitchen"))
+    End Sub
+
+    <Fact>
     Public Sub EstimateIsPublishedFromTheEstimateList()
         DataFolder.Fresh()
         Customer("Ann", "ann@example.com")
