@@ -207,6 +207,30 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub MiscItemIsAddedToThePriceListUnderASuggestedCode()
+        Dim misc As New clsTask
+        misc.Section = "MISC" : misc.Code = "MISC" : misc.Definition = "Haul away old shed" : misc.Process = "REM"
+        misc.Measure = "LS" : misc.Quantifier = "1" : misc.Qty = 1 : misc.UserMaterialCostPer = 40 : misc.UserLaborCostPer = 160
+        Answering(AddressOf Dismiss, Sub() MakeEstimate("Smith", misc)) ' answers the question on MISC items of older estimates
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        RightClick(f, "MISC")
+        Assert.True(f.AddMISCItemToThePriceListToolStripMenuItem.Enabled)
+        f.mnuTasks.Close()
+        Dim code As String = Nothing
+        Answering(Answer(Sub(d)
+                             Dim a = TryCast(d, frmAddCode)
+                             If a Is Nothing Then Dismiss(d) : Exit Sub
+                             code = a.txtCode.Text
+                             a.btnUpdate.PerformClick()
+                         End Sub), Sub() f.AddMISCItemToThePriceListToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Dim added As clsTask = LoadPriceListItem(P_ConnectionString, "MISC", code)
+        Assert.Matches("^U\d{5}$", code)
+        Assert.Equal("Remove haul away old shed", added.Definition)
+        Assert.Equal({"LS", "REM", "40", "160"}, {added.Measure, added.Process, CStr(added.MaterialCostPer), CStr(added.LaborCostPer)})
+    End Sub
+
+    <Fact>
     Public Sub SelectedItemsAreSavedAsAMacro()
         MakeEstimate("Smith")
         SaveMacro("Walls", "Patch", "", "DRY", "DRYPAT", "R", "Patch", "1", "EA", 5, 10, "", False)
