@@ -6,6 +6,9 @@ Public Class frmManagePriceList
     ''' </summary>
     Private Sub PopulatePriceListCombo()
         cboPriceList.Items.Clear()
+        ' The collection is rebuilt from the P_*.mdb files, so a list just made, copied or deleted
+        ' here is shown as it now is.
+        modPriceListDB.BuildPriceListCollection()
         For Each theItem As String In modPriceListDB.PriceListCollection
             cboPriceList.Items.Add(theItem)
         Next

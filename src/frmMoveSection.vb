@@ -5,7 +5,7 @@ Public Class frmMoveSection
     Private Sub PopulateSections()
         cboSections.Items.Clear()
         For Each t As clsSection In colSections
-            If t.Definition = FromSection Then Continue For
+            If t.Section = FromSection Then Continue For
             cboSections.Items.Add(t.Section)
         Next
     End Sub

@@ -126,7 +126,7 @@ Partial Public Class frmPriceList
             .PopulateSubSection1()
             .Measure = CodeMeasure(dgvCodes.SelectedRows(0).Tag, True)
             .chkZIPCodeAdjustment.Checked = CodeIgnoreZIPCode(dgvCodes.SelectedRows(0).Tag)
-            .Process = CodeProcess(.txtCode.Text, True)
+            .Process = CodeProcess(dgvCodes.SelectedRows(0).Tag, True)
             .Quantifier = CodeQuantifier(Section, dgvCodes.SelectedRows(0).Tag)
             .DisplayCombinedCodes(dgvCodes.SelectedRows(0).Tag)
             If .ShowDialog = Windows.Forms.DialogResult.Cancel Then
@@ -179,7 +179,7 @@ Partial Public Class frmPriceList
             .PopulateSubSection1()
             .Measure = CodeMeasure(dgvCodes.SelectedRows(0).Tag, True)
             .chkZIPCodeAdjustment.Checked = CodeIgnoreZIPCode(dgvCodes.SelectedRows(0).Tag)
-            .Process = CodeProcess(.txtCode.Text, True)
+            .Process = CodeProcess(dgvCodes.SelectedRows(0).Tag, True)
             .Quantifier = CodeQuantifier(Section, dgvCodes.SelectedRows(0).Tag)
             .DisplayCombinedCodes(dgvCodes.SelectedRows(0).Tag)
             If .ShowDialog = Windows.Forms.DialogResult.Cancel Then
