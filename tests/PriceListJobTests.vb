@@ -236,9 +236,9 @@ Public Class PriceListJobTests
     End Sub
 
     <Fact>
-    Public Sub SubSectionIsRenamedAndCodesMoveToAnotherSubSectionAndSection()
+    Public Sub SubSectionIsRenamedCodesMoveAndSectionsArePutInGroups()
         DataFolder.Fresh()
-        Dim tree As String() = Nothing, targets As String() = Nothing
+        Dim tree As String() = Nothing, targets As String() = Nothing, grouped As String() = Nothing
         Editor(Sub(p)
                    OpenSubSection(p, "DRY", "Texture")
                    p.RenameThisSubsectionToolStripMenuItem.PerformClick()
@@ -249,6 +249,9 @@ Public Class PriceListJobTests
                    OpenSubSection(p, "DRY", "Repairs")
                    SelectCodes(p, "DRYPAT")
                    p.MoveTheseCodesIntoANewSubsectionToolStripMenuItem.PerformClick()
+                   p.PlaceSectionsIntoGroupsInteriorExteriorEtcToolStripMenuItem.PerformClick()
+                   p.cboSectionFilter.SelectedItem = "Outside"
+                   grouped = p.lvwSections.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
                End Sub,
                Sub(d)
                    If TypeOf d Is frmMoveSection Then
@@ -257,6 +260,12 @@ Public Class PriceListJobTests
                        targets = m.cboSections.Items.Cast(Of String).ToArray()
                        m.cboSections.SelectedItem = "PNT"
                        m.btnOK.PerformClick()
+                   ElseIf TypeOf d Is frmSectionGroups Then
+                       Dim g = CType(d, frmSectionGroups)
+                       Application.DoEvents()
+                       g.txtGroup4.Text = "Outside"
+                       g.lstGroup4.SetItemChecked(g.lstGroup4.Items.IndexOf("DEM"), True)
+                       g.btnApply.PerformClick()
                    ElseIf TypeOf d Is frmSubSection Then
                        Dim s = CType(d, frmSubSection)
                        Application.DoEvents()
@@ -272,6 +281,8 @@ Public Class PriceListJobTests
         Assert.DoesNotContain("DRY", targets) ' a code is not moved to the section it is in
         Assert.Equal("PNT", CodeSection("DRYKD"))
         Assert.Equal("Patches|||", SubSections("DRYPAT"))
+        Assert.Equal({"DEM"}, grouped)
+        Assert.Equal("General|Outside", CType(colSections("DEM"), clsSection).SectionFilter)
     End Sub
 
     <Fact>
@@ -368,30 +379,42 @@ Public Class PriceListJobTests
     End Sub
 
     <Fact>
-    Public Sub UserAddedInPreferencesLogsOnAndSetsAPassword()
+    Public Sub UserAddedInPreferencesLogsOnAtStartAndAWrongPasswordIsRefused()
         DataFolder.Fresh()
+        Registered()
         Dim p As New frmPreferences
         p.Show()
         Application.DoEvents()
         Answering(Sub(d) If d.Text = "User added" Then Dismiss(d) Else Type(d, "Sam"), Sub() Click(p.btnAddUser))
+        p.rdoFullLogon.Checked = True
+        Answering(AddressOf Dismiss, Sub() Click(p.btnSave))
         p.Dispose()
         Assert.NotEqual(0L, UserExists("Sam"))
 
-        ' Password logon: a blank password is accepted and a new one is set; the wrong one is then refused.
-        Dim l As New frmLogon
-        l.Show()
-        l.grpPassword.Visible = True
-        l.txtUserName.Text = "Sam"
-        l.chkChangePassword.Checked = True
-        l.txtNewPassword.Text = "s3cret"
-        Answering(AddressOf Dismiss, Sub() l.btnOK.PerformClick())
-        Assert.Equal(DialogResult.OK, l.DialogResult)
+        ' At start the logon asks for user and password; a blank password is accepted and a new one set.
+        Dim f As New frmProject
+        Dim asked As Boolean = False
+        colSections.Clear()
+        Answering(Sub(d)
+                      Dim l = TryCast(d, frmLogon)
+                      If l Is Nothing Then Dismiss(d) : Exit Sub
+                      asked = l.grpPassword.Visible
+                      l.txtUserName.Text = "Sam"
+                      l.chkChangePassword.Checked = True
+                      l.txtNewPassword.Text = "s3cret"
+                      l.btnOK.PerformClick()
+                  End Sub,
+                  Sub()
+                      f.Show()
+                      Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
+                  End Sub)
+        f.Dispose()
+        Assert.True(asked)
         Assert.Equal("Sam", mySettings.CurrentUser)
-        Assert.Equal(l.HashText("s3cret"), UserPassword("Sam"))
+        Assert.Equal(New frmLogon().HashText("s3cret"), UserPassword("Sam"))
 
         Dim again As New frmLogon
         again.Show()
-        again.grpPassword.Visible = True
         again.txtUserName.Text = "Sam"
         again.txtPassword.Text = "guess"
         Dim refused As Boolean = False
