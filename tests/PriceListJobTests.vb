@@ -1,7 +1,7 @@
 Imports System.Runtime.ExceptionServices
 Imports Mono.Data.Sqlite
 
-''' <summary>Price lists (browse, edit, create, factor, export, import), statistics reset, users and logon, licence, support mail and about, through the program's forms.</summary>
+''' <summary>Price lists (browse, edit, create, factor, export, import), users and logon, licence, mail to support and about, through the program's forms.</summary>
 Public Class PriceListJobTests
 
     ''' <summary>Every control on a form, nested ones included.</summary>
