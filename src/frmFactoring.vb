@@ -450,7 +450,7 @@ Public Class frmFactoring
                                  End If
                               Case 1 'labor only
                                  If FixedValue Then
-                                    task.LaborCostPer = LFactorValue
+                                    task.UserLaborCostPer = LFactorValue
                                  ElseIf Percentage Then
                                     task.UserLaborCostPer = task.UserLaborCostPer + (task.UserLaborCostPer * LFactorValue / 100)
                                  Else

@@ -1,0 +1,618 @@
+Imports ARMSoft.FlexibleTreeView.Nodes
+Imports Mono.Data.Sqlite
+
+''' <summary>The estimate editor's jobs on buildings, rooms, items, quantities, pricing and macros, driven through frmMain and its dialogs.</summary>
+Public Class EditorJobTests
+
+    ''' <summary>A saved estimate: building House, a 10 x 8 x 8 kitchen holding DRY12 and DEMHAUL (qty 10 each) and an empty bath.</summary>
+    Private Shared Sub MakeEstimate(ByVal name As String)
+        DataFolder.Fresh()
+        myProject = New clsProject
+        myProject.ProjectName = name
+        myProject.PriceList = "Craftsman"
+        myProject.PropertyType = 2
+        myProject.Save()
+        AddBuilding(name, "House")
+        myProject.Load(True, False)
+        myBuilding = myProject.Buildings(1)
+        For Each room In {"Kitchen", "Bath"}
+            Dim r As New clsRoom
+            r.Name = room : r.eLength = "10" : r.eWidth = "8" : r.eHeight = "8"
+            InsertRoom(name, "House", 1, room, r)
+        Next
+        myProject.Load(True, False)
+        myBuilding = myProject.Buildings(1)
+        myRoom = myBuilding.Rooms("Kitchen")
+        For Each item In {({"DRY", "DRY12"}), ({"DEM", "DEMHAUL"})}
+            myTask = LoadPriceListItem(P_ConnectionString, item(0), item(1))
+            myTask.Index = myRoom.colTasks.Count
+            myTask.Qty = 10
+            myRoom.colTasks.Add(myTask, "T" & myTask.Index)
+        Next
+        myRoom.MarkAsDirty()
+        SaveAllData()
+    End Sub
+
+    ''' <summary>Opens the estimate in frmMain as frmProject.LoadProject does and shows a room.</summary>
+    Private Shared Function Opened(ByVal name As String, ByVal room As String) As frmMain
+        myProject = New clsProject
+        myProject.ProjectName = name
+        myProject.Load(True, True)
+        NewProject = False
+        LoadProjects() ' the estimate list holds the estimate, as when it is opened from there
+        Dim f As New frmMain
+        fMain = f
+        Answering(AddressOf Dismiss, Sub()
+                                         f.Show()
+                                         Pump(Function() f.Text = name, 20)
+                                     End Sub)
+        SelectRoom(f, room)
+        Return f
+    End Function
+
+    Private Shared Sub SelectRoom(ByVal f As frmMain, ByVal room As String)
+        For Each b As Node In f.ftvwProject.Nodes
+            For Each r As Node In b.Nodes
+                If r.Tag = "House||" & room Then f.ftvwProject.SelectedNode = r
+            Next
+        Next
+        Application.DoEvents()
+        Assert.Equal(room, myRoom.Name)
+    End Sub
+
+    Private Shared Sub SelectBuilding(ByVal f As frmMain, ByVal building As String)
+        f.ftvwProject.SelectedNode = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = building & "||")
+        Application.DoEvents()
+        Assert.Equal(building, myBuilding.Name)
+    End Sub
+
+    ''' <summary>Selects the listed rows of the task list by code.</summary>
+    Private Shared Sub SelectTasks(ByVal f As frmMain, ParamArray ByVal codes() As String)
+        For Each i As ListViewItem In f.lvwTasks.Items
+            i.Selected = codes.Contains(i.SubItems("Code").Text)
+        Next
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Task(ByVal room As clsRoom, ByVal code As String) As clsTask
+        Return room.colTasks.Cast(Of clsTask).Single(Function(t) t.Code = code)
+    End Function
+
+    Private Shared Function Saved(ByVal name As String) As clsProject
+        Dim p As New clsProject
+        p.ProjectName = name
+        p.Load(True, False)
+        Return p
+    End Function
+
+    Private Shared Function Names(ByVal p As clsProject) As String()
+        Return p.Buildings.Cast(Of clsBuilding).Select(Function(b) b.Name).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    Private Shared Function RoomNames(ByVal b As clsBuilding) As String()
+        Return b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    ''' <summary>Raises a protected event method of a control (OnValidated, OnKeyDown ...) as the user's action does.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                              Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Runs handler on a dialog and closes the dialog if the handler left it open, so a failing step cannot hang the test.</summary>
+    Private Shared Function Answer(ByVal handler As Action(Of Form)) As Action(Of Form)
+        Return Sub(d)
+                   handler(d)
+                   If d.Visible AndAlso d.DialogResult = DialogResult.None Then d.DialogResult = DialogResult.Cancel
+               End Sub
+    End Function
+
+    ''' <summary>Answers Yes to a question box, OK to any other message box.</summary>
+    Private Shared Sub Yes(ByVal d As Form)
+        d.DialogResult = If(d.Controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Yes"), DialogResult.Yes, DialogResult.OK)
+    End Sub
+
+    Private Shared Function IsMessage(ByVal d As Form) As Boolean
+        Return d.GetType().Name.Contains("MessageBox")
+    End Function
+
+    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
+    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
+        Dim all As New List(Of Control)
+        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
+        Do While stack.Count > 0
+            Dim c = stack.Pop()
+            all.Add(c)
+            For Each k As Control In c.Controls
+                stack.Push(k)
+            Next
+        Loop
+        all.OfType(Of TextBox).First().Text = text
+        CType(d.AcceptButton, Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub RepricingTakesTheCostsOfTheChosenPriceList()
+        MakeEstimate("Smith")
+        File.Copy(myPath.Replace("\", "/") & "/P_Craftsman.mdb", myPath.Replace("\", "/") & "/P_Other.mdb")
+        Using c As New SqliteConnection("Data Source=" & myPath.Replace("\", "/") & "/P_Other.mdb")
+            c.Open()
+            Using cmd As New SqliteCommand("UPDATE Codes SET MaterialCostPer = 0.8, LaborCostPer = 1.5 WHERE Code = 'DRY12'", c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        BuildPriceListCollection()
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Dim shown As Form = Nothing
+        Answering(Answer(Sub(d)
+                             Dim e = TryCast(d, frmEstimate)
+                             If e Is Nothing Then Dismiss(d) : Exit Sub
+                             shown = e
+                             e.cboPriceList.SelectedItem = "Other"
+                             e.btnReprice.PerformClick()
+                             e.DialogResult = DialogResult.Cancel
+                         End Sub), Sub() f.EditEstimateDetailsToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Assert.NotNull(shown)
+        Dim p = Saved("Smith")
+        Assert.Equal("Other", p.PriceList)
+        Dim k As clsRoom = CType(p.Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal({0.8F, 1.5F}, {Task(k, "DRY12").UserMaterialCostPer, Task(k, "DRY12").UserLaborCostPer})
+        Assert.Equal(125.0F, Task(k, "DEMHAUL").UserLaborCostPer)
+    End Sub
+
+    <Fact>
+    Public Sub BuildingIsRenamedDuplicatedAndDeleted()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        SelectBuilding(f, "House")
+        Answering(Answer(Sub(d)
+                             Dim r = CType(d, frmRename)
+                             r.txtTo.Text = "Main"
+                             r.btnOK.PerformClick()
+                         End Sub), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
+        Assert.Equal({"Main"}, Names(Saved("Smith")))
+
+        SelectBuilding(f, "Main")
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             Dim r = CType(d, frmDuplicateBuilding)
+                             r.txtName.Text = "Garage"
+                             r.btnOK.PerformClick()
+                         End Sub), Sub() f.DuplicateThisBuildingToolStripMenuItem.PerformClick())
+        Dim p = Saved("Smith")
+        Assert.Equal({"Garage", "Main"}, Names(p))
+        Dim garage = p.Buildings.Cast(Of clsBuilding).Single(Function(b) b.Name = "Garage")
+        Assert.Equal({"Bath", "Kitchen"}, RoomNames(garage))
+        Assert.Equal(2, garage.Rooms("Kitchen").colTasks.Count)
+
+        myProject.Load(True, False)
+        f.BuildTreeView()
+        SelectBuilding(f, "Garage")
+        Answering(AddressOf Yes, Sub() f.DeleteBuildingToolStripMenuItem.PerformClick())
+        Assert.Equal({"Main"}, Names(Saved("Smith")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DimensionsCeilingAndExteriorWallsChangeTheRoom()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.myTabs.SelectedIndex = 0
+        f.txtLength.Text = "12"
+        f.btnDimsOK.PerformClick()
+        Assert.Equal(96.0F, myRoom.F)
+        Dim flatWalls As Single = myRoom.W
+
+        Answering(Answer(Sub(d)
+                             Dim c = CType(d, frmCeilingType)
+                             c.txtHeightTallWall.Text = "12"
+                             c.btnOK.PerformClick()
+                         End Sub), Sub()
+                                       f.cboCeilingType.Text = "Sloped"
+                                       Raise(f.cboCeilingType, "OnValidated", EventArgs.Empty)
+                                   End Sub)
+        Assert.Equal(2, myRoom.CeilingType)
+        f.btnDimsOK.PerformClick()
+        Assert.True(myRoom.W > flatWalls, "the tall wall adds wall area")
+
+        ' Mono's CheckedListBox keeps checks by item value, so both length walls (both "10") are ticked together.
+        f.lstExteriorWalls.SetItemChecked(0, True)
+        f.lstExteriorWalls.SelectedIndex = 0
+        Application.DoEvents()
+        Assert.StartsWith("Y", myRoom.ExteriorWalls)
+        Assert.EndsWith("XX", myRoom.ExteriorWalls)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub OffsetIsAddedEditedAndDeleted()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.myTabs.SelectedIndex = 0
+        Application.DoEvents()
+        Dim floor As Single = myRoom.F
+        Answering(Answer(Sub(d)
+                             Dim o = CType(d, frmOffset)
+                             o.txtLength.Text = "4" : o.txtWidth.Text = "2" : o.txtHeight.Text = "8"
+                             Raise(o.txtLength, "OnValidated", EventArgs.Empty)
+                             o.btnSave.PerformClick()
+                         End Sub), Sub() f.btnAddOffset.PerformClick())
+        Assert.Equal("Kitchen - 1", f.lvwOffsets.Items.Cast(Of ListViewItem).Single().Text)
+        Assert.Equal(floor + 8.0F, myRoom.F)
+
+        f.lvwOffsets.Items(0).Selected = True
+        ' frmOffset disposes itself inside ShowDialog; under Mono that leaves the editor's buttons taking no PerformClick, so the click is raised.
+        Answering(Answer(Sub(d)
+                             Dim o = CType(d, frmOffset)
+                             o.txtRoom.Text = "Closet"
+                             o.btnSave.PerformClick()
+                         End Sub), Sub() Raise(f.btnEditOffset, "OnClick", EventArgs.Empty))
+        Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal("Closet", k.colOffsets.Cast(Of clsRoom).Single().Name)
+
+        f.lvwOffsets.Items(0).Selected = True
+        Answering(AddressOf Yes, Sub() Raise(f.btnDeleteOffset, "OnClick", EventArgs.Empty))
+        Assert.Equal(0, myRoom.colOffsets.Count)
+        Assert.Equal(floor, myRoom.F)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub QuantityCodeIsPickedFromTheRoomCalculations()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Dim floor As String = Nothing
+        f.txtQuantifier.Text = "2*"
+        f.txtQuantifier.SelectionStart = 2 : f.txtQuantifier.SelectionLength = 0
+        Answering(Answer(Sub(d)
+                             Dim c = CType(d, frmRoomCalcs)
+                             Dim row = c.lvwCalcs.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "F")
+                             floor = row.SubItems(2).Text
+                             row.Selected = True
+                         End Sub), Sub() Raise(f.picQuantifier, "OnClick", EventArgs.Empty))
+        Assert.Equal("80.00", floor)
+        Assert.Equal("2*F", f.txtQuantifier.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RoomIsRenamed()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Answering(Answer(Sub(d)
+                             Dim r = CType(d, frmRename)
+                             r.txtTo.Text = "Galley"
+                             r.btnOK.PerformClick()
+                         End Sub), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
+        Dim b As clsBuilding = Saved("Smith").Buildings(1)
+        Assert.Equal({"Bath", "Galley"}, RoomNames(b))
+        Assert.Equal(2, b.Rooms("Galley").colTasks.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RoomsAreDeletedFromTheMenuAndFromTheList()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Bath")
+        Answering(AddressOf Yes, Sub() f.DeleteThisRoomAndAllItsItemsToolStripMenuItem.PerformClick())
+        Assert.Equal({"Kitchen"}, RoomNames(Saved("Smith").Buildings(1)))
+
+        SelectRoom(f, "Kitchen")
+        Answering(Answer(Sub(d)
+                             Dim r = CType(d, frmDeleteRoom)
+                             Application.DoEvents()
+                             r.lstRooms.SelectedItem = "Kitchen"
+                             r.btnDelete.PerformClick()
+                         End Sub), Sub() f.btnDeleteRooms.PerformClick())
+        Assert.Empty(RoomNames(Saved("Smith").Buildings(1)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RoomIsDuplicatedWithItsItems()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             Dim r = CType(d, frmDuplicateRoom)
+                             Application.DoEvents()
+                             Assert.True(r.chkTasks.Checked)
+                             r.txtName.Text = "Pantry"
+                             r.nCopies.Value = 2
+                             r.btnOK.PerformClick()
+                         End Sub), Sub() f.DuplicateThisRoomToolStripMenuItem.PerformClick())
+        Dim b As clsBuilding = Saved("Smith").Buildings(1)
+        Assert.Equal({"Bath", "Kitchen", "Pantry 1", "Pantry 2"}, RoomNames(b))
+        Assert.Equal(2, b.Rooms("Pantry 2").colTasks.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ItemTypedBySectionCodeAndFormulaIsAdded()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.txtSection.Text = "PNT"
+        f.txtCode.Text = "PNTW2"
+        Raise(f.txtCode, "OnValidated", EventArgs.Empty)
+        Assert.Equal("Paint walls, 2 coats", f.txtDef.Text)
+        Assert.Equal("0.28", f.txtMaterialCostPer.Text)
+        f.txtQuantifier.Text = "W/2"
+        Raise(f.txtQuantifier, "OnValidated", EventArgs.Empty)
+        Dim walls As Single = myRoom.W
+        Assert.Equal(Format(walls / 2, "0.00"), f.txtQty.Text)
+        f.txtLaborCostPer.Text = "0.70"
+        f.btnOK.PerformClick()
+
+        Dim t = Task(myRoom, "PNTW2")
+        Assert.Equal("W/2", t.Quantifier)
+        Assert.Equal(CSng(Format(walls / 2, "0.00")), t.Qty)
+        Assert.Equal(0.7F, t.UserLaborCostPer)
+        Assert.Equal(3, f.lvwTasks.Items.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorSetsTheQuantityOfTheSelectedItems()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        SelectTasks(f, "DRY12", "DEMHAUL")
+        f.CalculatorToolStripMenuItem.PerformClick()
+        f.txtResult.Text = ""
+        For Each b In {f.btnF, f.btnMult, f.btn2}
+            b.PerformClick()
+        Next
+        Assert.Equal("F*2", f.txtResult.Text)
+        f.btnCalcOK.PerformClick()
+        For Each code In {"DRY12", "DEMHAUL"}
+            Assert.Equal("F*2", Task(myRoom, code).Quantifier)
+            Assert.Equal(160.0F, Task(myRoom, code).Qty)
+        Next
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub QuantityCodeIsAddedUsedInAFormulaAndDeleted()
+        MakeEstimate("Smith")
+        LoadQCodes()
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.txtSection.Text = "DRY" : f.txtCode.Text = "DRY12"
+        Answering(Answer(Sub(d)
+                             Dim q = CType(d, frmQCode)
+                             q.txtQCode.Text = "HUNG"
+                             q.btnAdd.PerformClick()
+                             Assert.Equal("[HUNG]", q.lvwQCodes.Items.Cast(Of ListViewItem).Single().Text)
+                             q.btnOK.PerformClick()
+                         End Sub), Sub() f.btnQCode.PerformClick())
+        Assert.Equal("DRY12", CType(colQCodes("[HUNG]"), clsQCode).iScopeCode)
+
+        f.txtSection.Text = "PNT" : f.txtCode.Text = "PNTW2"
+        Raise(f.txtCode, "OnValidated", EventArgs.Empty)
+        f.txtQuantifier.Text = "[HUNG]*2"
+        Raise(f.txtQuantifier, "OnValidated", EventArgs.Empty)
+        Assert.Equal(Format(Task(myRoom, "DRY12").Qty * 2, "0.00"), f.txtQty.Text)
+
+        f.txtSection.Text = "DRY" : f.txtCode.Text = "DRY12"
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             Dim q = CType(d, frmQCode)
+                             q.lvwQCodes.Items(0).Selected = True
+                             q.btnDelete.PerformClick()
+                             Assert.Equal(0, q.lvwQCodes.Items.Count)
+                             q.btnOK.PerformClick()
+                         End Sub), Sub() f.btnQCode.PerformClick())
+        Assert.Equal(0, colQCodes.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DeleteKeyRemovesTheSelectedItemsAndTheRoomMenuClearsTheRoom()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.myTabs.SelectedIndex = 1
+        f.Activate()
+        f.lvwTasks.Focus()
+        Application.DoEvents()
+        SelectTasks(f, "DEMHAUL")
+        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal({"DRY12"}, myRoom.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
+        Assert.Equal(1, f.lvwTasks.Items.Count)
+
+        Answering(AddressOf Yes, Sub() f.DeleteAllTasksFromTheseRoomsToolStripMenuItem.PerformClick())
+        Assert.Equal(0, myRoom.colTasks.Count)
+        Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal(0, k.colTasks.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ItemsAreSortedByQuantityAndTheBuildingSummaryFoldsDuplicates()
+        MakeEstimate("Smith")
+        Task(myRoom, "DRY12").Qty = 30
+        myRoom.MarkAsDirty()
+        SaveAllData()
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.myTabs.SelectedIndex = 1
+        f.btnSortQty.PerformClick()
+        Assert.Equal({"DEMHAUL", "DRY12"}, f.lvwTasks.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems("Code").Text).ToArray())
+        Assert.False(f.grpTasks.Enabled)
+        f.btnSortQty.PerformClick()
+        Assert.Null(f.lvwTasks.ListViewItemSorter)
+        Assert.Equal("DRY12", f.lvwTasks.Items(0).SubItems("Code").Text)
+
+        SelectTasks(f, "DRY12")
+        Dim info As frmItemInfo = Nothing
+        Answering(Answer(Sub(d)
+                             info = TryCast(d, frmItemInfo)
+                             Dismiss(d)
+                         End Sub), Sub() Raise(f, "OnKeyUp", New KeyEventArgs(Keys.F12)))
+        Assert.NotNull(info)
+        Assert.NotEmpty(info.lblLongDescription.Text)
+
+        ' The bath gets DRY12 too: the summary lists it twice, the folded list once.
+        SelectRoom(f, "Bath")
+        myTask = LoadPriceListItem(P_ConnectionString, "DRY", "DRY12")
+        myTask.Index = 0 : myTask.Qty = 5
+        myRoom.colTasks.Add(myTask, "T0")
+        myRoom.MarkAsDirty()
+        SelectBuilding(f, "House")
+        Assert.True(f.lvwAllTasks.Visible)
+        Dim codes = Function() f.lvwAllTasks.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).Where(Function(c) c.Length > 0).OrderBy(Function(c) c).ToArray()
+        Assert.Equal({"DEMHAUL", "DRY12", "DRY12"}, codes())
+        f.btnDups.PerformClick()
+        Assert.Equal({"DEMHAUL", "DRY12"}, codes())
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Opens the factoring dialog from the editor, sets it up, ticks the whole estimate and the code and applies.</summary>
+    Private Shared Sub Factor(ByVal f As frmMain, ByVal code As String, ByVal setUp As Action(Of frmFactoring))
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             Dim x = CType(d, frmFactoring)
+                             Application.DoEvents()
+                             setUp(x) ' first: choosing a fixed value clears the ticks
+                             x.chkEntireEstimate.Checked = True
+                             For i As Integer = 0 To x.lstCodes.Items.Count - 1
+                                 If CStr(x.lstCodes.Items(i)).Contains(code) Then x.lstCodes.SetItemChecked(i, True)
+                             Next
+                             x.btnApply.PerformClick()
+                             x.Close()
+                         End Sub), Sub() f.FactoringToolStripMenuItem.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub FactoringRaisesTheChosenItemsByAPercentage()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Factor(f, "DRY12", Sub(x)
+                               x.rdoPercent.Checked = True
+                               x.chkSame.Checked = True
+                               x.nMFactor.Value = 50
+                           End Sub)
+        Assert.Equal(0.93F, Task(myRoom, "DRY12").UserMaterialCostPer, 3)
+        Assert.Equal(2.025F, Task(myRoom, "DRY12").UserLaborCostPer, 3)
+        Assert.Equal(125.0F, Task(myRoom, "DEMHAUL").UserLaborCostPer)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FixedLaborValueReplacesTheLaborCostTheItemIsPricedAt()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Factor(f, "DEMHAUL", Sub(x)
+                                 x.rdoFixed.Checked = True
+                                 x.chkSame.Checked = False
+                                 x.nMFactor.Value = 0
+                                 x.nLFactor.Value = 100
+                             End Sub)
+        Dim t = Task(myRoom, "DEMHAUL")
+        Assert.Equal(45.0F, t.UserMaterialCostPer)
+        Assert.Equal(100.0F, t.AdjustedLaborCostPer)
+        Assert.Equal(125.0F, t.LaborCostPer) ' the price list's cost stays as it was
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MacroGroupIsAddedAndAMacroRenamedAndDeleted()
+        MakeEstimate("Smith")
+        SaveMacro("Walls", "Patch", "", "DRY", "DRYPAT", "R", "Patch", "1", "EA", 8, 65, "", False)
+        SaveMacro("Walls", "Hang", "", "DRY", "DRY12", "R", "Hang", "W", "SF", 0.62, 1.35, "", False)
+        LoadMacros()
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             If TypeOf d IsNot frmMacros Then
+                                 Type(d, If(d.Text.StartsWith("Rename"), "Small patch", "Ceilings"))
+                                 Exit Sub
+                             End If
+                             Dim m = CType(d, frmMacros)
+                             Application.DoEvents()
+                             m.AddANewMacroGroupToolStripMenuItem.PerformClick()
+                             m.lvwMacroGroups.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Walls").Selected = True
+                             Application.DoEvents()
+                             m.lvwMacros.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Patch").Selected = True
+                             m.RenameThisMacroToolStripMenuItem.PerformClick()
+                             m.lvwMacros.SelectedItems.Clear()
+                             m.lvwMacros.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Hang").Selected = True
+                             m.DeleteMacrosToolStripMenuItem.PerformClick()
+                             m.btnOK.PerformClick()
+                         End Sub), Sub() f.RegularMacrosToolStripMenuItem.PerformClick())
+        LoadMacros()
+        Assert.True(colMacroGroups.Contains("Ceilings"))
+        Dim walls = colMacros.Cast(Of clsMacro).Where(Function(m) m.Group = "Walls" AndAlso m.Name <> "").Select(Function(m) m.Name).ToArray()
+        Assert.Equal({"Small patch"}, walls)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Types a full path into a file dialog of the editor and presses its Open/Save button.</summary>
+    Private Shared Sub Choose(ByVal dlg As FileDialog, ByVal file As String)
+        Dim field = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg)
+        CType(field("fileNameComboBox"), ComboBox).Text = file
+        CType(field("openSaveButton"), Button).PerformClick()
+    End Sub
+
+    Private Shared Function IsDialogOf(ByVal d As Form, ByVal dlg As FileDialog) As Boolean
+        Return d Is GetType(FileDialog).GetField("form", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg)
+    End Function
+
+    <Fact>
+    Public Sub QuickButtonMacrosAreExportedAndImportedBack()
+        MakeEstimate("Smith")
+        Dim qk As New clsMacroQuickKey
+        qk.Category = "Kitchen" : qk.Group = "Walls" : qk.GroupButton = 1
+        qk.QuickButtonText = "Patch" : qk.QuickButton = 3 : qk.MacroGroup = "QuickButtons" : qk.MacroName = "Kitchen~Walls~3"
+        SaveMacroQuickKey(New clsMacroQuickKey, qk)
+        SaveMacro("QuickButtons", "Kitchen~Walls~3", "", "DRY", "DRYPAT", "R", "Patch", "1", "EA", 8, 65, "", False)
+        LoadMacros()
+        LoadMacroQuickKeys()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "QuickButtons.ism")
+        IO.File.Delete(file)
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Answering(Answer(Sub(d)
+                             If TypeOf d Is frmExportMacroQuickButton Then
+                                 Application.DoEvents()
+                                 CType(d, frmExportMacroQuickButton).btnOK.PerformClick()
+                             ElseIf IsDialogOf(d, f.dlgExport) Then
+                                 Choose(f.dlgExport, file)
+                             Else
+                                 Dismiss(d)
+                             End If
+                         End Sub), Sub() f.ExportQuickButtonMacrosToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Dim lines = IO.File.ReadAllLines(file)
+        Assert.Equal("Kitchen^Walls^1^Patch^3^QuickButtons^Kitchen~Walls~3", lines(0))
+        Assert.StartsWith("QuickButtons||Kitchen~Walls~3|", lines(1))
+
+        MakeEstimate("Jones")
+        LoadMacroQuickKeys()
+        Assert.Equal(0, colMacroQuickKeys.Count)
+        f = Opened("Jones", "Kitchen")
+        Answering(Answer(Sub(d)
+                             If IsDialogOf(d, f.dlgImport) Then Choose(f.dlgImport, file) Else Dismiss(d)
+                         End Sub), Sub() f.ImportQuickButtonMacrosToolStripMenuItem.PerformClick())
+        f.Dispose()
+        LoadMacroQuickKeys()
+        Dim back = colMacroQuickKeys.Cast(Of clsMacroQuickKey).Single()
+        Assert.Equal({"Kitchen", "Walls", "Patch", "Kitchen~Walls~3"}, {back.Category, back.Group, back.QuickButtonText, back.MacroName})
+        Dim m = colMacros.Cast(Of clsMacro).Single(Function(x) x.Group = "QuickButtons" AndAlso x.Name = "Kitchen~Walls~3")
+        Assert.Equal({"DRYPAT", "65"}, {m.Code, CStr(m.LaborCostPer)})
+    End Sub
+
+    <Fact>
+    Public Sub RoomMovedInTheTreeKeepsItsNewPlace()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        ' As the tree's drop does: the bath node is put before the kitchen, then DragDrop is raised.
+        Dim house As Node = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "House||")
+        Dim bath As Node = house.Nodes.Cast(Of Node).Single(Function(n) n.Text = "Bath")
+        house.Nodes.Remove(bath)
+        house.Nodes.Insert(0, bath)
+        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+        Application.DoEvents()
+        Dim b As clsBuilding = Saved("Smith").Buildings(1)
+        Assert.Equal({"Bath", "Kitchen"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
+        f.Dispose()
+    End Sub
+End Class
