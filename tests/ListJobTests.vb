@@ -253,4 +253,125 @@ Public Class ListJobTests
         Assert.Equal("1|1|0", myPreferences.EstimateColWidth.Substring(0, 5))
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub SelectedEstimatesAreExportedEachToAZipOfItsOwn()
+        Dim f As frmProject = Started("Smith", "Jones", "Brown")
+        Dim outDir As String = Path.Combine(Path.GetTempPath(), "exported")
+        If Directory.Exists(outDir) Then Directory.Delete(outDir, True)
+        Directory.CreateDirectory(outDir)
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      If TypeOf d Is frmExport Then
+                          CType(d, frmExport).txtBackUpPath.Text = outDir
+                          CType(d, frmExport).btnBackUp.PerformClick()
+                      Else
+                          told.Add(d.Text)
+                          Dismiss(d)
+                      End If
+                  End Sub,
+                  Sub()
+                      Choose(f.lvwProjects, "Smith", "Jones")
+                      f.ExportThisProjectToolStripMenuItem.PerformClick()
+                      Pump(Function() told.Count > 0, 30)
+                  End Sub)
+        Assert.Equal({"Export complete"}, told)
+        Assert.Equal({"E_Jones.zip", "E_Smith.zip"}, Directory.GetFiles(outDir).Select(Function(z) Path.GetFileName(z)).OrderBy(Function(z) z).ToArray())
+        ' The zip holds the estimate's own database, named after it.
+        Dim unzipped As String = Path.Combine(outDir, "Smith")
+        ExtractZipFile(Path.Combine(outDir, "E_Smith.zip"), "", unzipped)
+        Assert.Equal("Smith", MDBEstimateName(Path.Combine(unzipped, "Smith.mdb")))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The backups in the data folder, by file name.</summary>
+    Private Shared Function Backups(ByVal pattern As String) As String()
+        Return Directory.GetFiles(myPath.Replace("\", "/"), pattern).Select(Function(b) Path.GetFileName(b)).ToArray()
+    End Function
+
+    Private Shared Sub NoBackups()
+        For Each old In Backups("iScope5_*BackUp*")
+            File.Delete(myPath.Replace("\", "/") & "/" & old)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseIsBackedUpIntoTheDataFolder()
+        Dim f As frmProject = Started("Smith")
+        NoBackups()
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      If TypeOf d Is frmDBBackup Then
+                          CType(d, frmDBBackup).btnOK.PerformClick()
+                      Else
+                          told.Add(d.Text)
+                          Dismiss(d)
+                      End If
+                  End Sub,
+                  Sub() f.DatabaseBackUpToolStripMenuItem.PerformClick())
+        Dim copy As String = Backups("iScope5_BackUp_*.mdb").Single()
+        Assert.Matches("^iScope5_BackUp_\d{6}_\d{6}\.mdb$", copy)
+        Assert.Equal(File.ReadAllBytes(myPath.Replace("\", "/") & "/brinoRel.mdb"), File.ReadAllBytes(myPath.Replace("\", "/") & "/" & copy))
+        Assert.Single(told)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ChosenEstimateIsRestoredFromABackupAndManualBackupsAreDeleted()
+        Holding("Smith", "Jones")
+        Dim dir As String = myPath.Replace("\", "/")
+        NoBackups()
+        File.Copy(dir & "/brinoRel.mdb", dir & "/iScope5_BackUp_010101_010101.mdb")
+        DeleteProject("Smith", True)
+        Dim f As frmProject = Started()
+        Assert.Equal({"Jones"}, Listed(f))
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      If TypeOf d Is frmDBRestore Then
+                          Dim r = CType(d, frmDBRestore)
+                          Assert.Equal({"Manual"}, r.lvwBackUps.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+                          r.lvwBackUps.Items(0).Selected = True
+                          r.btnRestore.PerformClick()
+                      ElseIf TypeOf d Is frmRestoreEstimate Then
+                          Dim e = CType(d, frmRestoreEstimate)
+                          e.rdoEstimates.Checked = True
+                          Assert.Equal({"Jones", "Smith"}, e.lstEstimates.Items.Cast(Of String).ToArray())
+                          e.lstEstimates.SetItemChecked(1, True)
+                          e.btnRestore.PerformClick()
+                      Else
+                          told.Add(d.Text)
+                          Dismiss(d)
+                      End If
+                  End Sub,
+                  Sub() f.DatabaseRestoreToolStripMenuItem.PerformClick())
+        Assert.Equal({"Restore Complete"}, told)
+        Assert.Equal({"Jones", "Smith_Restored"}, Listed(f))
+        Assert.Equal({"DEMHAUL", "DRY12"}, Codes("Smith_Restored"))
+
+        ' The safety copy taken before the restore is automatic and stays; the manual backup goes.
+        Assert.Single(Backups("iScope5_AutoBackUp_*.mdb"))
+        told.Clear()
+        Answering(Sub(d)
+                      If TypeOf d Is frmDBRestore Then
+                          Dim r = CType(d, frmDBRestore)
+                          For Each i As ListViewItem In r.lvwBackUps.Items
+                              i.Selected = True
+                          Next
+                          r.btnDelete.PerformClick()
+                          For Each i As ListViewItem In r.lvwBackUps.Items
+                              i.Selected = (i.SubItems(1).Text = "Manual")
+                          Next
+                          r.btnDelete.PerformClick()
+                          r.DialogResult = DialogResult.Cancel
+                      Else
+                          told.Add(d.Text)
+                          d.DialogResult = DialogResult.Yes
+                      End If
+                  End Sub,
+                  Sub() f.DatabaseRestoreToolStripMenuItem.PerformClick())
+        Assert.Equal({"Choose Manual backup files only", "Confirm DELETE"}, told)
+        Assert.Empty(Backups("iScope5_BackUp_*.mdb"))
+        Assert.Single(Backups("iScope5_AutoBackUp_*.mdb"))
+        f.Dispose()
+    End Sub
 End Class
