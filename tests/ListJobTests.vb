@@ -1,4 +1,4 @@
-Imports Mono.Data.Sqlite
+Imports ARMSoft.FlexibleTreeView.Nodes
 
 ''' <summary>The estimate list's own jobs (copy, rename, delete, status, search, export, backup, restore, cloud list) and the editor's timed save and usage data.</summary>
 Public Class ListJobTests
@@ -373,5 +373,74 @@ Public Class ListJobTests
         Assert.Empty(Backups("iScope5_BackUp_*.mdb"))
         Assert.Single(Backups("iScope5_AutoBackUp_*.mdb"))
         f.Dispose()
+    End Sub
+
+    ''' <summary>Selects the house, then its kitchen, in the estimate tree; showing the room redraws its items.</summary>
+    Private Shared Sub ShowKitchen(ByVal f As frmMain)
+        For Each b As Node In f.ftvwProject.Nodes
+            For Each r As Node In b.Nodes
+                f.ftvwProject.SelectedNode = b
+                Application.DoEvents()
+                If r.Tag = "House||Kitchen" Then f.ftvwProject.SelectedNode = r
+            Next
+        Next
+        Application.DoEvents()
+        Assert.Equal("Kitchen", myRoom.Name)
+    End Sub
+
+    <Fact>
+    Public Sub ItemsAreSavedOnTheTimerOnceTheUserAgrees()
+        Holding("Smith")
+        myPreferences.AutoBackup = 15
+        Dim f As New frmMain
+        myProject = Saved("Smith")
+        NewProject = False
+        Answering(AddressOf Dismiss, Sub()
+                                         f.Show()
+                                         Pump(Function() f.Text = "Smith", 20)
+                                     End Sub)
+        ShowKitchen(f)
+        myRoom.colTasks.Remove("T1")
+        myRoom.MarkAsDirty()
+        ' Not yet due: nothing is asked or saved.
+        Answering(AddressOf Dismiss, Sub() ShowKitchen(f))
+        Assert.Equal({"DEMHAUL", "DRY12"}, Codes("Smith"))
+        LastAutoBackup = Now.AddMinutes(-16)
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      told.Add(d.Text)
+                      d.DialogResult = DialogResult.Yes
+                  End Sub, Sub() ShowKitchen(f))
+        Assert.Equal({"Auto Backup"}, told)
+        Assert.Equal(2, myProject.AutoBackup)
+        Assert.Equal({"DRY12"}, Codes("Smith"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The usage lines the web service stand-in has received.</summary>
+    Private Shared Function UsageReceived() As String()
+        Dim f As String = Path.Combine(If(Environment.GetEnvironmentVariable("ISCOPE_SERVERS"), "/tmp/iscope-servers"), "webservice-data", "usage.txt")
+        If Not File.Exists(f) Then Return {}
+        Return File.ReadAllLines(f)
+    End Function
+
+    <Fact>
+    Public Sub SavingSendsTheItemUsageToTheWebService()
+        Dim name As String = "Usage " & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Holding(name)
+        myProject = Saved(name)
+        NewProject = False
+        fMain = New frmMain
+        Answering(AddressOf Dismiss, Sub()
+                                         fMain.Show()
+                                         Pump(Function() fMain.Text = name, 20)
+                                         SaveAllData()
+                                         Pump(Function() UsageReceived().Any(Function(l) l.Contains("|" & name & "|")), 20)
+                                     End Sub)
+        Dim line As String = UsageReceived().Single(Function(l) l.Contains("|" & name & "|"))
+        Assert.StartsWith(mySettings.CustomerNo & "|" & name & "|", line)
+        Assert.Contains("^DRY12^", line)
+        Assert.Contains("^DEMHAUL^", line)
+        fMain.Dispose()
     End Sub
 End Class
