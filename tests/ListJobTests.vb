@@ -443,4 +443,64 @@ Public Class ListJobTests
         Assert.Contains("^DEMHAUL^", line)
         fMain.Dispose()
     End Sub
+
+    ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
+    Private Shared Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
+        Using cn As New Mono.Data.Sqlite.SqliteConnection(modCloud.SQLConnectionString)
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn)
+                For Each a In args
+                    cmd.Parameters.AddWithValue(Nothing, a)
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ClosingAnEstimateSharesItsItemStatistics()
+        Dim name As String = "Stats " & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Holding(name)
+        SavePreference("S1", "2")
+        Dim f As frmProject = Started()
+        Answering(Sub(d)
+                      If TypeOf d Is frmMain Then CloseWhen(d, Function() d.Text = name) Else Dismiss(d)
+                  End Sub,
+                  Sub()
+                      Choose(f.lvwProjects, name)
+                      GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                          .Invoke(f.lvwProjects, New Object() {New MouseEventArgs(MouseButtons.Left, 2, 20, 20, 0)})
+                      Pump(Function() CLng(Cloud("SELECT COUNT(*) FROM Shared_Tasks WHERE ProjectName=?", name)) = 2, 30)
+                  End Sub)
+        Assert.Equal(2L, CLng(Cloud("SELECT COUNT(*) FROM Shared_Tasks WHERE ProjectName=?", name)))
+        Assert.Equal(1L, CLng(Cloud("SELECT COUNT(*) FROM Shared_Estimates WHERE ProjectName=?", name)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SharedEstimateIsRemovedFromTheCloudAndUnlocked()
+        Dim name As String = "Shared " & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim group As String = "Crew " & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Holding(name)
+        Cloud("INSERT INTO iScopeShareGroups (GroupName,UserID,ManagedBy,Status) VALUES (?,?,?,1)", group, mySettings.CustomerNo, mySettings.CustomerNo)
+        For Each serial In {11, 12}
+            Cloud("INSERT INTO iScopeShares (GroupName,EstimateName,SerialNo,LastUploadDate,LastUploadedBy,DownloadUsers) VALUES (?,?,?,?,?,?)",
+                  group, name & " " & serial, serial, Now, mySettings.CustomerNo, CStr(mySettings.CustomerNo))
+        Next
+        Dim p As New clsProject
+        p.ProjectName = name & " 11"
+        p.Locked = True
+        Dim f As frmProject = Started()
+        f.cboProjectsType.SelectedIndex = 1
+        Assert.Equal({name & " 11", name & " 12"}, f.lvwCloud.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).Where(Function(t) t.StartsWith(name)).ToArray())
+        Answering(Sub(d) d.DialogResult = DialogResult.Yes,
+                  Sub()
+                      Choose(f.lvwCloud, name & " 11")
+                      f.DeleteThisEstimateFromCloudSharingToolStripMenuItem.PerformClick()
+                  End Sub)
+        Assert.Equal({name & " 12"}, f.lvwCloud.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).Where(Function(t) t.StartsWith(name)).ToArray())
+        Assert.Equal(0L, CLng(Cloud("SELECT COUNT(*) FROM iScopeShares WHERE GroupName=? AND SerialNo=11", group)))
+        Assert.False(p.Locked)
+        f.Dispose()
+    End Sub
 End Class
