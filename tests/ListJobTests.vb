@@ -503,4 +503,33 @@ Public Class ListJobTests
         Assert.False(p.Locked)
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub HighlightedEstimateIsSavedAsPdfFromTheList()
+        Holding("Smith", "Jones")
+        Dim pdfDir As String = Path.Combine(Path.GetTempPath(), "listpdf")
+        If Directory.Exists(pdfDir) Then Directory.Delete(pdfDir, True)
+        Directory.CreateDirectory(pdfDir)
+        SavePreference("R7", pdfDir)
+        Dim f As frmProject = Started()
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      If TypeOf d Is frmPrint Then
+                          Assert.False(CType(d, frmPrint).chkOpenPDF.Visible)
+                          CType(d, frmPrint).btnPDF.PerformClick()
+                      Else
+                          told.Add(d.Text)
+                          Dismiss(d)
+                      End If
+                  End Sub,
+                  Sub()
+                      Choose(f.lvwProjects, "Jones")
+                      f.SaveToPDFToolStripMenuItem.PerformClick()
+                  End Sub)
+        Assert.Equal({"PDF Save Complete"}, told)
+        Dim pdf As String = Directory.GetFiles(pdfDir).Single()
+        Assert.StartsWith("Jones", Path.GetFileName(pdf))
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+        f.Dispose()
+    End Sub
 End Class
