@@ -464,7 +464,15 @@ Public Class ListJobTests
         SavePreference("S1", "2")
         Dim f As frmProject = Started()
         Answering(Sub(d)
-                      If TypeOf d Is frmMain Then CloseWhen(d, Function() d.Text = name) Else Dismiss(d)
+                      If TypeOf d Is frmMain Then
+                          Dim t As New Timer With {.Interval = 200}
+                          AddHandler t.Tick, Sub()
+                                                 If d.Text = name Then t.Stop() : CType(d, frmMain).ExitToolStripMenuItem1.PerformClick()
+                                             End Sub
+                          t.Start()
+                      Else
+                          Dismiss(d)
+                      End If
                   End Sub,
                   Sub()
                       Choose(f.lvwProjects, name)
