@@ -50,16 +50,6 @@ Public Class EditorJobTests
         Return f
     End Function
 
-    Private Shared Sub SelectRoom(ByVal f As frmMain, ByVal room As String)
-        For Each b As Node In f.ftvwProject.Nodes
-            For Each r As Node In b.Nodes
-                If r.Tag = "House||" & room Then f.ftvwProject.SelectedNode = r
-            Next
-        Next
-        Application.DoEvents()
-        Assert.Equal(room, myRoom.Name)
-    End Sub
-
     Private Shared Sub SelectBuilding(ByVal f As frmMain, ByVal building As String)
         f.ftvwProject.SelectedNode = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = building & "||")
         Application.DoEvents()
@@ -100,14 +90,6 @@ Public Class EditorJobTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Runs handler on a dialog and closes the dialog if the handler left it open, so a failing step cannot hang the test.</summary>
-    Private Shared Function Answer(ByVal handler As Action(Of Form)) As Action(Of Form)
-        Return Sub(d)
-                   handler(d)
-                   If d.Visible AndAlso d.DialogResult = DialogResult.None Then d.DialogResult = DialogResult.Cancel
-               End Sub
-    End Function
-
     ''' <summary>Answers Yes to a question box, OK to any other message box.</summary>
     Private Shared Sub Yes(ByVal d As Form)
         d.DialogResult = If(d.Controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Yes"), DialogResult.Yes, DialogResult.OK)
@@ -116,21 +98,6 @@ Public Class EditorJobTests
     Private Shared Function IsMessage(ByVal d As Form) As Boolean
         Return d.GetType().Name.Contains("MessageBox")
     End Function
-
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
-        Dim all As New List(Of Control)
-        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
-        Do While stack.Count > 0
-            Dim c = stack.Pop()
-            all.Add(c)
-            For Each k As Control In c.Controls
-                stack.Push(k)
-            Next
-        Loop
-        all.OfType(Of TextBox).First().Text = text
-        CType(d.AcceptButton, Button).PerformClick()
-    End Sub
 
     <Fact>
     Public Sub RepricingTakesTheCostsOfTheChosenPriceList()

@@ -45,17 +45,6 @@ Public Class FormTests
         Return f
     End Function
 
-    ''' <summary>Selects a room in the estimate tree, as a click on it does.</summary>
-    Private Shared Sub SelectRoom(ByVal f As frmMain, ByVal room As String)
-        For Each b As Node In f.ftvwProject.Nodes
-            For Each r As Node In b.Nodes
-                If r.Tag = "House||" & room Then f.ftvwProject.SelectedNode = r
-            Next
-        Next
-        Application.DoEvents()
-        Assert.Equal(room, myRoom.Name)
-    End Sub
-
     Private Shared Function Saved(ByVal name As String) As clsProject
         Dim p As New clsProject
         p.ProjectName = name

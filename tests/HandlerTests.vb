@@ -57,16 +57,6 @@ Public Class HandlerTests
         Return f
     End Function
 
-    Private Shared Sub SelectRoom(ByVal f As frmMain, ByVal room As String)
-        For Each b As Node In f.ftvwProject.Nodes
-            For Each r As Node In b.Nodes
-                If r.Tag = "House||" & room Then f.ftvwProject.SelectedNode = r
-            Next
-        Next
-        Application.DoEvents()
-        Assert.Equal(room, myRoom.Name)
-    End Sub
-
     ''' <summary>Selects the listed rows of the task list by code and right-clicks the list.</summary>
     Private Shared Sub RightClick(ByVal f As frmMain, ParamArray ByVal codes() As String)
         For Each i As ListViewItem In f.lvwTasks.Items
@@ -80,40 +70,6 @@ Public Class HandlerTests
     Private Shared Function Codes(ByVal room As clsRoom) As String()
         Return room.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).OrderBy(Function(c) c).ToArray()
     End Function
-
-    ''' <summary>Shows the tab page a button is on and clicks it, as a user does (a hidden button takes no click).</summary>
-    Private Shared Sub Click(ByVal b As Button)
-        Dim c As Control = b
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Application.DoEvents()
-        b.PerformClick()
-    End Sub
-
-    ''' <summary>Runs handler on a dialog and closes the dialog if the handler left it open, so a failing step cannot hang the test.</summary>
-    Private Shared Function Answer(ByVal handler As Action(Of Form)) As Action(Of Form)
-        Return Sub(d)
-                   handler(d)
-                   If d.Visible AndAlso d.DialogResult = DialogResult.None Then d.DialogResult = DialogResult.Cancel
-               End Sub
-    End Function
-
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
-        Dim all As New List(Of Control)
-        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
-        Do While stack.Count > 0
-            Dim c = stack.Pop()
-            all.Add(c)
-            For Each k As Control In c.Controls
-                stack.Push(k)
-            Next
-        Loop
-        all.OfType(Of TextBox).First().Text = text
-        CType(d.AcceptButton, Button).PerformClick()
-    End Sub
 
     <Fact>
     Public Sub RightClickShowsTheTaskMenuWhoseEditAndDeleteActOnTheSelection()

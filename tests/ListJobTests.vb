@@ -74,21 +74,6 @@ Public Class ListJobTests
         Return kitchen.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).OrderBy(Function(c) c).ToArray()
     End Function
 
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
-        Dim all As New List(Of Control)
-        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
-        Do While stack.Count > 0
-            Dim c = stack.Pop()
-            all.Add(c)
-            For Each k As Control In c.Controls
-                stack.Push(k)
-            Next
-        Loop
-        all.OfType(Of TextBox).First().Text = text
-        CType(d.AcceptButton, Button).PerformClick()
-    End Sub
-
     ''' <summary>Closes each dialog with OK and notes its title.</summary>
     Private Shared Function Noting(ByVal told As List(Of String)) As Action(Of Form)
         Return Sub(d)
@@ -443,19 +428,6 @@ Public Class ListJobTests
         Assert.Contains("^DEMHAUL^", line)
         fMain.Dispose()
     End Sub
-
-    ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
-    Private Shared Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
-        Using cn As New Mono.Data.Sqlite.SqliteConnection(modCloud.SQLConnectionString)
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn)
-                For Each a In args
-                    cmd.Parameters.AddWithValue(Nothing, a)
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     <Fact>
     Public Sub ClosingAnEstimateSharesItsItemStatistics()

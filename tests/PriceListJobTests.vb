@@ -45,17 +45,6 @@ Public Class PriceListJobTests
         t.Start()
     End Sub
 
-    ''' <summary>Shows the tab page a button is on and clicks it, as a user does (a hidden button takes no click).</summary>
-    Private Shared Sub Click(ByVal b As Button)
-        Dim c As Control = b
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Application.DoEvents()
-        b.PerformClick()
-    End Sub
-
     ''' <summary>Answers a message box by its title: Yes for the listed titles, OK for the rest.</summary>
     Private Shared Function YesTo(ParamArray ByVal titles() As String) As Action(Of Form)
         Return Sub(d) d.DialogResult = If(titles.Contains(d.Text), DialogResult.Yes, DialogResult.OK)

@@ -17,19 +17,6 @@ Public Class SharingTests
         Return mySettings.CustomerNo
     End Function
 
-    ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
-    Private Shared Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
-        Using cn As New SqliteConnection(modCloud.SQLConnectionString)
-            cn.Open()
-            Using cmd As New SqliteCommand(sql, cn)
-                For Each a In args
-                    cmd.Parameters.AddWithValue(Nothing, a)
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     Private Shared Function Unique(ByVal name As String) As String
         Return name & " " & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
@@ -74,21 +61,6 @@ Public Class SharingTests
         For Each li As ListViewItem In lv.Items
             li.Selected = match(li)
         Next
-    End Sub
-
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
-        Dim all As New List(Of Control)
-        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
-        Do While stack.Count > 0
-            Dim c = stack.Pop()
-            all.Add(c)
-            For Each k As Control In c.Controls
-                stack.Push(k)
-            Next
-        Loop
-        all.OfType(Of TextBox).First().Text = text
-        CType(d.AcceptButton, Button).PerformClick()
     End Sub
 
     <Fact>

@@ -1,0 +1,64 @@
+Imports ARMSoft.FlexibleTreeView.Nodes
+Imports Mono.Data.Sqlite
+
+''' <summary>Drives the program's forms as a user does, and reads the cloud database, for the tests of several classes.</summary>
+Public Module Driving
+
+    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
+    Public Sub Type(ByVal d As Form, ByVal text As String)
+        Dim all As New List(Of Control)
+        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
+        Do While stack.Count > 0
+            Dim c = stack.Pop()
+            all.Add(c)
+            For Each k As Control In c.Controls
+                stack.Push(k)
+            Next
+        Loop
+        all.OfType(Of TextBox).First().Text = text
+        CType(d.AcceptButton, Button).PerformClick()
+    End Sub
+
+    ''' <summary>Runs handler on a dialog and closes the dialog if the handler left it open, so a failing step cannot hang the test.</summary>
+    Public Function Answer(ByVal handler As Action(Of Form)) As Action(Of Form)
+        Return Sub(d)
+                   handler(d)
+                   If d.Visible AndAlso d.DialogResult = DialogResult.None Then d.DialogResult = DialogResult.Cancel
+               End Sub
+    End Function
+
+    ''' <summary>Shows the tab page a button is on and clicks it, as a user does (a hidden button takes no click).</summary>
+    Public Sub Click(ByVal b As Button)
+        Dim c As Control = b
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        Application.DoEvents()
+        b.PerformClick()
+    End Sub
+
+    ''' <summary>Selects a room of the building "House" in the editor's tree.</summary>
+    Public Sub SelectRoom(ByVal f As frmMain, ByVal room As String)
+        For Each b As Node In f.ftvwProject.Nodes
+            For Each r As Node In b.Nodes
+                If r.Tag = "House||" & room Then f.ftvwProject.SelectedNode = r
+            Next
+        Next
+        Application.DoEvents()
+        Assert.Equal(room, myRoom.Name)
+    End Sub
+
+    ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
+    Public Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
+        Using cn As New SqliteConnection(modCloud.SQLConnectionString)
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                For Each a In args
+                    cmd.Parameters.AddWithValue(Nothing, a)
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+End Module
