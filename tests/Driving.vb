@@ -49,6 +49,17 @@ Public Module Driving
         Assert.Equal(room, myRoom.Name)
     End Sub
 
+    ''' <summary>Starts the program (frmProject_Shown) while handler answers its dialogs.</summary>
+    Public Function Started(ByVal handler As Action(Of Form)) As frmProject
+        Dim f As New frmProject
+        colSections.Clear()
+        Answering(handler, Sub()
+                               f.Show()
+                               Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
+                           End Sub)
+        Return f
+    End Function
+
     ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
     Public Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
         Using cn As New SqliteConnection(modCloud.SQLConnectionString)

@@ -18,13 +18,7 @@ Public Class ListJobTests
     ''' <summary>Starts the program (frmProject_Shown) on a fresh data folder holding the named estimates.</summary>
     Private Shared Function Started(ParamArray ByVal names() As String) As frmProject
         If names.Length > 0 Then Holding(names)
-        Dim f As New frmProject
-        colSections.Clear()
-        Answering(AddressOf Dismiss, Sub()
-                                         f.Show()
-                                         Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
-                                     End Sub)
-        Return f
+        Return Driving.Started(AddressOf Dismiss)
     End Function
 
     ''' <summary>A local estimate with a kitchen and two priced items.</summary>

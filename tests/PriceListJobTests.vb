@@ -381,22 +381,16 @@ Public Class PriceListJobTests
         Assert.NotEqual(0L, UserExists("Sam"))
 
         ' At start the logon asks for user and password; a blank password is accepted and a new one set.
-        Dim f As New frmProject
         Dim asked As Boolean = False
-        colSections.Clear()
-        Answering(Sub(d)
-                      Dim l = TryCast(d, frmLogon)
-                      If l Is Nothing Then Dismiss(d) : Exit Sub
-                      asked = l.grpPassword.Visible
-                      l.txtUserName.Text = "Sam"
-                      l.chkChangePassword.Checked = True
-                      l.txtNewPassword.Text = "s3cret"
-                      l.btnOK.PerformClick()
-                  End Sub,
-                  Sub()
-                      f.Show()
-                      Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
-                  End Sub)
+        Dim f As frmProject = Started(Sub(d)
+                                          Dim l = TryCast(d, frmLogon)
+                                          If l Is Nothing Then Dismiss(d) : Exit Sub
+                                          asked = l.grpPassword.Visible
+                                          l.txtUserName.Text = "Sam"
+                                          l.chkChangePassword.Checked = True
+                                          l.txtNewPassword.Text = "s3cret"
+                                          l.btnOK.PerformClick()
+                                      End Sub)
         f.Dispose()
         Assert.True(asked)
         Assert.Equal("Sam", mySettings.CurrentUser)
@@ -505,8 +499,7 @@ Public Class PriceListJobTests
     Public Sub AboutAndTheCustomerNumberAreShownFromTheHelpMenu()
         DataFolder.Fresh()
         Registered()
-        Dim f As New frmProject
-        colSections.Clear()
+        Dim f As frmProject = Started(AddressOf Dismiss)
         Dim about As Form = Nothing, title As String = Nothing
         Answering(Sub(d)
                       If TypeOf d Is frmAbout Then
@@ -515,11 +508,7 @@ Public Class PriceListJobTests
                       End If
                       Dismiss(d)
                   End Sub,
-                  Sub()
-                      f.Show()
-                      Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
-                      f.AboutToolStripMenuItem.PerformClick()
-                  End Sub)
+                  Sub() f.AboutToolStripMenuItem.PerformClick())
         Assert.IsType(Of frmAbout)(about)
         Assert.Equal("iScopeWebService", title)
         Assert.Equal("About iScopeWebService", about.Text)

@@ -21,17 +21,6 @@ Public Class SharingTests
         Return name & " " & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
 
-    ''' <summary>Starts the program (frmProject_Shown) while handler answers its dialogs.</summary>
-    Private Shared Function Started(ByVal handler As Action(Of Form)) As frmProject
-        Dim f As New frmProject
-        colSections.Clear()
-        Answering(handler, Sub()
-                               f.Show()
-                               Pump(Function() fpw IsNot Nothing AndAlso Not fpw.Visible AndAlso colSections.Count > 0)
-                           End Sub)
-        Return f
-    End Function
-
     ''' <summary>A local estimate with a kitchen and two priced items.</summary>
     Private Shared Sub MakeEstimate(ByVal name As String)
         myProject = New clsProject
