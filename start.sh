@@ -6,12 +6,13 @@ cd "$(dirname "$0")"
 dotnet build src/iScopeWebService.vbproj -nologo -v q
 bash data/build.sh
 bash stubs/servers.sh
-exe=src/bin/Debug/net48/iScopeWebService.exe
+exe=src/bin/Debug/net48/iScope5.exe
 dir=$(cd "$(dirname "$exe")" && pwd)
 data="${dir:0:2}/brinoRel"   # the program's myPath: the exe's "drive" (first two characters) + \brinoRel
 mkdir -p "$data"
 for f in iScope5_Empty.mdb P_Craftsman.mdb; do [ -e "$data/$f" ] || cp "data/$f" "$data/"; done
-export MONO_IOMAP=all LANG=C.UTF-8 LC_ALL=C.UTF-8
+mkdir -p "$HOME/Desktop"   # the user's Desktop folder, where the PDF reports go by default, as a desktop makes it
+export MONO_IOMAP=all LANG=en_US.UTF-8 LC_ALL=en_US.UTF-8
 if [ -z "${DISPLAY:-}" ]; then
   exec xvfb-run -a -s "-screen 0 1280x1024x24" mono "$exe"
 else

@@ -8,7 +8,7 @@ bash data/build.sh
 export ISCOPE_SERVERS=${ISCOPE_SERVERS:-$(mktemp -d)}
 bash stubs/servers.sh
 trap 'bash stubs/servers.sh stop' EXIT
-export MONO_IOMAP=all LANG=C.UTF-8 LC_ALL=C.UTF-8
+export MONO_IOMAP=all LANG=en_US.UTF-8 LC_ALL=en_US.UTF-8
 dotnet build tests/iScopeWebService.Tests.vbproj -nologo -v q
 status=0
 for f in $(grep -l "<Fact" tests/*.vb); do
