@@ -3,10 +3,13 @@
 # shipped data files into the data folder as an installer would, and runs it under Mono.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build src/iScopeWebService.vbproj -nologo -v q
+exe=src/bin/Debug/net48/iScope5.exe
+# Builds when the program is missing or a source is newer, so an update that the program swapped in on exit stays.
+if [ ! -e "$exe" ] || [ -n "$(find src stubs/Program stubs/Libraries -newer "$exe" -type f -not -path '*/bin/*' -not -path '*/obj/*' | head -n 1)" ]; then
+  dotnet build src/iScopeWebService.vbproj -nologo -v q
+fi
 bash data/build.sh
 bash stubs/servers.sh
-exe=src/bin/Debug/net48/iScope5.exe
 dir=$(cd "$(dirname "$exe")" && pwd)
 data="${dir:0:2}/brinoRel"   # the program's myPath: the exe's "drive" (first two characters) + \brinoRel
 mkdir -p "$data"

@@ -429,11 +429,11 @@ Partial Public Class frmAddRoom
                         If dgvRooms.Rows(i).Cells(0).Value Is Nothing Then
                             dgvRooms.Rows(i).Cells(0).Value = NextRoom
                             dgvRooms.Rows(i).Cells(3).Value = Me.txtDefaultHeight.Text
-                            dgvRooms.Rows(i).Cells(4).Value = True
+                            dgvRooms.Rows(i).Cells(5).Value = True
 
                             ' The name is upper-cased before this lookup.
                             If colRoomsWithNoMeasurements.Contains(UCase(NextRoom)) Then
-                                dgvRooms.Rows(i).Cells(4).Value = False
+                                dgvRooms.Rows(i).Cells(5).Value = False
                             End If
                             Exit For
                         End If

@@ -159,7 +159,7 @@ Public Class frmEstimate
         If myCompanyInfo IsNot Nothing Then
             cboCompany.SelectedItem = myCompanyInfo.Abbrev
         Else
-            cboCompany.SelectedItem = "None"
+            cboCompany.SelectedItem = " None"
         End If
 
 
@@ -192,7 +192,7 @@ Public Class frmEstimate
         If myBillTo IsNot Nothing Then
             cboBillTo.SelectedItem = myBillTo.Name
         Else
-            cboBillTo.SelectedItem = "None"
+            cboBillTo.SelectedItem = " None"
         End If
 
 

@@ -406,6 +406,11 @@ Partial Public Class frmMain
     Private Sub DeleteTasks()
 
         Dim indx As Int32 = 0
+        ' The room's tasks as they are before this delete, for Undo to put back.
+        UndoRoom = modMain.myRoom : UndoTasks = New Collection
+        For Each t As clsTask In modMain.myRoom.colTasks
+            UndoTasks.Add(t, "T" & t.Index)
+        Next
         Try
             For i As Int32 = 0 To lvwTasks.SelectedItems.Count - 1
                 ' Each list item's Tag holds the task index used in the collection key.
@@ -543,8 +548,10 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Main Menu"
+    Private UndoRoom As clsRoom, UndoTasks As Collection
+
     Private Sub Undo()
-        ' Project(0) is the snapshot to restore. Without it there is nothing to undo.
+        ' Project(0) is set by a cut or a delete of tasks. Without it there is nothing to undo.
         If modMain.Project(0) Is Nothing Then
             MsgBox("Undo is not available")
             Exit Sub
@@ -565,6 +572,8 @@ Partial Public Class frmMain
         For Each r As clsRoom In modMain.myBuilding.Rooms
             If r.Name = rmName Then modMain.myRoom = r
         Next
+        ' The tasks of the room that the last delete acted on come back.
+        If UndoRoom IsNot Nothing Then UndoRoom.colTasks = UndoTasks : UndoRoom.Calculate() : UndoRoom.MarkAsDirty()
         DisplayResults()
         DisplayTasks()
     End Sub

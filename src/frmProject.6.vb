@@ -135,8 +135,8 @@ Partial Public Class frmProject
         Next
 
         ' Delete Published and Copy Published Web Address start off here and turn back on only for
-        ' one selected row with non-empty text in sub-item 6 and a Tag of False. If the row has
-        ' fewer than seven sub-items, the empty Catch leaves them off. With several rows selected
+        ' one selected row with non-empty text in sub-item 8 (Published) and a Tag of False. If the row
+        ' has fewer than nine sub-items, the empty Catch leaves them off. With several rows selected
         ' they keep the state set earlier in this method.
         If lvwProjects.SelectedItems.Count = 1 Then
             DeletePublishedEstimateToolStripMenuItem.Enabled = False
@@ -146,7 +146,7 @@ Partial Public Class frmProject
             Try
                 ' And is not short-circuiting, so both the sub-item text and the Tag are always
                 ' read.
-                If lvwProjects.SelectedItems(0).SubItems(6).Text <> "" And lvwProjects.SelectedItems(0).Tag = False Then
+                If lvwProjects.SelectedItems(0).SubItems(8).Text <> "" And lvwProjects.SelectedItems(0).Tag = False Then
                     DeletePublishedEstimateToolStripMenuItem.Enabled = True
                     DeletePublishedEstimateToolStripMenuItem1.Enabled = True
                     CopyPublishedWebAddressToolStripMenuItem.Enabled = True

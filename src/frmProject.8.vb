@@ -67,7 +67,7 @@ Partial Public Class frmProject
 			Try
 				' Clears the list's published cell. The Try keeps a missing subitem from raising
 				' an error after the delete has already succeeded.
-				Me.lvwProjects.SelectedItems(0).SubItems(6).Text = ""
+				Me.lvwProjects.SelectedItems(0).SubItems(8).Text = ""
 			Catch ex As Exception
 			End Try
 		End If

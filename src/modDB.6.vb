@@ -274,6 +274,7 @@ Partial Module modDB
                 O3A.eHeight = O2A.eHeight
                 O3A.eWidth = O2A.eWidth
                 O3A.Meets = O2A.Meets
+                O3A.Type = O2A.Type
                 ' The name match ignores case. Openings that lead to the source room or one of its
                 ' offsets are pointed at the new room, and all other openings become "Exterior".
                 ' For example, for a room "Kitchen" copied as "Den", "Kitchen Offset 1" becomes
@@ -309,6 +310,7 @@ Partial Module modDB
                     NFS.eHeight = OFS2A.eHeight
                     NFS.eWidth = OFS2A.eWidth
                     NFS.Meets = OFS2A.Meets
+                    NFS.Type = OFS2A.Type
                     If UCase(OFS2A.OpensTo).StartsWith(UCase(R.Name)) Then
                         NFS.OpensTo = Replace(OFS2A.OpensTo, R.Name, NewRoom.Name)
                     Else 'to exterior

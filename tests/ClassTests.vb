@@ -143,19 +143,32 @@ Public Class ClassTests
     End Sub
 
     <Fact>
-    Public Sub NewerBuildOnTheServerIsFetched()
+    Public Sub NewerBuildOnTheServerIsFetchedAndTakesThePlaceOfTheProgramOnExit()
+        DataFolder.Fresh()
+        Registered()
         Dim updates As String = Path.Combine(RepoRoot, "stubs", "ftp", "iScope", "Updates", "iScope5.exe")
         Dim local As String = myPath.Replace("\", "/") & "/Updates/iScope5.exe"
-        File.WriteAllText(updates, "new build")
+        Dim program As String = GetType(frmProject).Assembly.Location
+        Dim old As String = Path.Combine(Path.GetDirectoryName(program), "iScope.old")
+        ' The new build and its symbols: copies of the program's, so the tests that follow still run.
+        File.Copy(program, updates, True)
+        File.Copy(Path.ChangeExtension(program, "pdb"), Path.ChangeExtension(updates, "pdb"), True)
         Try
             If File.Exists(local) Then File.Delete(local)
             SoftwareUpdateWaiting = False
             CheckForUpdates()
             Assert.True(SoftwareUpdateWaiting)
-            Assert.Equal("new build", File.ReadAllText(local))
+            Dim f As frmProject = Started(AddressOf Dismiss)
+            Answering(Sub(d) d.DialogResult = If(d.Text = "Confirm Exit", DialogResult.Yes, DialogResult.Cancel), Sub() f.Close())
+            ' The running program was set aside and the fetched build moved into its place.
+            Assert.True(File.Exists(old))
+            Assert.False(File.Exists(local))
+            Assert.True(File.Exists(program))
         Finally
             File.Delete(updates)
+            File.Delete(Path.ChangeExtension(updates, "pdb"))
             SoftwareUpdateWaiting = False
+            If File.Exists(old) Then File.Copy(old, program, True) : File.Delete(old)
         End Try
     End Sub
 

@@ -278,8 +278,11 @@ Public Class EditorJobTests
     End Sub
 
     <Fact>
-    Public Sub RoomIsDuplicatedWithItsItems()
+    Public Sub RoomIsDuplicatedWithItsItemsAndOpenings()
         MakeEstimate("Smith")
+        myRoom.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "3", .eHeight = "7"}, "1")
+        myRoom.MarkAsDirty()
+        SaveAllData()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         Answering(Answer(Sub(d)
                              If IsMessage(d) Then Yes(d) : Exit Sub
@@ -293,6 +296,7 @@ Public Class EditorJobTests
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Kitchen", "Pantry 1", "Pantry 2"}, RoomNames(b))
         Assert.Equal(2, b.Rooms("Pantry 2").colTasks.Count)
+        Assert.Equal({"Door"}, CType(b.Rooms("Pantry 2"), clsRoom).colOpenings.Cast(Of clsOpening).Select(Function(o) o.Type).ToArray())
         f.Dispose()
     End Sub
 
@@ -374,7 +378,7 @@ Public Class EditorJobTests
     End Sub
 
     <Fact>
-    Public Sub DeleteKeyRemovesTheSelectedItemsAndTheRoomMenuClearsTheRoom()
+    Public Sub DeleteKeyRemovesTheSelectedItemsUndoBringsThemBackAndTheRoomMenuClearsTheRoom()
         MakeEstimate("Smith")
         Dim f As frmMain = Opened("Smith", "Kitchen")
         f.myTabs.SelectedIndex = 1
@@ -385,6 +389,9 @@ Public Class EditorJobTests
         Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Assert.Equal({"DRY12"}, myRoom.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
         Assert.Equal(1, f.lvwTasks.Items.Count)
+        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Z))
+        Assert.Equal({"DRY12", "DEMHAUL"}, myRoom.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
+        Assert.Equal(2, f.lvwTasks.Items.Count)
 
         Answering(AddressOf Yes, Sub() f.DeleteAllTasksFromTheseRoomsToolStripMenuItem.PerformClick())
         Assert.Equal(0, myRoom.colTasks.Count)

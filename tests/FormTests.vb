@@ -62,12 +62,14 @@ Public Class FormTests
         myProject.Load(True, True)
         NewProject = True
         Dim f As New frmMain
-        Dim closed As Boolean = False
+        Dim closed As Boolean = False, none As String() = Nothing
         Answering(Sub(d)
                       If TypeOf d Is frmEstimate Then
                           Dim e = CType(d, frmEstimate)
                           e.txtName.Text = "John Smith" : e.txtAddress.Text = "1 Main St"
+                          e.btnCompanyInfo.PerformClick()
                           e.btnBillTo.PerformClick()
+                          none = {e.cboCompany.Text, e.cboBillTo.Text}
                           e.cboBillTo.SelectedItem = "Acme Insurance"
                           e.btnSave.PerformClick()
                           closed = True
@@ -86,6 +88,7 @@ Public Class FormTests
                       Pump(Function() closed, 30)
                   End Sub)
         Assert.True(closed)
+        Assert.Equal({" None", " None"}, none) ' no company or client chosen yet, after managing them
         Dim p As clsProject = Saved("Smith")
         Assert.Equal("John Smith", p.CustomerName)
         Assert.Equal("1 Main St", p.Address)

@@ -263,12 +263,24 @@ Public Class HandlerTests
         Assert.Contains("Garage", names)
         Assert.Contains("Garage|Loft", names)
 
-        Dim asked As Form = Nothing
+        ' Rooms ticked in the Room List come into the grid with their sizes shown in the report (Report dims.), the ceiling left as it is.
+        Dim asked As Form = Nothing, cells As Object() = Nothing
         Answering(Answer(Sub(d)
-                      asked = d
-                      d.Hide()
-                  End Sub), Sub() f.AddARoomToolStripMenuItem.PerformClick())
+                             If TypeOf d Is frmRoomList Then
+                                 Dim l = CType(d, frmRoomList)
+                                 l.lstRooms1.SetItemChecked(0, True)
+                                 l.lstRooms1.SelectedIndex = 0
+                                 l.btnOK.PerformClick()
+                                 Exit Sub
+                             End If
+                             asked = d
+                             Dim a = CType(d, frmAddRoom)
+                             a.RoomListToolStripMenuItem.PerformClick()
+                             cells = {a.dgvRooms.Rows(0).Cells(4).Value, a.dgvRooms.Rows(0).Cells(5).Value}
+                             d.Hide()
+                         End Sub), Sub() f.AddARoomToolStripMenuItem.PerformClick())
         Assert.IsType(Of frmAddRoom)(asked)
+        Assert.Equal({Nothing, True}, cells)
         f.Dispose()
     End Sub
 

@@ -214,6 +214,7 @@ Public Class SharingTests
         DataFolder.Fresh()
         Customer("Ann", "ann@example.com")
         MakeEstimate("Web Kitchen")
+        MakeEstimate("Plain Kitchen")
         SavePreference("R7", Path.GetTempPath())
         Dim asked As Boolean
         Dim f As frmProject = Started(AddressOf Dismiss)
@@ -236,6 +237,20 @@ Public Class SharingTests
         Assert.Equal(Today, EstimateIsPublished(serial).Date)
         Assert.Equal("http://www.estimateserver.example/iScopeDownload.aspx?ID=" & serial, Clipboard.GetText())
         Assert.True(CType(Cloud("SELECT PDFFile FROM iScopePublished WHERE ID=?", serial), Byte()).Take(4).SequenceEqual({37, 80, 68, 70}), "the published file is a PDF")
+        ' At the next start the published copy's menu items are on for the published estimate only; deleting the copy clears its Published column.
+        f = Started(AddressOf Dismiss)
+        Dim web As ListViewItem = f.lvwProjects.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Web Kitchen")
+        For Each name In {"Plain Kitchen", "Web Kitchen"}
+            Choose(f.lvwProjects, Function(i) i.Text = name)
+            f.EstimateToolStripMenuItem.PerformClick()
+            Assert.Equal(name = "Web Kitchen", f.DeletePublishedEstimateToolStripMenuItem.Enabled)
+        Next
+        Dim value As String = web.SubItems(6).Text
+        Answering(Sub(d) d.DialogResult = If(d.Text = "Confirm DELETE", DialogResult.Yes, DialogResult.OK),
+                  Sub() f.DeletePublishedEstimateToolStripMenuItem.PerformClick())
+        Assert.Equal({value, ""}, {web.SubItems(6).Text, web.SubItems(8).Text})
+        Assert.Equal(Nothing, EstimateIsPublished(serial))
+        f.Dispose()
     End Sub
 
     <Fact>
