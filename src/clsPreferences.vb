@@ -102,7 +102,7 @@ Public Class clsPreferences
     ''' <summary>
     ''' Below 0 not asked yet, 0 off, 1 on.
     ''' </summary>
-    Public CloudBackup As Integer = 0 'B1
+    Public CloudBackup As Integer = -1 'B1
     ''' <summary>
     ''' Minutes between automatic saves.
     ''' </summary>

@@ -265,6 +265,21 @@ Public Class SharingTests
     End Sub
 
     <Fact>
+    Public Sub ExitOffersTheCloudBackupUntilAnswered()
+        DataFolder.Fresh()
+        Customer("Ann", "ann@example.com")
+        Dim f As frmProject = Started(AddressOf Dismiss)
+        Dim told As New List(Of String)
+        Answering(Sub(d)
+                      told.Add(d.Text)
+                      d.DialogResult = If(d.Text = "Confirm Exit", DialogResult.Yes, DialogResult.Cancel)
+                  End Sub, Sub() f.Close())
+        Assert.Equal({"Confirm Exit", "Automatic Cloud Backup"}, told)
+        LoadPreferences()
+        Assert.Equal(-1, myPreferences.CloudBackup)
+    End Sub
+
+    <Fact>
     Public Sub CloudBackupComesBackAsTheDatabase()
         DataFolder.Fresh()
         Customer("Ann", "ann@example.com")
