@@ -13,6 +13,10 @@ Public Class frmMyEstimates
     ''' True once a saved task was changed or deleted, so the caller reloads the estimate.
     ''' </summary>
     Public RefreshTasks As Boolean = False
+    ''' <summary>
+    ''' The task behind each result row, which btnAddToCart puts into the cart row's Tag.
+    ''' </summary>
+    Private Found As New Dictionary(Of ListViewItem, clsTask)
 
     Private Sub frmMyEstimates_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If SingleItemSearch Then
@@ -49,7 +53,7 @@ Public Class frmMyEstimates
             End Try
 
             Try
-                SQL = "SELECT ProjectName,Building,RoomName,TaskID,Section,Code,Definition,Quantifier,UserMaterialCostPer,UserLaborCostPer,Measure FROM Tasks WHERE "
+                SQL = "SELECT ProjectName,Building,RoomName,TaskID,Section,Code,Process,Definition,Quantifier,MaterialCostPer,LaborCostPer,UserMaterialCostPer,UserLaborCostPer,Measure FROM Tasks WHERE "
                 Dim colValues As New Collection
                 If SingleItemSearch Then
                     SQL &= "Definition=? AND ProjectName=?"
@@ -90,7 +94,10 @@ Public Class frmMyEstimates
                     End If
 
                     ' Columns 3 to 9 are the ones the caller rebuilds a task from.
-                    lvwResults.Items.Add(rdr("ProjectName").ToString)
+                    Found(lvwResults.Items.Add(rdr("ProjectName").ToString)) = New clsTask With {.Section = rdr("Section").ToString, .Code = rdr("Code").ToString, _
+                        .Process = rdr("Process").ToString, .Definition = rdr("Definition").ToString, .Quantifier = rdr("Quantifier").ToString, _
+                        .Measure = rdr("Measure").ToString, .MaterialCostPer = Val(rdr("MaterialCostPer").ToString), .LaborCostPer = Val(rdr("LaborCostPer").ToString), _
+                        .UserMaterialCostPer = CSng(sMat), .UserLaborCostPer = CSng(sLab)}
                     lvwResults.Items(I).SubItems.Add(rdr("Building").ToString)
                     lvwResults.Items(I).SubItems.Add(rdr("RoomName").ToString)
                     lvwResults.Items(I).SubItems.Add(rdr("Section").ToString)
@@ -148,13 +155,13 @@ Public Class frmMyEstimates
     End Sub
 
     ''' <summary>
-    ''' Cart rows copy the result columns and carry no Tag, so the caller builds each task from
-    ''' columns 3 to 9.
+    ''' Cart rows copy the result columns and carry the found task in their Tag, which the caller
+    ''' pastes.
     ''' </summary>
     Private Sub btnAddToCart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddToCart.Click
         For Each lvi As ListViewItem In lvwResults.SelectedItems
             Dim NewItem As ListViewItem = CType(lvi.Clone, ListViewItem)
-            NewItem.Tag = Nothing
+            NewItem.Tag = Found(lvi)
             lvwCart.Items.Add(NewItem)
         Next
     End Sub

@@ -196,7 +196,8 @@ Public Class FormTests
         Dim t As clsTask = myRoom.colTasks.Cast(Of clsTask).Single()
         Assert.Equal("DRY12", t.Code)
         Assert.Equal("DRY", t.Section)
-        Assert.Equal(0.62F, t.UserMaterialCostPer)
+        Assert.Equal("RR", t.Process)
+        Assert.Equal({0.62F, 0.62F}, {t.MaterialCostPer, t.UserMaterialCostPer})
         Assert.Equal("Bath", myRoom.Name)
         f.Dispose()
     End Sub
