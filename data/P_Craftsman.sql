@@ -3,7 +3,7 @@
 -- cost-book groups and ZIP code adjustments (percent added to material and labour prices).
 -- A code's Quantifier is a room dimension code (W, C, F, SY, PF, PC, ND, LFWT, LFCM, ...; see
 -- LoadQuantifiers) or a plain number; Measure is one of the main database's Measures.
-CREATE TABLE Codes ( -- key in practice: Code (UPDATE ... WHERE Code=...); Section+Code checked
+CREATE TABLE Codes ( -- key: Code (UPDATE ... WHERE Code=...); Section+Code checked
   Section TEXT COLLATE NOCASE,
   Code TEXT COLLATE NOCASE,
   Definition MEMO,
@@ -19,22 +19,26 @@ CREATE TABLE Codes ( -- key in practice: Code (UPDATE ... WHERE Code=...); Secti
   CraftsmanGroup TEXT COLLATE NOCASE,
   CombineCode TEXT COLLATE NOCASE, -- codes of a combined item, separated by |
   Seq INT, -- 99999 = unsorted
-  IgnoreZIPCodeAdjustment BIT DEFAULT 0 -- ALTER ... bit (ModifyPriceDatabase); written 0/1, read <>0
+  IgnoreZIPCodeAdjustment BIT DEFAULT 0, -- ALTER ... bit (ModifyPriceDatabase); written 0/1, read <>0
+  PRIMARY KEY (Code)
 );
-CREATE TABLE Sections (
+CREATE TABLE Sections ( -- key: Section
   Section TEXT COLLATE NOCASE,
   SectionDefinition TEXT COLLATE NOCASE,
-  SectionFilter TEXT COLLATE NOCASE
+  SectionFilter TEXT COLLATE NOCASE,
+  PRIMARY KEY (Section)
 );
-CREATE TABLE CraftsmanGroups ( -- positional INSERT VALUES (CraftsmanGroup,Definition,LongDescription)
+CREATE TABLE CraftsmanGroups ( -- key: CraftsmanGroup; positional INSERT VALUES (CraftsmanGroup,Definition,LongDescription)
   CraftsmanGroup TEXT COLLATE NOCASE,
   Definition MEMO,
-  LongDescription MEMO
+  LongDescription MEMO,
+  PRIMARY KEY (CraftsmanGroup)
 );
 CREATE TABLE ZIPCodeFactors ( -- key ZIP; factors are Integer percentages
   ZIP TEXT COLLATE NOCASE,
   MaterialFactor INT,
-  LaborFactor INT
+  LaborFactor INT,
+  PRIMARY KEY (ZIP)
 );
 CREATE TABLE _Version (UpdateLevel INT, Dated DATETIME); -- only dead code (UpdatePriceListVersion)
 

@@ -1,8 +1,9 @@
 -- Main database template, built into iScope5_Empty.mdb (a SQLite file keeping the Jet name) by
 -- build.sh. The first run copies it to <data folder>\brinoRel.mdb. Every table the program uses,
 -- in the column order that positional INSERTs and reads by ordinal need; text compares without
--- case (COLLATE NOCASE) as on Jet. Seed rows: RoomList, Measures, Processes and the unit list
--- preference (U1) that selects which Measures are offered.
+-- case (COLLATE NOCASE) as on Jet. A table whose rows the code finds by a key has that key as its
+-- PRIMARY KEY, so a row inserted twice fails as the code expects. Seed rows: RoomList, Measures,
+-- Processes and the unit list preference (U1) that selects which Measures are offered.
 CREATE TABLE Projects ( -- key: ProjectName (code does SELECT-then-UPDATE/INSERT); ProjectName MUST be column 1
   ProjectName TEXT COLLATE NOCASE,
   CustomerName TEXT COLLATE NOCASE,
@@ -38,12 +39,14 @@ CREATE TABLE Projects ( -- key: ProjectName (code does SELECT-then-UPDATE/INSERT
   iScopeVersion TEXT COLLATE NOCASE,
   StatsShare DOUBLE, -- ALTER ... number; written 0 (share) / -1
   Template INT, -- EstimateStatus enum
-  TotalValue REAL -- Single; NULL => recomputed on load
+  TotalValue REAL, -- Single; NULL => recomputed on load
+  PRIMARY KEY (ProjectName)
 );
 CREATE TABLE Buildings ( -- key: ProjectName+Building; Building may be 'Bldg|Unit'
   ProjectName TEXT COLLATE NOCASE,
   Building TEXT COLLATE NOCASE,
-  Sequence INT
+  Sequence INT,
+  PRIMARY KEY (ProjectName, Building)
 );
 CREATE TABLE Rooms ( -- key: ProjectName+Building+RoomName; offsets have Parent=<room>
   ProjectName TEXT COLLATE NOCASE,
@@ -60,7 +63,8 @@ CREATE TABLE Rooms ( -- key: ProjectName+Building+RoomName; offsets have Parent=
   Parent TEXT COLLATE NOCASE, -- '' for rooms; LEN(Parent)=0 used
   ExteriorWalls TEXT COLLATE NOCASE, -- e.g. 'XXXX'
   ShowMeasurements INT, -- written 1/0, tested =0
-  DisableAutoSuggest BIT DEFAULT 0 -- SQL uses =False / =True; not in INSERT
+  DisableAutoSuggest BIT DEFAULT 0, -- SQL uses =False / =True; not in INSERT
+  PRIMARY KEY (ProjectName, Building, RoomName)
 );
 CREATE TABLE Openings ( -- key: ProjectName+Building+RoomName+OpeningIndex
   ProjectName TEXT COLLATE NOCASE,
@@ -71,9 +75,10 @@ CREATE TABLE Openings ( -- key: ProjectName+Building+RoomName+OpeningIndex
   Height TEXT COLLATE NOCASE,
   Type INT, -- 'Meets' wall number (Integer)
   OpensTo TEXT COLLATE NOCASE,
-  Category TEXT COLLATE NOCASE -- Door/Window/...; NULL tolerated
+  Category TEXT COLLATE NOCASE, -- Door/Window/...; NULL tolerated
+  PRIMARY KEY (ProjectName, Building, RoomName, OpeningIndex)
 );
-CREATE TABLE Fixtures ( -- created by ModifyDatabase (bare CREATE + ALTER ADD in this order)
+CREATE TABLE Fixtures ( -- key: ProjectName+Building+RoomName+FixtureName; created by ModifyDatabase (bare CREATE + ALTER ADD in this order)
   ProjectName TEXT COLLATE NOCASE,
   Building TEXT COLLATE NOCASE,
   RoomName TEXT COLLATE NOCASE,
@@ -82,7 +87,8 @@ CREATE TABLE Fixtures ( -- created by ModifyDatabase (bare CREATE + ALTER ADD in
   Length TEXT COLLATE NOCASE,
   Depth TEXT COLLATE NOCASE,
   Height TEXT COLLATE NOCASE,
-  Walls DOUBLE -- number
+  Walls DOUBLE, -- number
+  PRIMARY KEY (ProjectName, Building, RoomName, FixtureName)
 );
 CREATE TABLE Tasks ( -- key: ProjectName+Building+RoomName+TaskID
   ProjectName TEXT COLLATE NOCASE,
@@ -108,26 +114,30 @@ CREATE TABLE Tasks ( -- key: ProjectName+Building+RoomName+TaskID
   ApplyOP INT,
   StatsShare DOUBLE, -- ALTER ... number; stored inverted (0 = share)
   LogicalDelete INT DEFAULT 0, -- 1 = purge; not in INSERT
-  Cost REAL -- only dead code (CodeAlreadyUsed/DeleteDuplicateTasks)
+  Cost REAL, -- only dead code (CodeAlreadyUsed/DeleteDuplicateTasks)
+  PRIMARY KEY (ProjectName, Building, RoomName, TaskID)
 );
 CREATE TABLE Depreciation ( -- positional INSERT VALUES (Level,Data,DepPercentage); key Level+Data
   Level TEXT COLLATE NOCASE, -- 'E','R','C'
   Data TEXT COLLATE NOCASE, -- project | project|building|room | code key
-  DepPercentage INT
+  DepPercentage INT,
+  PRIMARY KEY (Level, Data)
 );
 CREATE TABLE Preferences ( -- key: ID ('G1','M3',...)
   ID TEXT COLLATE NOCASE,
   PrefData TEXT COLLATE NOCASE,
-  PrefDataMemo MEMO -- ALTER ... memo
+  PrefDataMemo MEMO, -- ALTER ... memo
+  PRIMARY KEY (ID)
 );
-CREATE TABLE QuickKeys ( -- positional INSERT (7 values, this order)
+CREATE TABLE QuickKeys ( -- key: Category+Group+QuickButtonNumber; positional INSERT (7 values, this order)
   Category TEXT COLLATE NOCASE,
   "Group" TEXT COLLATE NOCASE,
   GroupButton DOUBLE, -- number
   QuickButtonText TEXT COLLATE NOCASE,
   QuickButtonNumber DOUBLE, -- number
   MacroGroup TEXT COLLATE NOCASE,
-  MacroName TEXT COLLATE NOCASE
+  MacroName TEXT COLLATE NOCASE,
+  PRIMARY KEY (Category, "Group", QuickButtonNumber)
 );
 CREATE TABLE MacroQK ( -- legacy; read only when QuickKeys is empty (optional)
   Category TEXT COLLATE NOCASE, -- 'Category|Group'
@@ -148,21 +158,24 @@ CREATE TABLE Macros ( -- key: MacroGroup+MacroName+ID (ID 0 = group placeholder 
   LaborCostPer REAL,
   Notes MEMO,
   NotesInternal INT, -- 1/0, tested =1 (must NOT be BIT)
-  Shortcut TEXT COLLATE NOCASE
+  Shortcut TEXT COLLATE NOCASE,
+  PRIMARY KEY (MacroGroup, MacroName, ID)
 );
 CREATE TABLE PictureNotes ( -- positional INSERT VALUES(?,?,?)
   MacroName TEXT COLLATE NOCASE,
   NoteTitle TEXT COLLATE NOCASE,
   NoteText MEMO
 );
-CREATE TABLE Measures ( -- positional INSERT (import); seed data (units of measure)
-  Code TEXT COLLATE NOCASE,
-  Description TEXT COLLATE NOCASE
-);
-CREATE TABLE Processes ( -- positional INSERT (import); seed data
+CREATE TABLE Measures ( -- key: Code; positional INSERT (import); seed data (units of measure)
   Code TEXT COLLATE NOCASE,
   Description TEXT COLLATE NOCASE,
-  Excluded BIT DEFAULT 0 -- written 'Excluded=True/False' (dead code)
+  PRIMARY KEY (Code)
+);
+CREATE TABLE Processes ( -- key: Code; positional INSERT (import); seed data
+  Code TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
+  Excluded BIT DEFAULT 0, -- written 'Excluded=True/False' (dead code)
+  PRIMARY KEY (Code)
 );
 CREATE TABLE StandardFixtures ( -- created by ModifyDatabase; rewritten wholesale by SaveStandardFixtures
   GroupName TEXT COLLATE NOCASE,
@@ -173,18 +186,20 @@ CREATE TABLE StandardFixtures ( -- created by ModifyDatabase; rewritten wholesal
   eDepth TEXT COLLATE NOCASE,
   eHeight TEXT COLLATE NOCASE
 );
-CREATE TABLE QCodes ( -- positional INSERT VALUES(QCode,iScopeCode)
+CREATE TABLE QCodes ( -- key: QCode; positional INSERT VALUES(QCode,iScopeCode)
   QCode TEXT COLLATE NOCASE,
-  iScopeCode TEXT COLLATE NOCASE
+  iScopeCode TEXT COLLATE NOCASE,
+  PRIMARY KEY (QCode)
 );
-CREATE TABLE BillTo ( -- positional INSERT (import, 7 values)
+CREATE TABLE BillTo ( -- key: BillToName; positional INSERT (import, 7 values)
   BillToName TEXT COLLATE NOCASE,
   Address TEXT COLLATE NOCASE,
   City TEXT COLLATE NOCASE,
   State TEXT COLLATE NOCASE,
   ZIP TEXT COLLATE NOCASE,
   BusinessPhone TEXT COLLATE NOCASE,
-  CellPhone TEXT COLLATE NOCASE
+  CellPhone TEXT COLLATE NOCASE,
+  PRIMARY KEY (BillToName)
 );
 CREATE TABLE Companies ( -- key ShortCode; SELECT C.* read by ordinal 0..5, Item(3)=ImagePath
   ShortCode TEXT COLLATE NOCASE,
@@ -194,22 +209,26 @@ CREATE TABLE Companies ( -- key ShortCode; SELECT C.* read by ordinal 0..5, Item
   PDFSuffix TEXT COLLATE NOCASE,
   DollarInPDF INT,
   StreetAddressInPDF INT,
-  BillToInPDF INT
+  BillToInPDF INT,
+  PRIMARY KEY (ShortCode)
 );
-CREATE TABLE OpeningStatements ( -- positional INSERT (4); O.* read by ordinal
+CREATE TABLE OpeningStatements ( -- key: Code; positional INSERT (4); O.* read by ordinal
   Code TEXT COLLATE NOCASE,
   Text MEMO,
   PrintSignature BIT DEFAULT 0, -- Boolean parameter
-  FontSize INT
+  FontSize INT,
+  PRIMARY KEY (Code)
 );
-CREATE TABLE Users ( -- created by ModifyDatabase
+CREATE TABLE Users ( -- key: UserID; created by ModifyDatabase
   UserID TEXT COLLATE NOCASE,
-  Password MEMO
+  Password MEMO,
+  PRIMARY KEY (UserID)
 );
-CREATE TABLE RoomList ( -- read only: seed data, 9 lists; Sequence 0 = list title
+CREATE TABLE RoomList ( -- key: ListNumber+Sequence; read only: seed data, 9 lists; Sequence 0 = list title
   ListNumber INT,
   Sequence INT,
-  RoomName TEXT COLLATE NOCASE
+  RoomName TEXT COLLATE NOCASE,
+  PRIMARY KEY (ListNumber, Sequence)
 );
 CREATE TABLE CodeStats ( -- only DELETEd (DeleteCodeStats/ResetStats); must exist
   ProjectName TEXT COLLATE NOCASE,

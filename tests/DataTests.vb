@@ -22,6 +22,18 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub MacroGroupRowIsStoredOnceHoweverOftenItsMacrosAreSaved()
+        DataFolder.Fresh()
+        For Each name In {"Bedroom", "Hall"}
+            SaveMacro("Paint", name, "", "PNT", "PNTW2", "I", "Paint walls", "W", "SF", 0.3, 0.9, "", False)
+        Next
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & myPath.Replace("\", "/") & "/brinoRel.mdb")
+            c.Open()
+            Assert.Equal(1L, New Mono.Data.Sqlite.SqliteCommand("SELECT count(*) FROM Macros WHERE MacroGroup='Paint' AND ID=0", c).ExecuteScalar())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FixtureAddedThroughItsFormChangesTheRoom()
         DataFolder.Fresh()
         myRoom = New clsRoom
