@@ -31,6 +31,8 @@ Public Class DataTests
             c.Open()
             Assert.Equal(1L, New Mono.Data.Sqlite.SqliteCommand("SELECT count(*) FROM Macros WHERE MacroGroup='Paint' AND ID=0", c).ExecuteScalar())
         End Using
+        LoadMacros()
+        Assert.Equal({"Bedroom", "Hall"}, colMacros.Cast(Of clsMacro).Select(Function(m) m.Name).ToArray())
     End Sub
 
     <Fact>
