@@ -3,7 +3,7 @@
 -- cost-book groups and ZIP code adjustments (percent added to material and labour prices).
 -- A code's Quantifier is a room dimension code (W, C, F, SY, PF, PC, ND, LFWT, LFCM, ...; see
 -- LoadQuantifiers) or a plain number; Measure is one of the main database's Measures.
-CREATE TABLE Codes ( -- key: Code (UPDATE ... WHERE Code=...); Section+Code checked
+CREATE TABLE Codes ( -- key: Section+Code, which CodeExists checks before an insert (UPDATE ... WHERE Code=...)
   Section TEXT COLLATE NOCASE,
   Code TEXT COLLATE NOCASE,
   Definition MEMO,
@@ -20,7 +20,7 @@ CREATE TABLE Codes ( -- key: Code (UPDATE ... WHERE Code=...); Section+Code chec
   CombineCode TEXT COLLATE NOCASE, -- codes of a combined item, separated by |
   Seq INT, -- 99999 = unsorted
   IgnoreZIPCodeAdjustment BIT DEFAULT 0, -- ALTER ... bit (ModifyPriceDatabase); written 0/1, read <>0
-  PRIMARY KEY (Code)
+  PRIMARY KEY (Section, Code)
 );
 CREATE TABLE Sections ( -- key: Section
   Section TEXT COLLATE NOCASE,
