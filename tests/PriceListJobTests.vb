@@ -510,8 +510,8 @@ Public Class PriceListJobTests
                   End Sub,
                   Sub() f.AboutToolStripMenuItem.PerformClick())
         Assert.IsType(Of frmAbout)(about)
-        Assert.Equal("iScopeWebService", title)
-        Assert.Equal("About iScopeWebService", about.Text)
+        Assert.Equal("iScope5", title)
+        Assert.Equal("About iScope5", about.Text)
         Assert.Equal("My iScope Customer Number (ID) is " & mySettings.CustomerNo, f.MyIScopeCustomerNumberIDIsToolStripMenuItem.Text)
         f.Dispose()
     End Sub
