@@ -49,19 +49,28 @@ Public Class frmActivate
 
         MsgBox("A Paypal payments window will now open in your Internet Browser", MsgBoxStyle.Information, "Paypal")
 
+        Dim Link As String = ""
         If rdoYear.Checked Then
-            Process.Start(PaypalAnnual)
+            Link = PaypalAnnual
 
         ElseIf rdoQuarter.Checked Then
-            Process.Start(PaypalQuarterly)
+            Link = PaypalQuarterly
 
         ElseIf rdoMonth.Checked Then
-            Process.Start(PaypalMonthly)
+            Link = PaypalMonthly
 
         ElseIf rdoDiscount.Checked Then
-            Process.Start(PaypalDiscounted)
+            Link = PaypalDiscounted
 
         End If
+
+        Try
+            Process.Start(Link)
+        Catch
+            ' Shows the address so the user can open the payment page by hand when no browser
+            ' starts.
+            MsgBox("iScope is unable to open your Internet Browser" & vbCrLf & "To pay please open this address : " & Link, MsgBoxStyle.Exclamation, "Paypal Payment")
+        End Try
 
     End Sub
 

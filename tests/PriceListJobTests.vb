@@ -418,23 +418,21 @@ Public Class PriceListJobTests
         mySettings.LicenseAnnual = 99
         Dim expiry As Date = mySettings.ExpiryDate
         Dim a As New frmActivate
-        Dim told As String = Nothing
+        Dim told As New List(Of String)
         Answering(Sub(d)
-                      told = d.Text
+                      told.Add(d.Text & ": " & d.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d))
                       Dismiss(d)
                   End Sub,
                   Sub()
                       a.Show()
                       Application.DoEvents()
                       Assert.Equal("$99.00 every 12 months", a.rdoYear.Text)
-                      Try
-                          a.btnPay.PerformClick()
-                      Catch ex As ComponentModel.Win32Exception
-                          ' no browser here to take the link
-                      End Try
+                      a.btnPay.PerformClick() ' no browser here to take the link: the address is shown
                   End Sub)
         a.Dispose()
-        Assert.Equal("Paypal", told)
+        Assert.Equal(2, told.Count)
+        Assert.StartsWith("Paypal: ", told(0))
+        Assert.EndsWith("http://127.0.0.1/pay/annual", told(1))
         Assert.True(mySettings.TrialMode)
         Assert.Equal(expiry, mySettings.ExpiryDate)
     End Sub
