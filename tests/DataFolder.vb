@@ -55,6 +55,7 @@ Public Module DataFolder
         Dim seen As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
+                               seen.RemoveWhere(Function(f) Not f.Modal) ' a closed dialog is left to the collector
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then f.BeginInvoke(handler, f)
                                Next

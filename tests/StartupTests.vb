@@ -1,4 +1,4 @@
-''' <summary>The program's start (frmProject_Shown) on a new machine: registration, then the estimate list.</summary>
+''' <summary>The program's start (frmProject_Shown) on a new machine: registration, then the estimate list; and the whole program run as its start command runs it.</summary>
 Public Class StartupTests
     <Fact>
     Public Sub FirstStartRegistersAndReachesTheEstimateListInTrialMode()
@@ -31,5 +31,53 @@ Public Class StartupTests
         Assert.True(File.Exists(dir & "/brinoRel.mdb"), "the first run copies the template")
         Assert.True(f.Visible)
         f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program as the start command does (My.Application.Run: Startup, frmProject_Shown)
+    ''' while handler answers its dialogs, and act on the estimate list once it is ready. Returns when
+    ''' the program has ended; a program still running after a minute ends the test process.
+    ''' </summary>
+    Private Shared Sub RunProgram(ByVal handler As Action(Of Form), ByVal act As Action(Of frmProject))
+        DataFolder.Fresh()
+        Registered()
+        colSections.Clear()
+        Dim watchdog As New Threading.Timer(Sub(state) Environment.Exit(1), Nothing, 60000, Threading.Timeout.Infinite)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If fpw Is Nothing OrElse fpw.Visible OrElse colSections.Count = 0 Then Exit Sub
+                               t.Stop()
+                               act(Application.OpenForms.OfType(Of frmProject).Single())
+                           End Sub
+        t.Start()
+        Answering(handler, Sub() Global.iScopeWebService.My.MyProject.Application.Run(New String() {}))
+        watchdog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClosedDialogsLeftToTheCollectorLayNoFormOutOnItsThread()
+        Dim ui As Threading.Thread = Threading.Thread.CurrentThread
+        Dim elsewhere As Boolean = False
+        RunProgram(Sub(d)
+                       If TypeOf d Is frmDBBackup Then
+                           AddHandler d.Layout, Sub() elsewhere = elsewhere OrElse Threading.Thread.CurrentThread IsNot ui
+                           CType(d, frmDBBackup).btnOK.PerformClick() ' "Backup completed", shown over the dialog
+                       Else
+                           Dismiss(d)
+                       End If
+                   End Sub,
+                   Sub(p)
+                       p.DatabaseBackUpToolStripMenuItem.PerformClick() ' the caller drops the closed dialog
+                       Dim later As New Timer With {.Interval = 500}
+                       AddHandler later.Tick, Sub()
+                                                  later.Stop()
+                                                  GC.Collect()
+                                                  GC.WaitForPendingFinalizers()
+                                                  p.Close()
+                                              End Sub
+                       later.Start()
+                   End Sub)
+        ' On the finalizer thread the layout's Font.GetHeight can fail, which ends the process.
+        Assert.False(elsewhere, "a form was laid out on the finalizer thread")
     End Sub
 End Class

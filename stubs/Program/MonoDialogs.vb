@@ -2,10 +2,16 @@
 ' here). Under Mono's Windows Forms a form shown with ShowDialog that ends by Dispose() or Hide(), as
 ' many of the program's dialogs do, leaves the forms that the dialog disabled disabled. The modal
 ' form now on top is enabled again, or every form once no modal form is open any more.
+' Mono's finalizer disposes a closed dialog that nobody disposed (message boxes too); that lays out
+' its owner on the finalizer thread, where Font.GetHeight can fail and end the process. Once a modal
+' dialog has closed, its owner is cleared on the program's thread and the finalizer leaves it alone.
 Namespace My
     Partial Friend Class MyApplication
+        Private Shared ReadOnly OpenDialogs As New List(Of Form)
+
         Private Sub MonoDialogs_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             AddHandler System.Windows.Forms.Application.Idle, AddressOf EnableFormsAfterDialogs
+            AddHandler System.Windows.Forms.Application.Idle, AddressOf ReleaseClosedDialogs
         End Sub
 
         Private Shared Sub EnableFormsAfterDialogs(ByVal sender As Object, ByVal e As EventArgs)
@@ -13,6 +19,17 @@ Namespace My
             Dim top As Form = forms.LastOrDefault(Function(f) f.Modal)
             For Each f As Form In If(top Is Nothing, forms, New List(Of Form) From {top})
                 If Not f.Enabled Then f.Enabled = True
+            Next
+        End Sub
+
+        Private Shared Sub ReleaseClosedDialogs(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In System.Windows.Forms.Application.OpenForms
+                If f.Modal AndAlso Not OpenDialogs.Contains(f) Then OpenDialogs.Add(f)
+            Next
+            For Each f As Form In OpenDialogs.Where(Function(d) Not d.Modal).ToList()
+                f.Owner = Nothing
+                GC.SuppressFinalize(f)
+                OpenDialogs.Remove(f)
             Next
         End Sub
     End Class
