@@ -80,4 +80,25 @@ Public Class StartupTests
         ' On the finalizer thread the layout's Font.GetHeight can fail, which ends the process.
         Assert.False(elsewhere, "a form was laid out on the finalizer thread")
     End Sub
+
+    <Fact>
+    Public Sub AFullRestoreEndsTheProgram()
+        RunProgram(Sub(d)
+                       If TypeOf d Is frmDBRestore Then
+                           Dim r = CType(d, frmDBRestore)
+                           r.lvwBackUps.Items(0).Selected = True
+                           r.btnRestore.PerformClick()
+                       ElseIf TypeOf d Is frmRestoreEstimate Then
+                           CType(d, frmRestoreEstimate).btnRestore.PerformClick() ' the entire database
+                       Else
+                           d.DialogResult = If(d.Text = "Confirm Full Restore", DialogResult.Yes, DialogResult.OK)
+                       End If
+                   End Sub,
+                   Sub(p)
+                       Dim dir As String = myPath.Replace("\", "/")
+                       File.Copy(dir & "/brinoRel.mdb", dir & "/iScope5_BackUp_010101_010101.mdb")
+                       p.DatabaseRestoreToolStripMenuItem.PerformClick()
+                   End Sub)
+        Assert.True(bRestoreExit) ' "iScope will now close", and it has
+    End Sub
 End Class

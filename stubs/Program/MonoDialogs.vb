@@ -5,6 +5,9 @@
 ' Mono's finalizer disposes a closed dialog that nobody disposed (message boxes too); that lays out
 ' its owner on the finalizer thread, where Font.GetHeight can fail and end the process. Once a modal
 ' dialog has closed, its owner is cleared on the program's thread and the finalizer leaves it alone.
+' Application.Exit ends only the innermost message loop under Mono; the loops of the dialogs around
+' it wait for ever on their disposed forms, so the process stays. Once the main form is gone, each
+' loop still running is ended, as Windows ends them all.
 Namespace My
     Partial Friend Class MyApplication
         Private Shared ReadOnly OpenDialogs As New List(Of Form)
@@ -12,6 +15,7 @@ Namespace My
         Private Sub MonoDialogs_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             AddHandler System.Windows.Forms.Application.Idle, AddressOf EnableFormsAfterDialogs
             AddHandler System.Windows.Forms.Application.Idle, AddressOf ReleaseClosedDialogs
+            AddHandler System.Windows.Forms.Application.Idle, AddressOf EndLoopsAfterExit
         End Sub
 
         Private Shared Sub EnableFormsAfterDialogs(ByVal sender As Object, ByVal e As EventArgs)
@@ -31,6 +35,19 @@ Namespace My
                 GC.SuppressFinalize(f)
                 OpenDialogs.Remove(f)
             Next
+        End Sub
+
+        Private Shared Sub EndLoopsAfterExit(ByVal sender As Object, ByVal e As EventArgs)
+            If My.Application.MainForm Is Nothing OrElse Not My.Application.MainForm.IsDisposed Then Exit Sub
+            ' Mono posts the quit message to the loop's own form, which is gone; with no form it goes
+            ' where the loop receives it.
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+            Dim thread As Object = GetType(System.Windows.Forms.Application).GetNestedType("MWFThread", flags).GetProperty("Current", flags).GetValue(Nothing)
+            Dim context As ApplicationContext = thread.GetType().GetProperty("Context", flags).GetValue(thread)
+            Dim loopForm As Form = context.MainForm
+            context.MainForm = Nothing
+            System.Windows.Forms.Application.ExitThread()
+            context.MainForm = loopForm
         End Sub
     End Class
 End Namespace
