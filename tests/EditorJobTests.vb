@@ -582,4 +582,21 @@ Public Class EditorJobTests
         Assert.Equal({"Bath", "Kitchen"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ItemDraggedAboveAnotherKeepsItsNewPlace()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.Location = Drawing.Point.Empty
+        f.myTabs.SelectedIndex = 1
+        Application.DoEvents()
+        ' The mouse drags DEMHAUL (second row) onto the top of DRY12 (first row).
+        Dim r = f.lvwTasks.RectangleToScreen(f.lvwTasks.Items(1).Bounds)
+        Dim mouse = Diagnostics.Process.Start("xdotool", $"mousemove {r.X + 20} {r.Y + 8} mousedown 1 sleep 0.3 mousemove {r.X + 20} {r.Y} sleep 0.3 mousemove {r.X + 20} {r.Y - r.Height + 3} sleep 0.3 mouseup 1")
+        Pump(Function() mouse.HasExited)
+        f.SaveToolStripMenuItem.PerformClick()
+        Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal({"DEMHAUL", "DRY12"}, k.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
+        f.Dispose()
+    End Sub
 End Class

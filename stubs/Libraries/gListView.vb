@@ -1,6 +1,7 @@
 ' Stands in for gListviewControl.gListView, an outside list view control (not available): a
-' ListView that draws its own rows (optionally in two alternating colours) and shows a text
-' cursor while items are dragged.
+' ListView that draws its own rows (optionally in two alternating colours), shows a text
+' cursor while items are dragged and, with AllowDrop, moves items dropped on their own list
+' to the drop bar.
 
 Namespace gListviewControl
 
@@ -42,13 +43,69 @@ Namespace gListviewControl
             DoubleBuffered = True
         End Sub
 
-        ' The list's own handler (ItemDrag) fills in the text and calls MakeCursor.
+        ' The list's own handler (ItemDrag) fills in the text and calls MakeCursor; its DoDragDrop
+        ' returns after the drop.
         Protected Overrides Sub OnItemDrag(ByVal e As ItemDragEventArgs)
             If gCursorVisible Then
                 gCurrCursor = New gCursor.gCursor
                 If MatchFont Then gCurrCursor.gFont = Font
             End If
+            dragging = True
             MyBase.OnItemDrag(e)
+            dragging = False
+        End Sub
+
+        ''' <summary>True while items of this list are dragged.</summary>
+        Private dragging As Boolean
+        ''' <summary>Where the dragged items would go, -1 when no drop bar is drawn.</summary>
+        Private dropIndex As Integer = -1
+
+        ''' <summary>The row under the point, or the one after it in its lower half; the end below the rows.</summary>
+        Private Function DropIndexAt(ByVal e As DragEventArgs) As Integer
+            Dim p As Point = PointToClient(New Point(e.X, e.Y))
+            Dim item As ListViewItem = GetItemAt(p.X, p.Y)
+            If item Is Nothing Then Return Items.Count
+            Return item.Index + If(p.Y > item.Bounds.Top + item.Bounds.Height \ 2, 1, 0)
+        End Function
+
+        Protected Overrides Sub OnDragEnter(ByVal e As DragEventArgs)
+            MyBase.OnDragEnter(e)
+            If dragging Then e.Effect = DragDropEffects.Move
+        End Sub
+
+        ''' <summary>Items of this list dragged over it show the drop bar in DropBarColor where they would go.</summary>
+        Protected Overrides Sub OnDragOver(ByVal e As DragEventArgs)
+            MyBase.OnDragOver(e)
+            If Not dragging Then Return
+            e.Effect = DragDropEffects.Move
+            Dim i As Integer = DropIndexAt(e)
+            If i = dropIndex Then Return
+            dropIndex = i
+            Invalidate(True)
+        End Sub
+
+        Protected Overrides Sub OnDragLeave(ByVal e As EventArgs)
+            MyBase.OnDragLeave(e)
+            dropIndex = -1
+            Invalidate(True)
+        End Sub
+
+        ''' <summary>Items of this list dropped on it move, in their order, to the drop bar.</summary>
+        Protected Overrides Sub OnDragDrop(ByVal e As DragEventArgs)
+            MyBase.OnDragDrop(e)
+            dropIndex = -1
+            Invalidate(True)
+            If Not dragging Then Return
+            Dim i As Integer = DropIndexAt(e)
+            Dim moved() As ListViewItem = SelectedItems.Cast(Of ListViewItem).ToArray()
+            For Each item As ListViewItem In moved
+                If item.Index < i Then i -= 1
+                Items.Remove(item)
+            Next
+            For Each item As ListViewItem In moved
+                Items.Insert(i, item)
+                i += 1
+            Next
         End Sub
 
         Protected Overrides Sub OnGiveFeedback(ByVal e As GiveFeedbackEventArgs)
@@ -111,6 +168,13 @@ Namespace gListviewControl
                 Case HorizontalAlignment.Center : flags = flags Or TextFormatFlags.HorizontalCenter
             End Select
             TextRenderer.DrawText(e.Graphics, e.SubItem.Text, fnt, bounds, fore, flags)
+            ' The drop bar: over the row the dragged items would go before, or under the last row.
+            If e.ItemIndex = dropIndex Or e.ItemIndex = dropIndex - 1 And dropIndex = Items.Count Then
+                Dim y As Integer = If(e.ItemIndex = dropIndex, e.Bounds.Top + 1, e.Bounds.Bottom - 1)
+                Using bar As New Pen(DropBarColor, 2)
+                    e.Graphics.DrawLine(bar, e.Bounds.Left, y, e.Bounds.Right, y)
+                End Using
+            End If
             MyBase.OnDrawSubItem(e)
         End Sub
 
