@@ -661,7 +661,7 @@ PDFDone:
         If Not myCompanyInfo Is Nothing Then
             Try
 
-                imageCompany = XImage.FromFile(myCompanyInfo.ImagePath)
+                imageCompany = XImageFromFile(myCompanyInfo.ImagePath)
                 iWidth = imageCompany.PointWidth
                 iHeight = imageCompany.PointHeight
                 Dim ratio As Double = 0
@@ -2172,7 +2172,7 @@ PDFDone:
         Dim sSplitDescription() As String
 
 
-        Dim image As XImage = XImage.FromFile(sPath)
+        Dim image As XImage = XImageFromFile(sPath)
         Dim iPictureScaledHeight As Integer
         iPictureHeight = 0
         iPictureWidth = 0

@@ -1,6 +1,6 @@
 ''' <summary>Reports, e-mail and downloads: the PDF report, the e-mailed estimate, videos and the template.</summary>
 Public Class OutputTests
-    Private Shared Function PdfOfSmallEstimate() As String
+    Private Shared Function PdfOfSmallEstimate(Optional ByVal picturesPerPage As Integer = 0) As String
         DataFolder.Fresh()
         myProject = New clsProject
         myProject.ProjectName = "Report"
@@ -13,6 +13,7 @@ Public Class OutputTests
         myProject.Load(True, False)
         myPreferences.PDFSaveFolder = Path.GetTempPath()
         Dim f As New frmPrint
+        f.cboPicturesPerPage.SelectedIndex = picturesPerPage
         Dim pdf As String = ""
         Answering(AddressOf Dismiss, Sub() pdf = f.MakePDFReport(False))
         Return pdf
@@ -23,6 +24,24 @@ Public Class OutputTests
         Dim pdf As String = PdfOfSmallEstimate()
         Assert.True(File.Exists(pdf), pdf)
         Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+    End Sub
+
+    <Fact>
+    Public Sub ReportHoldsAPalettePictureAndThePictureAfterIt()
+        ' The estimate's pictures: a JPEG, a palette (indexed) PNG and a JPEG.
+        Dim dir As String = myPath.Replace("\", "/") & "/E_Report/"
+        Directory.CreateDirectory(dir)
+        Dim list As String = ""
+        For Each name In {"a.jpg", "b.png", "c.jpg"}
+            Dim png As Boolean = name.EndsWith("png")
+            Using b As New Drawing.Bitmap(200, 150, If(png, Drawing.Imaging.PixelFormat.Format8bppIndexed, Drawing.Imaging.PixelFormat.Format32bppArgb))
+                b.Save(dir & name, If(png, Drawing.Imaging.ImageFormat.Png, Drawing.Imaging.ImageFormat.Jpeg))
+            End Using
+            list &= myPath & "\E_Report\" & name & "|" & name & "|" & vbCrLf
+        Next
+        File.WriteAllText(dir & "Images.txt", list)
+        Dim pdf As String = PdfOfSmallEstimate(1)
+        Assert.Equal(3, Text.RegularExpressions.Regex.Matches(File.ReadAllText(pdf), "/Subtype/Image").Count)
     End Sub
 
     <Fact>

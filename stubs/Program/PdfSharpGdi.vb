@@ -38,6 +38,24 @@ Module PdfSharpGdi
         gfx.DrawImage(PdfSharp.Drawing.XImage.FromStream(ms), x, y, width, height)
     End Sub
 
+    ''' <summary>
+    ''' XImage.FromFile as the GDI+ build reads it: any image that System.Drawing reads. JPEG goes
+    ''' to the core build as it is; other images (of which it cannot draw some, e.g. a palette PNG)
+    ''' go over as a 32-bit bitmap.
+    ''' </summary>
+    Public Function XImageFromFile(ByVal path As String) As PdfSharp.Drawing.XImage
+        ' Opened through System.IO, where MONO_IOMAP maps the backslashes of the path.
+        Using file As IO.Stream = IO.File.OpenRead(path), img As Image = Image.FromStream(file)
+            If img.RawFormat.Equals(Imaging.ImageFormat.Jpeg) Then Return PdfSharp.Drawing.XImage.FromFile(path)
+            Dim ms As New IO.MemoryStream()
+            Using bmp As New Bitmap(img)
+                bmp.Save(ms, Imaging.ImageFormat.Png)
+            End Using
+            ms.Position = 0
+            Return PdfSharp.Drawing.XImage.FromStream(ms)
+        End Using
+    End Function
+
 End Module
 
 ''' <summary>
