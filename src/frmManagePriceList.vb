@@ -28,6 +28,11 @@ Public Class frmManagePriceList
 
     End Sub
 
+    Private Sub cboPriceList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboPriceList.SelectedIndexChanged
+        P_DBName = "P_" & cboPriceList.SelectedItem & ".mdb"
+        P_ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & myPath & "\" & P_DBName & ";Persist Security Info=False"
+    End Sub
+
     Private Sub frmManagePriceList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         PopulatePriceListCombo()
     End Sub
@@ -135,8 +140,7 @@ Public Class frmManagePriceList
         Loop
 
         Try
-            ' Unlike a new list, a copy leaves P_DBName on the source file. Only the combo
-            ' selection moves to the new name.
+            ' The copy is made from the list chosen in the box, which then chooses the copy.
             System.IO.File.Copy(myPath & "\" & modMain.P_DBName, myPath & "\P_" & myInput & ".mdb")
         Catch ex As Exception
 
@@ -164,8 +168,7 @@ Public Class frmManagePriceList
                   MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, _
                   "Really DELETE?") = MsgBoxResult.Yes Then
             Try
-                ' This deletes the file named by P_DBName, the active list, not whatever text the
-                ' combo shows.
+                ' P_DBName names the list chosen in the box.
                 System.IO.File.Delete(myPath & "\" & P_DBName)
             Catch ex As Exception
 

@@ -283,22 +283,37 @@ Public Class PriceListJobTests
                    m.btnNewPriceList.PerformClick()
                    Assert.Equal("P_Empty.mdb", P_DBName)
                    Assert.Equal("Empty", m.cboPriceList.SelectedItem)
-                   P_DBName = "P_Craftsman.mdb"
-                   P_ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & myPath & "\" & P_DBName & ";Persist Security Info=False"
+                   m.cboPriceList.SelectedItem = "Craftsman"
                    m.btnCopyPriceList.PerformClick()
                    Assert.Equal("Spare", m.cboPriceList.SelectedItem)
-                   Assert.Equal("P_Craftsman.mdb", P_DBName)
+                   Assert.Equal("P_Spare.mdb", P_DBName)
                End Sub,
                Sub(d) If AllControls(d).OfType(Of TextBox).Any() Then Type(d, names.Dequeue()) Else Dismiss(d))
         Assert.Equal(0L, Query("P_Empty.mdb", "SELECT COUNT(*) FROM Codes"))
         Assert.Equal(0L, Query("P_Empty.mdb", "SELECT COUNT(*) FROM Sections"))
         Assert.Equal(35L, Query("P_Spare.mdb", "SELECT COUNT(*) FROM Codes"))
 
-        ' Delete removes the active list (P_DBName), here the copy's source switched to Spare.
-        P_DBName = "P_Spare.mdb"
+        ' Delete removes the active list, the copy chosen after copying.
         Manage(Sub(m) m.btnDelete.PerformClick(), YesTo("Really DELETE?"))
         Assert.False(File.Exists(dir & "/P_Spare.mdb"))
         Assert.True(File.Exists(dir & "/P_Craftsman.mdb"))
+    End Sub
+
+    <Fact>
+    Public Sub ListChosenInTheBoxIsFactoredAndDeleted()
+        DataFolder.Fresh()
+        Dim dir As String = myPath.Replace("\", "/")
+        File.Copy(dir & "/P_Craftsman.mdb", dir & "/P_CopyList.mdb")
+        Dim craftsman As String = P_ConnectionString
+        Dim cost = LoadPriceListItem(craftsman, "DRY", "DRY12").MaterialCostPer
+        Manage(Sub(m)
+                   m.cboPriceList.SelectedItem = "CopyList"
+                   m.nMaterial.Value = 10
+                   m.btnFactor.PerformClick()
+                   m.btnDelete.PerformClick()
+               End Sub, YesTo("Factor Price List", "Really DELETE?"))
+        Assert.False(File.Exists(dir & "/P_CopyList.mdb"))
+        Assert.Equal(cost, LoadPriceListItem(craftsman, "DRY", "DRY12").MaterialCostPer)
     End Sub
 
     <Fact>
