@@ -4,8 +4,8 @@ Imports Mono.Data.Sqlite
 ''' <summary>Drives the program's forms as a user does, and reads the cloud database, for the tests of several classes.</summary>
 Public Module Driving
 
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Public Sub Type(ByVal d As Form, ByVal text As String)
+    ''' <summary>Every control on a form, nested ones included.</summary>
+    Public Function AllControls(ByVal d As Control) As List(Of Control)
         Dim all As New List(Of Control)
         Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
         Do While stack.Count > 0
@@ -15,7 +15,12 @@ Public Module Driving
                 stack.Push(k)
             Next
         Loop
-        all.OfType(Of TextBox).First().Text = text
+        Return all
+    End Function
+
+    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
+    Public Sub Type(ByVal d As Form, ByVal text As String)
+        AllControls(d).OfType(Of TextBox).First().Text = text
         CType(d.AcceptButton, Button).PerformClick()
     End Sub
 

@@ -4,26 +4,6 @@ Imports Mono.Data.Sqlite
 ''' <summary>Price lists (browse, edit, create, factor, export, import), users and logon, licence, mail to support and about, through the program's forms.</summary>
 Public Class PriceListJobTests
 
-    ''' <summary>Every control on a form, nested ones included.</summary>
-    Private Shared Function AllControls(ByVal d As Control) As List(Of Control)
-        Dim all As New List(Of Control)
-        Dim stack As New Stack(Of Control)(d.Controls.Cast(Of Control))
-        Do While stack.Count > 0
-            Dim c = stack.Pop()
-            all.Add(c)
-            For Each k As Control In c.Controls
-                stack.Push(k)
-            Next
-        Loop
-        Return all
-    End Function
-
-    ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
-    Private Shared Sub Type(ByVal d As Form, ByVal text As String)
-        AllControls(d).OfType(Of TextBox).First().Text = text
-        CType(d.AcceptButton, Button).PerformClick()
-    End Sub
-
     ''' <summary>Answers a file dialog (Mono's form) with the given file, as typed into its file name box.</summary>
     Private Shared Function FileDialog(ByVal d As Form, ByVal name As String) As Boolean
         Dim box = AllControls(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
