@@ -42,6 +42,7 @@ Public Class frmMyEstimates
         Dim I As Integer = 0
 
         lvwResults.Items.Clear()
+        Found.Clear()
         If Trim(txtKeywords1.Text).Length = 0 Then Exit Sub
 
         Using cn As New OleDb.OleDbConnection(ConnectionString)
