@@ -477,6 +477,8 @@ Partial Public Class frmAddRoom
                 strBuilding = RoomNameArr(0)
                 dgvRoomName = RoomNameArr(1)
             End If
+            ' The Tag names the room in the source estimate; a clashing name changes the cell only.
+            Dim SourceRoomName As String = dgvRoomName
             For I As Integer = 0 To dgvRooms.Rows.Count - 1
 
                 If RoomExists(dgvRoomName, True) Then
@@ -485,7 +487,7 @@ Partial Public Class frmAddRoom
 
                 If dgvRooms.Rows(I).Cells(0).Value Is Nothing Then
                     ' The row Tag records the source as estimate.building.room for the copy.
-                    dgvRooms.Rows(I).Tag = lstEstimates.SelectedItems(0) & "." & strBuilding & "." & dgvRoomName
+                    dgvRooms.Rows(I).Tag = lstEstimates.SelectedItems(0) & "." & strBuilding & "." & SourceRoomName
                     dgvRooms.Rows(I).Cells(0).Value = dgvRoomName
                     ' Copied rooms start with zero length and width and the default height.
                     dgvRooms.Rows(I).Cells(1).Value = 0

@@ -517,6 +517,7 @@ Next_Opening:
     End Sub
 
     Private Sub DeleteThisTaskToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteThisTaskToolStripMenuItem.Click
+        Project(0) = myProject
         DeleteTasks()
     End Sub
 

@@ -39,8 +39,8 @@ Partial Public Class frmMain
                         Me.Cursor = System.Windows.Forms.Cursors.Arrow
                         Exit Sub
                     End If
-                    ' An empty key is passed as the previous value, the same way the add-category
-                    ' handler creates a new entry.
+                    ' The imported button is its own old key, so an existing button is updated and
+                    ' a new one inserted, as the macro lines below replace theirs.
                     Dim QKeyShortcut As New clsMacroQuickKey
                     Dim QKeyDelete As New clsMacroQuickKey
 
@@ -51,7 +51,7 @@ Partial Public Class frmMain
                     QKeyShortcut.QuickButton = CType(words(4), Integer)
                     QKeyShortcut.MacroGroup = words(5)
                     QKeyShortcut.MacroName = words(6)
-                    SaveMacroQuickKey(QKeyDelete, QKeyShortcut)
+                    SaveMacroQuickKey(QKeyShortcut, QKeyShortcut)
                 End If
 
                 Dim words1() As String

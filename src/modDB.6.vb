@@ -238,24 +238,24 @@ Partial Module modDB
 
         'IMPORTANT: Does not set the room type, but this is always done externally and is never known until extrenal act, so set it there
         If IncludeDims = False Then
-            ' This clears the dimensions on the room object held in colProjects. When SourceRoom
-            ' is passed in, R is replaced just below, so the passed room keeps its dimensions.
+            ' This clears the dimensions on the room object held in colProjects. A SourceRoom
+            ' passed in keeps its dimensions.
             R.eLength = 0
             R.eWidth = 0
             R.decLength = 0
             R.decWidth = 0
         End If
 
+        ' A room passed in (the Add a Room grid's row) gives the new room's own row; the source
+        ' room gives the openings, offsets, tasks and fixtures that are included.
         If SourceRoom Is Nothing Then
             'room not passed in, so load if from DB
-        Else
-            'room passed in
-            R = SourceRoom
+            SourceRoom = R
         End If
 
         ' The new room is looked up in myProject, not in ProjectName. Unless the two are the same
         ' project, NewRoom stays a blank clsRoom that is not in any building.
-        InsertRoom(ProjectName, Building, Sequence, RoomName, R)
+        InsertRoom(ProjectName, Building, Sequence, RoomName, SourceRoom)
         myProject.Load(True, False)
         For Each ff In myProject.Buildings
             If ff.Name = Building Then
@@ -295,7 +295,13 @@ Partial Module modDB
             ' Each offset is numbered one past the highest offset index the new room has at that
             ' moment.
             NF.Index = NewRoom.HighestOffsetIndex + 1
-            NF.Name = OF1.Name
+            ' The offset is named for the new room, as its openings are: "Kitchen - 1" becomes
+            ' "Den - 1"; a name without the room's name gets the program's own "Den - 2".
+            If UCase(OF1.Name).StartsWith(UCase(R.Name)) Then
+                NF.Name = NewRoom.Name & Mid(OF1.Name, Len(R.Name) + 1)
+            Else
+                NF.Name = NewRoom.Name & " - " & NF.Index
+            End If
             ' The Parent value ties the offset to the new room by name.
             NF.Parent = NewRoom.Name
 
@@ -364,7 +370,9 @@ Partial Module modDB
 
         'update rooms
         sSQL = ""
-        ' Quotes are doubled once here for all four statements.
+        ' The values of the offsets' openings statement, in its order, before quotes are doubled.
+        Dim OffsetOpeningsValues() As String = {ToBuilding, ProjectName, FromBuilding, ProjectName, ToBuilding, RoomName}
+        ' Quotes are doubled once here for the other four statements.
         RoomName = Replace(RoomName, "'", "''")
         ProjectName = Replace(ProjectName, "'", "''")
         FromBuilding = Replace(FromBuilding, "'", "''")
@@ -401,9 +409,15 @@ Partial Module modDB
 
             'openings
             Try
-                ' Openings and tasks are matched by this room's name only.
+                ' Tasks are matched by this room's name only.
                 sSQL = "UPDATE Openings SET Building='" & ToBuilding & "' WHERE ProjectName='" & ProjectName & "' AND Building='" & FromBuilding & "' AND RoomName='" & RoomName & "'"
                 Command = New OleDbCommand(sSQL, OleDbConnection1)
+                Command.ExecuteNonQuery()
+                ' The openings of its offsets, which have already moved.
+                Command = New OleDbCommand("UPDATE Openings SET Building=? WHERE ProjectName=? AND Building=? AND RoomName IN (SELECT RoomName FROM Rooms WHERE ProjectName=? AND Building=? AND Parent=?)", OleDbConnection1)
+                For Each Value As String In OffsetOpeningsValues
+                    Command.Parameters.AddWithValue("@Value", Value)
+                Next
                 Command.ExecuteNonQuery()
             Catch ex As Exception
             End Try

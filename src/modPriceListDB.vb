@@ -1661,7 +1661,8 @@ Module modPriceListDB
     End Sub
 
     ''' <summary>
-    ''' Compares Name with the price-list names built the same way as in BuildPriceListCollection.
+    ''' Compares Name with the price-list names built the same way as in BuildPriceListCollection,
+    ''' without case, as Windows file names and that collection's keys are.
     ''' </summary>
     Public Function PriceListExists(ByVal Name As String) As Boolean
         Dim PricingExists As Boolean = False
@@ -1670,7 +1671,7 @@ Module modPriceListDB
         Dim PricingName As String
         For Each Fi In aryFi
             PricingName = Replace(Mid(Fi.Name, 3), ".mdb", "")
-            If Name = PricingName Then
+            If UCase(Name) = UCase(PricingName) Then
                 Return True
             End If
         Next

@@ -39,14 +39,15 @@ Module PdfSharpGdi
     End Sub
 
     ''' <summary>
-    ''' XImage.FromFile as the GDI+ build reads it: any image that System.Drawing reads. JPEG goes
-    ''' to the core build as it is; other images (of which it cannot draw some, e.g. a palette PNG)
-    ''' go over as a 32-bit bitmap.
+    ''' XImage.FromFile as the GDI+ build reads it: any image that System.Drawing reads. JPEG with a
+    ''' resolution goes to the core build as it is; other images (of which it cannot draw some, e.g.
+    ''' a palette PNG, and to a JPEG without a resolution it gives no size) go over as a 32-bit
+    ''' bitmap, which the core build sizes at 96 dpi, as GDI+ sizes an image without a resolution.
     ''' </summary>
     Public Function XImageFromFile(ByVal path As String) As PdfSharp.Drawing.XImage
         ' Opened through System.IO, where MONO_IOMAP maps the backslashes of the path.
         Using file As IO.Stream = IO.File.OpenRead(path), img As Image = Image.FromStream(file)
-            If img.RawFormat.Equals(Imaging.ImageFormat.Jpeg) Then Return PdfSharp.Drawing.XImage.FromFile(path)
+            If img.RawFormat.Equals(Imaging.ImageFormat.Jpeg) AndAlso img.HorizontalResolution > 0 Then Return PdfSharp.Drawing.XImage.FromFile(path)
             Dim ms As New IO.MemoryStream()
             Using bmp As New Bitmap(img)
                 bmp.Save(ms, Imaging.ImageFormat.Png)
