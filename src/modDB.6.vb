@@ -363,15 +363,15 @@ Partial Module modDB
     End Sub
 
     'v2.1.0.1 added /////////////////////////////////////////
-    'moves a room, its offsets, openings and tasks from one building to another
+    'moves a room, its offsets, openings, fixtures and tasks from one building to another
     Public Sub MoveRoom(ByVal ProjectName As String, ByVal RoomName As String, ByVal FromBuilding As String, ByVal ToBuilding As String)
         Dim sSQL As String
         Dim Command As OleDbCommand
 
         'update rooms
         sSQL = ""
-        ' The values of the offsets' openings statement, in its order, before quotes are doubled.
-        Dim OffsetOpeningsValues() As String = {ToBuilding, ProjectName, FromBuilding, ProjectName, ToBuilding, RoomName}
+        ' The values of the statements with parameters, in their order, before quotes are doubled.
+        Dim Values() As String = {ToBuilding, ProjectName, FromBuilding, RoomName}
         ' Quotes are doubled once here for the other four statements.
         RoomName = Replace(RoomName, "'", "''")
         ProjectName = Replace(ProjectName, "'", "''")
@@ -397,6 +397,19 @@ Partial Module modDB
             Catch ex As Exception
             End Try
 
+            'openings of the offsets, before they move, and fixtures of the room
+            For Each sSQL In {"UPDATE Openings SET Building=? WHERE ProjectName=? AND Building=? AND RoomName IN (SELECT RoomName FROM Rooms WHERE Parent=? AND ProjectName=Openings.ProjectName AND Building=Openings.Building)",
+                              "UPDATE Fixtures SET Building=? WHERE ProjectName=? AND Building=? AND RoomName=?"}
+                Try
+                    Command = New OleDbCommand(sSQL, OleDbConnection1)
+                    For Each Value As String In Values
+                        Command.Parameters.AddWithValue("@Value", Value)
+                    Next
+                    Command.ExecuteNonQuery()
+                Catch ex As Exception
+                End Try
+            Next
+
             'offset
             Try
                 ' The offsets' Parent still matches because only Building changes on the parent
@@ -412,12 +425,6 @@ Partial Module modDB
                 ' Tasks are matched by this room's name only.
                 sSQL = "UPDATE Openings SET Building='" & ToBuilding & "' WHERE ProjectName='" & ProjectName & "' AND Building='" & FromBuilding & "' AND RoomName='" & RoomName & "'"
                 Command = New OleDbCommand(sSQL, OleDbConnection1)
-                Command.ExecuteNonQuery()
-                ' The openings of its offsets, which have already moved.
-                Command = New OleDbCommand("UPDATE Openings SET Building=? WHERE ProjectName=? AND Building=? AND RoomName IN (SELECT RoomName FROM Rooms WHERE ProjectName=? AND Building=? AND Parent=?)", OleDbConnection1)
-                For Each Value As String In OffsetOpeningsValues
-                    Command.Parameters.AddWithValue("@Value", Value)
-                Next
                 Command.ExecuteNonQuery()
             Catch ex As Exception
             End Try

@@ -5,8 +5,8 @@ Imports Mono.Data.Sqlite
 Public Class EditorJobTests
 
     ''' <summary>A saved estimate: building House, a 10 x 8 x 8 kitchen holding DRY12 and DEMHAUL (qty 10 each) and an empty bath.</summary>
-    Private Shared Sub MakeEstimate(ByVal name As String)
-        DataFolder.Fresh()
+    Private Shared Sub MakeEstimate(ByVal name As String, Optional ByVal fresh As Boolean = True)
+        If fresh Then DataFolder.Fresh()
         myProject = New clsProject
         myProject.ProjectName = name
         myProject.PriceList = "Craftsman"
@@ -29,6 +29,17 @@ Public Class EditorJobTests
             myTask.Qty = 10
             myRoom.colTasks.Add(myTask, "T" & myTask.Index)
         Next
+        myRoom.MarkAsDirty()
+        SaveAllData()
+    End Sub
+
+    ''' <summary>Gives the kitchen a door, a sink and the program's offset "Kitchen - 1" (4 x 2) with a door of its own, and saves them.</summary>
+    Private Shared Sub Furnish()
+        myRoom.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "3", .eHeight = "7"}, "1")
+        myRoom.colFixtures.Add(myRoom.AddFixture("Sink", "2", "3", "4", 1), "Sink")
+        Dim offset As New clsRoom With {.Name = "Kitchen - 1", .Parent = "Kitchen", .Index = 1, .eLength = "4", .eWidth = "2", .eHeight = "8"}
+        offset.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "2", .eHeight = "7"}, "1")
+        myRoom.colOffsets.Add(offset, offset.Name)
         myRoom.MarkAsDirty()
         SaveAllData()
     End Sub
@@ -280,9 +291,7 @@ Public Class EditorJobTests
     <Fact>
     Public Sub RoomIsDuplicatedWithItsItemsAndOpenings()
         MakeEstimate("Smith")
-        myRoom.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "3", .eHeight = "7"}, "1")
-        myRoom.MarkAsDirty()
-        SaveAllData()
+        Furnish()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         Answering(Answer(Sub(d)
                              If IsMessage(d) Then Yes(d) : Exit Sub
@@ -297,6 +306,39 @@ Public Class EditorJobTests
         Assert.Equal({"Bath", "Kitchen", "Pantry 1", "Pantry 2"}, RoomNames(b))
         Assert.Equal(2, b.Rooms("Pantry 2").colTasks.Count)
         Assert.Equal({"Door"}, CType(b.Rooms("Pantry 2"), clsRoom).colOpenings.Cast(Of clsOpening).Select(Function(o) o.Type).ToArray())
+        ' Each copy's offset is named for it; the kitchen keeps its own.
+        For Each room In {"Kitchen", "Pantry 2"}
+            Assert.Equal({room & " - 1"}, CType(b.Rooms(room), clsRoom).colOffsets.Cast(Of clsRoom).Select(Function(o) o.Name).ToArray())
+        Next
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RoomCopiedFromAnotherEstimateUnderATakenNameBringsWhatIsIncluded()
+        MakeEstimate("Jones")
+        Furnish()
+        MakeEstimate("Smith", fresh:=False)
+        myPreferences.CopyRoomShowOption = True
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Dim named As Object = Nothing
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then Yes(d) : Exit Sub
+                             Dim a = CType(d, frmAddRoom)
+                             Application.DoEvents()
+                             a.chkTemplate.Checked = False ' every estimate, not the templates only
+                             a.lstEstimates.SelectedItem = "Jones"
+                             a.lstRooms.SelectedItem = "Kitchen"
+                             a.chkOpenings.Checked = True : a.chkTasks.Checked = True : a.chkIncludeFixtures.Checked = True
+                             a.btnCopy.PerformClick()
+                             named = a.dgvRooms.Rows(0).Cells(0).Value
+                             a.btnOK.PerformClick()
+                         End Sub), Sub() f.AddARoomToolStripMenuItem.PerformClick())
+        Assert.Equal("Kitchen - 1", named)
+        Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen - 1")
+        Assert.Equal({"DEMHAUL", "DRY12"}, k.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).OrderBy(Function(c) c).ToArray())
+        Assert.Equal({"Door"}, k.colOpenings.Cast(Of clsOpening).Select(Function(o) o.Type).ToArray())
+        Assert.Equal({"Sink"}, k.colFixtures.Cast(Of clsFixture).Select(Function(x) x.Name).ToArray())
+        Assert.Equal({"Kitchen - 1 - 1"}, k.colOffsets.Cast(Of clsRoom).Select(Function(o) o.Name).ToArray())
         f.Dispose()
     End Sub
 
@@ -571,6 +613,17 @@ Public Class EditorJobTests
         Assert.Equal({"Kitchen", "Walls", "Patch", "Kitchen~Walls~3"}, {back.Category, back.Group, back.QuickButtonText, back.MacroName})
         Dim m = colMacros.Cast(Of clsMacro).Single(Function(x) x.Group = "QuickButtons" AndAlso x.Name = "Kitchen~Walls~3")
         Assert.Equal({"DRYPAT", "65"}, {m.Code, CStr(m.LaborCostPer)})
+
+        ' The same file imported again updates the button it holds: no error, still one button.
+        Dim titles As New List(Of String)
+        f = Opened("Jones", "Kitchen")
+        Answering(Answer(Sub(d)
+                             If IsDialogOf(d, f.dlgImport) Then Choose(f.dlgImport, file) Else titles.Add(d.Text) : Dismiss(d)
+                         End Sub), Sub() f.ImportQuickButtonMacrosToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Assert.Equal({"Complete"}, titles)
+        LoadMacroQuickKeys()
+        Assert.Single(colMacroQuickKeys)
     End Sub
 
     <Fact>
@@ -587,6 +640,24 @@ Public Class EditorJobTests
         Application.DoEvents()
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Kitchen"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RoomDraggedIntoAnotherBuildingTakesItsOffsetAndTheirOpeningsFixturesAndItems()
+        MakeEstimate("Smith")
+        Furnish()
+        AddBuilding("Smith", "Garage")
+        Dim f As frmMain = Opened("Smith", "Bath")
+        Dim house As Node = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "House||")
+        Dim kitchen As Node = house.Nodes.Cast(Of Node).Single(Function(n) n.Text = "Kitchen")
+        house.Nodes.Remove(kitchen)
+        f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "Garage||").Nodes.Add(kitchen)
+        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+        Application.DoEvents()
+        Dim k As clsRoom = Saved("Smith").Buildings.Cast(Of clsBuilding).Single(Function(b) b.Name = "Garage").Rooms("Kitchen")
+        Assert.Equal({2, 1, 1, 1}, {k.colTasks.Count, k.colOpenings.Count, k.colFixtures.Count, k.colOffsets.Cast(Of clsRoom).Single().colOpenings.Count})
         f.Dispose()
     End Sub
 

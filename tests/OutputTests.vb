@@ -45,6 +45,21 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub CompanyLogoWithoutAResolutionIsDrawnAt96Dpi()
+        ' A 48 x 24 pixel JPEG as System.Drawing writes it, with no resolution (JFIF units 0).
+        Dim logo As String = Path.Combine(Path.GetTempPath(), "logo.jpg")
+        Using b As New Drawing.Bitmap(48, 24)
+            b.Save(logo, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        myCompanyInfo = New clsCompanyInfo With {.ImagePath = logo}
+        Dim pdf As String = PdfOfSmallEstimate()
+        myCompanyInfo = Nothing
+        ' The page draws it 36 x 18 points, 48 x 24 pixels at 96 dpi, as GDI+ sizes it.
+        Dim page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Pages(0)
+        Assert.Contains("36 0 0 18 ", Text.Encoding.ASCII.GetString(page.Contents.CreateSingleContent().Stream.UnfilteredValue))
+    End Sub
+
+    <Fact>
     Public Sub EmailedEstimateArrivesWithItsPdf()
         Dim pdf As String = PdfOfSmallEstimate()
         myPreferences.EmailSMTPHost = "127.0.0.1"

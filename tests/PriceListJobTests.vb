@@ -258,7 +258,8 @@ Public Class PriceListJobTests
     Public Sub PriceListIsCreatedCopiedAndTheActiveOneDeleted()
         DataFolder.Fresh()
         Dim dir As String = myPath.Replace("\", "/")
-        Dim names As New Queue(Of String)({"Empty", "Craftsman", "Spare"})
+        ' "craftsman" is taken by Craftsman, as Windows file names are, so the copy asks again.
+        Dim names As New Queue(Of String)({"Empty", "craftsman", "Spare"})
         Manage(Sub(m)
                    m.btnNewPriceList.PerformClick()
                    Assert.Equal("P_Empty.mdb", P_DBName)
