@@ -423,12 +423,18 @@ Public Class EditorJobTests
     Public Sub DeleteKeyRemovesTheSelectedItemsUndoBringsThemBackAndTheRoomMenuClearsTheRoom()
         MakeEstimate("Smith")
         Dim f As frmMain = Opened("Smith", "Kitchen")
+        f.Location = Drawing.Point.Empty
         f.myTabs.SelectedIndex = 1
-        f.Activate()
-        f.lvwTasks.Focus()
         Application.DoEvents()
-        SelectTasks(f, "DEMHAUL")
-        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        ' The price list, closed with Cancel, leaves no window of the program holding the focus.
+        Answering(Sub(d) DirectCast(d, frmPriceList).btnCancel.PerformClick(), Sub() f.btnSearchPriceList.PerformClick())
+        f.Enabled = True ' as MonoDialogs does on Application.Idle, which the test host does not start
+        Application.DoEvents()
+        ' A plain click on DEMHAUL (second row) focuses the list, and Delete removes the row.
+        Dim r = f.lvwTasks.RectangleToScreen(f.lvwTasks.Items(1).Bounds)
+        Dim mouse = Diagnostics.Process.Start("xdotool", $"mousemove {r.X + 20} {r.Y + 8} click 1 sleep 0.5 key Delete")
+        Pump(Function() mouse.HasExited)
+        Pump(Function() myRoom.colTasks.Count = 1, 5)
         Assert.Equal({"DRY12"}, myRoom.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
         Assert.Equal(1, f.lvwTasks.Items.Count)
         Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Z))

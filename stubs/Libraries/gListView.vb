@@ -43,6 +43,14 @@ Namespace gListviewControl
             DoubleBuffered = True
         End Sub
 
+        ' A click focuses the list, as the native list view does on Windows. Mono's list view only makes
+        ' it the form's active control, which gives no focus while no window of the program has the
+        ' focus, as after a dialog has closed with no window manager to activate the form again.
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            If Not Focused Then Focus()
+            MyBase.OnMouseDown(e)
+        End Sub
+
         ' The list's own handler (ItemDrag) fills in the text and calls MakeCursor; its DoDragDrop
         ' returns after the drop.
         Protected Overrides Sub OnItemDrag(ByVal e As ItemDragEventArgs)
