@@ -296,11 +296,14 @@ Partial Module modDB
             ' moment.
             NF.Index = NewRoom.HighestOffsetIndex + 1
             ' The offset is named for the new room, as its openings are: "Kitchen - 1" becomes
-            ' "Den - 1"; a name without the room's name gets the program's own "Den - 2".
+            ' "Den - 1"; under another name, a name without the room's name gets the program's
+            ' own "Den - 2".
             If UCase(OF1.Name).StartsWith(UCase(R.Name)) Then
                 NF.Name = NewRoom.Name & Mid(OF1.Name, Len(R.Name) + 1)
-            Else
+            ElseIf NewRoom.Name <> R.Name Then
                 NF.Name = NewRoom.Name & " - " & NF.Index
+            Else
+                NF.Name = OF1.Name
             End If
             ' The Parent value ties the offset to the new room by name.
             NF.Parent = NewRoom.Name
