@@ -18,6 +18,19 @@ Public Module Driving
         Return all
     End Function
 
+    ''' <summary>Raises a protected event method of a control (OnValidated, OnKeyDown ...) as the user's action does.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                              Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Drives the real mouse and keyboard with xdotool's commands and waits, pumping messages, until they are done.</summary>
+    Public Sub Xdotool(ByVal commands As String)
+        Dim p = Diagnostics.Process.Start("xdotool", commands)
+        Pump(Function() p.HasExited)
+    End Sub
+
     ''' <summary>Types into a VB InputBox and presses its OK button.</summary>
     Public Sub Type(ByVal d As Form, ByVal text As String)
         AllControls(d).OfType(Of TextBox).First().Text = text

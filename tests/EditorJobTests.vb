@@ -94,13 +94,6 @@ Public Class EditorJobTests
         Return b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).OrderBy(Function(n) n).ToArray()
     End Function
 
-    ''' <summary>Raises a protected event method of a control (OnValidated, OnKeyDown ...) as the user's action does.</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
-                              Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Answers Yes to a question box, OK to any other message box.</summary>
     Private Shared Sub Yes(ByVal d As Form)
         d.DialogResult = If(d.Controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Yes"), DialogResult.Yes, DialogResult.OK)
@@ -432,8 +425,7 @@ Public Class EditorJobTests
         Application.DoEvents()
         ' A plain click on DEMHAUL (second row) focuses the list, and Delete removes the row.
         Dim r = f.lvwTasks.RectangleToScreen(f.lvwTasks.Items(1).Bounds)
-        Dim mouse = Diagnostics.Process.Start("xdotool", $"mousemove {r.X + 20} {r.Y + 8} click 1 sleep 0.5 key Delete")
-        Pump(Function() mouse.HasExited)
+        Xdotool($"mousemove {r.X + 20} {r.Y + 8} click 1 sleep 0.5 key Delete")
         Pump(Function() myRoom.colTasks.Count = 1, 5)
         Assert.Equal({"DRY12"}, myRoom.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())
         Assert.Equal(1, f.lvwTasks.Items.Count)
@@ -676,8 +668,7 @@ Public Class EditorJobTests
         Application.DoEvents()
         ' The mouse drags DEMHAUL (second row) onto the top of DRY12 (first row).
         Dim r = f.lvwTasks.RectangleToScreen(f.lvwTasks.Items(1).Bounds)
-        Dim mouse = Diagnostics.Process.Start("xdotool", $"mousemove {r.X + 20} {r.Y + 8} mousedown 1 sleep 0.3 mousemove {r.X + 20} {r.Y} sleep 0.3 mousemove {r.X + 20} {r.Y - r.Height + 3} sleep 0.3 mouseup 1")
-        Pump(Function() mouse.HasExited)
+        Xdotool($"mousemove {r.X + 20} {r.Y + 8} mousedown 1 sleep 0.3 mousemove {r.X + 20} {r.Y} sleep 0.3 mousemove {r.X + 20} {r.Y - r.Height + 3} sleep 0.3 mouseup 1")
         f.SaveToolStripMenuItem.PerformClick()
         Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen")
         Assert.Equal({"DEMHAUL", "DRY12"}, k.colTasks.Cast(Of clsTask).Select(Function(t) t.Code).ToArray())

@@ -96,8 +96,7 @@ Public Class HandlerTests
         f.DeleteThisTaskToolStripMenuItem.PerformClick()
         Assert.Equal({"DRY12"}, Codes(myRoom))
         ' Ctrl+Z undoes the menu's delete as it undoes the Delete key's.
-        Answering(AddressOf Dismiss, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(f, New Object() {New KeyEventArgs(Keys.Control Or Keys.Z)}))
+        Answering(AddressOf Dismiss, Sub() Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Z)))
         Assert.Equal({"DEMHAUL", "DRY12"}, Codes(myRoom))
         f.Dispose()
     End Sub
