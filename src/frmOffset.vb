@@ -105,9 +105,9 @@ Public Class frmOffset
             Else
                 For Each m_Offset In m_Room.colOffsets
 
-                    ' Skips the offset whose Index equals this one's, so an existing offset can be
-                    ' saved under its own name.
-                    If Not m_Offset.Index = myOffset.Index Then
+                    ' Skips the offset being saved, so an existing offset can be saved under its
+                    ' own name.
+                    If Not m_Offset Is myOffset Then
 
                         If UCase(m_Offset.Name) = UCase(txtRoom.Text) Then
                             MsgBox("Your estimate already has a room with this name", MsgBoxStyle.Exclamation, "Room names must be unique")

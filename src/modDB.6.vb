@@ -78,7 +78,9 @@ Partial Module modDB
         sSQL = ""
 
         ' Only NewName is escaped up front. OldName is escaped at each use because the raw value
-        ' is still needed for the Depreciation match below.
+        ' is still needed for the Depreciation match below. The fixtures' parameters take both
+        ' names as they come.
+        Dim Values() As String = {NewName, OldName}
         NewName = Replace(NewName, "'", "''")
 
         Using OleDbConnection1 As New OleDbConnection(ConnectionString)
@@ -140,6 +142,18 @@ Partial Module modDB
                 Command.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("Failed to rename estimate - Tasks table" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
+                Exit Sub
+            End Try
+
+            'fixtures
+            Try
+                Command = New OleDbCommand("UPDATE Fixtures SET ProjectName=? WHERE ProjectName=?", OleDbConnection1)
+                For Each Value As String In Values
+                    Command.Parameters.AddWithValue("@Value", Value)
+                Next
+                Command.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox("Failed to rename estimate - Fixtures table" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
                 Exit Sub
             End Try
 

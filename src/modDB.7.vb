@@ -64,7 +64,8 @@ Module modDB
     Dim strOpening2() As String
 
     ' The escaping is done once here, so the SQL below uses these values directly. Escaping them
-    ' again would double the quotes.
+    ' again would double the quotes. The fixtures' parameters take the values as they come.
+    Dim Values() As String = {NewName, ProjectName, Building, RoomName}
     Building = Replace(Building, "'", "''")
     ProjectName = Replace(ProjectName, "'", "''")
 
@@ -105,6 +106,17 @@ Module modDB
         cmd.ExecuteNonQuery()
       Catch ex As Exception
         MsgBox("Failed to rename Room - Tasks table" & vbCrLf & ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "Database Error")
+        Exit Sub
+      End Try
+
+      Try
+        cmd = New OleDbCommand("UPDATE Fixtures SET RoomName=? WHERE ProjectName=? AND Building=? AND RoomName=?", myConn)
+        For Each Value As String In Values
+          cmd.Parameters.AddWithValue("@Value", Value)
+        Next
+        cmd.ExecuteNonQuery()
+      Catch ex As Exception
+        MsgBox("Failed to rename Room - Fixtures table" & vbCrLf & ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "Database Error")
         Exit Sub
       End Try
 

@@ -249,8 +249,9 @@ Public Class EditorJobTests
     End Sub
 
     <Fact>
-    Public Sub RoomIsRenamed()
+    Public Sub RoomBuildingAndEstimateAreRenamedWithTheirFixtures()
         MakeEstimate("Smith")
+        Furnish()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         Answering(Answer(Sub(d)
                              Dim r = CType(d, frmRename)
@@ -259,7 +260,35 @@ Public Class EditorJobTests
                          End Sub), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Galley"}, RoomNames(b))
-        Assert.Equal(2, b.Rooms("Galley").colTasks.Count)
+        Assert.Equal({2, 1}, {b.Rooms("Galley").colTasks.Count, b.Rooms("Galley").colFixtures.Count})
+
+        SelectBuilding(f, "House")
+        Answering(Answer(Sub(d)
+                             Dim r = CType(d, frmRename)
+                             r.txtTo.Text = "Main"
+                             r.btnOK.PerformClick()
+                         End Sub), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
+        RenameProject("Smith", "Jones") ' as the estimate list's rename calls it
+        b = Saved("Jones").Buildings(1)
+        Assert.Equal({"Main", "1"}, {b.Name, b.Rooms("Galley").colFixtures.Count.ToString()})
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub OffsetUnderAnotherRoomsOffsetNameIsRefused()
+        MakeEstimate("Smith")
+        Furnish()
+        Dim f As frmMain = Opened("Smith", "Bath")
+        Dim refused As String = Nothing
+        Answering(Answer(Sub(d)
+                             If IsMessage(d) Then refused = d.Text : Dismiss(d) : Exit Sub
+                             Dim o = CType(d, frmOffset)
+                             o.txtRoom.Text = "Kitchen - 1"
+                             o.btnSave.PerformClick()
+                         End Sub), Sub() Click(f.btnAddOffset))
+        Assert.Equal("Room names must be unique", refused)
+        Dim k As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Kitchen")
+        Assert.Equal(1, k.colOffsets.Cast(Of clsRoom).Single().colOpenings.Count)
         f.Dispose()
     End Sub
 
