@@ -361,35 +361,22 @@ Partial Module modDB
                     Exit Sub
                 End Try
 
-                Try
-                    SQL = "UPDATE Tasks SET Building=?" & _
-                         " WHERE ProjectName=? AND Building=?"
+                For Each Table As String In {"Tasks", "Fixtures"}
+                    Try
+                        SQL = "UPDATE " & Table & " SET Building=?" & _
+                             " WHERE ProjectName=? AND Building=?"
 
-                    cmd = New OleDbCommand(SQL, cn)
-                    cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
-                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                    cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
-                    cmd.ExecuteNonQuery()
+                        cmd = New OleDbCommand(SQL, cn)
+                        cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
+                        cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
+                        cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
+                        cmd.ExecuteNonQuery()
 
-                Catch ex As Exception
-                    MsgBox("Failed to rename building - Tasks table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                    Exit Sub
-                End Try
-
-                Try
-                    SQL = "UPDATE Fixtures SET Building=?" & _
-                         " WHERE ProjectName=? AND Building=?"
-
-                    cmd = New OleDbCommand(SQL, cn)
-                    cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
-                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                    cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
-                    cmd.ExecuteNonQuery()
-
-                Catch ex As Exception
-                    MsgBox("Failed to rename building - Fixtures table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                    Exit Sub
-                End Try
+                    Catch ex As Exception
+                        MsgBox("Failed to rename building - " & Table & " table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
+                        Exit Sub
+                    End Try
+                Next
 
             Next
 

@@ -94,6 +94,15 @@ Public Class EditorJobTests
         Return b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).OrderBy(Function(n) n).ToArray()
     End Function
 
+    ''' <summary>Answers frmRename with the new name.</summary>
+    Private Shared Function RenameTo(ByVal name As String) As Action(Of Form)
+        Return Answer(Sub(d)
+                          Dim r = CType(d, frmRename)
+                          r.txtTo.Text = name
+                          r.btnOK.PerformClick()
+                      End Sub)
+    End Function
+
     ''' <summary>Answers Yes to a question box, OK to any other message box.</summary>
     Private Shared Sub Yes(ByVal d As Form)
         d.DialogResult = If(d.Controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Yes"), DialogResult.Yes, DialogResult.OK)
@@ -138,11 +147,7 @@ Public Class EditorJobTests
         MakeEstimate("Smith")
         Dim f As frmMain = Opened("Smith", "Kitchen")
         SelectBuilding(f, "House")
-        Answering(Answer(Sub(d)
-                             Dim r = CType(d, frmRename)
-                             r.txtTo.Text = "Main"
-                             r.btnOK.PerformClick()
-                         End Sub), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
+        Answering(RenameTo("Main"), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
         Assert.Equal({"Main"}, Names(Saved("Smith")))
 
         SelectBuilding(f, "Main")
@@ -253,21 +258,13 @@ Public Class EditorJobTests
         MakeEstimate("Smith")
         Furnish()
         Dim f As frmMain = Opened("Smith", "Kitchen")
-        Answering(Answer(Sub(d)
-                             Dim r = CType(d, frmRename)
-                             r.txtTo.Text = "Galley"
-                             r.btnOK.PerformClick()
-                         End Sub), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
+        Answering(RenameTo("Galley"), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Galley"}, RoomNames(b))
         Assert.Equal({2, 1}, {b.Rooms("Galley").colTasks.Count, b.Rooms("Galley").colFixtures.Count})
 
         SelectBuilding(f, "House")
-        Answering(Answer(Sub(d)
-                             Dim r = CType(d, frmRename)
-                             r.txtTo.Text = "Main"
-                             r.btnOK.PerformClick()
-                         End Sub), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
+        Answering(RenameTo("Main"), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
         RenameProject("Smith", "Jones") ' as the estimate list's rename calls it
         b = Saved("Jones").Buildings(1)
         Assert.Equal({"Main", "1"}, {b.Name, b.Rooms("Galley").colFixtures.Count.ToString()})
