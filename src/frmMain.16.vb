@@ -379,7 +379,11 @@ NextLine:
     Private Sub btnDeleteFixture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteFixture.Click
         If lvwFixtures.SelectedItems.Count = 0 Then Exit Sub
         If MsgBox("Are you sure you want to delete " & IIf(lvwFixtures.SelectedItems.Count = 1, "this fixture", "these fixtures"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "Confirm DELETE") = MsgBoxResult.Yes Then
-            ' Fixtures are deleted by the name shown in the list.
+            ' Data is saved first, so the reload below keeps the room's other changes. Fixtures are
+            ' deleted by the name shown in the list.
+            modDB.SaveAllData()
+            SaveCompleteToolStripMenuItem.Visible = True
+            SaveWarningToolStripMenuItem.Visible = False
             For Each lvi As ListViewItem In lvwFixtures.SelectedItems
                 DeleteFixture(myProject.ProjectName, myBuilding.Name, myRoom.Name, lvi.Text)
             Next

@@ -198,12 +198,13 @@ Partial Public Class frmMain
         ' Launch a dialog to get the new name and then change it
         Dim f As New frmRename
         f.Building = False
-        f.ShowDialog()
         Try
 
+            ' The data is saved before the dialog renames the rows, so the reload keeps the changes.
             SaveAllData()
             SaveCompleteToolStripMenuItem.Visible = True
             SaveWarningToolStripMenuItem.Visible = False
+            f.ShowDialog()
             myProject.Load(True, False)
 
             BuildTreeView()

@@ -97,13 +97,12 @@ Partial Public Class frmMain
     Private Sub RenameBuildingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RenameBuildingToolStripMenuItem.Click
         Dim oFrm As New frmRename
         oFrm.Building = True
-        ' The project is saved and reloaded whatever the dialog returns.
-        oFrm.ShowDialog()
-
+        ' The project is saved before the dialog renames the rows, and reloaded whatever it returns.
         Try
             modDB.SaveAllData()
             SaveCompleteToolStripMenuItem.Visible = True
             SaveWarningToolStripMenuItem.Visible = False
+            oFrm.ShowDialog()
             myProject.Load(True, False)
 
             Call BuildTreeView()

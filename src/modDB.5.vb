@@ -489,20 +489,23 @@ Partial Module modDB
                 Exit Sub
             End Try
 
-            Try
-                SQL = "DELETE FROM Tasks WHERE ProjectName=? AND (Building LIKE ? OR Building=?)"
+            ' The rooms' items, openings and fixtures go with them.
+            For Each Table As String In {"Tasks", "Openings", "Fixtures"}
+                Try
+                    SQL = "DELETE FROM " & Table & " WHERE ProjectName=? AND (Building LIKE ? OR Building=?)"
 
-                cmd = New OleDbCommand(SQL, cn)
-                cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                cmd.Parameters.AddWithValue("@BuildingLevels", Building & "|%")
-                cmd.Parameters.AddWithValue("@Building", If(Building, ""))
-                cmd.ExecuteNonQuery()
+                    cmd = New OleDbCommand(SQL, cn)
+                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
+                    cmd.Parameters.AddWithValue("@BuildingLevels", Building & "|%")
+                    cmd.Parameters.AddWithValue("@Building", If(Building, ""))
+                    cmd.ExecuteNonQuery()
 
 
-            Catch ex As Exception
-                MsgBox("Failed to delete Building" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                Exit Sub
-            End Try
+                Catch ex As Exception
+                    MsgBox("Failed to delete Building" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
+                    Exit Sub
+                End Try
+            Next
 
 
         End Using

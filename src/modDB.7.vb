@@ -34,8 +34,7 @@ Module modDB
             Else
               RenameRoomDetail(ProjectName, Building, myReader.Item("RoomName"), NewName & " - " & strTemp(1))
             End If
-          End If
-          If myReader.Item(0) = RoomName Then
+          ElseIf myReader.Item(0) = RoomName Then
             RenameRoomDetail(ProjectName, Building, myReader.Item("RoomName"), NewName)
           End If
 
@@ -193,11 +192,13 @@ Module modDB
               strNewOpening = strNewOpening & NewName & " - " & strOpening2(1) & "|"
             ElseIf strOpening2(0) = ShortRoomName Then
               strNewOpening = strNewOpening & ShortNewName & "|"
+            Else
+              strNewOpening = strNewOpening & strOpening(1) & "|"
             End If
 
           End If
 
-          ' The third part of the index is always kept as it was.
+          ' The third part of the index is always kept as it was, as is a second part naming neither room.
           strNewOpening = strNewOpening & strOpening(2)
 
           Try

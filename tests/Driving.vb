@@ -78,6 +78,19 @@ Public Module Driving
         Return f
     End Function
 
+    ''' <summary>One value from a database in the data folder (brinoRel.mdb or a price list), for checks.</summary>
+    Public Function Query(ByVal file As String, ByVal sql As String, ParamArray ByVal args() As Object) As Object
+        Using cn As New SqliteConnection("Data Source=" & myPath.Replace("\", "/") & "/" & file)
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                For Each a In args
+                    cmd.Parameters.AddWithValue(Nothing, a)
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
     ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
     Public Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
         Using cn As New SqliteConnection(modCloud.SQLConnectionString)

@@ -35,10 +35,10 @@ Public Class EditorJobTests
 
     ''' <summary>Gives the kitchen a door, a sink and the program's offset "Kitchen - 1" (4 x 2) with a door of its own, and saves them.</summary>
     Private Shared Sub Furnish()
-        myRoom.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "3", .eHeight = "7"}, "1")
+        myRoom.AddOpening("", "3", "7", 2, "Exterior", "Door")
         myRoom.colFixtures.Add(myRoom.AddFixture("Sink", "2", "3", "4", 1), "Sink")
         Dim offset As New clsRoom With {.Name = "Kitchen - 1", .Parent = "Kitchen", .Index = 1, .eLength = "4", .eWidth = "2", .eHeight = "8"}
-        offset.colOpenings.Add(New clsOpening With {.Index = "1", .Type = "Door", .OpensTo = "Exterior", .eWidth = "2", .eHeight = "7"}, "1")
+        offset.AddOpening("", "2", "7", 2, "Exterior", "Door")
         myRoom.colOffsets.Add(offset, offset.Name)
         myRoom.MarkAsDirty()
         SaveAllData()
@@ -94,6 +94,10 @@ Public Class EditorJobTests
         Return b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).OrderBy(Function(n) n).ToArray()
     End Function
 
+    Private Shared Function Indexes(ByVal room As clsRoom) As String()
+        Return room.colOpenings.Cast(Of clsOpening).Select(Function(o) o.Index).OrderBy(Function(i) i).ToArray()
+    End Function
+
     ''' <summary>Answers frmRename with the new name.</summary>
     Private Shared Function RenameTo(ByVal name As String) As Action(Of Form)
         Return Answer(Sub(d)
@@ -145,6 +149,7 @@ Public Class EditorJobTests
     <Fact>
     Public Sub BuildingIsRenamedDuplicatedAndDeleted()
         MakeEstimate("Smith")
+        Furnish()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         SelectBuilding(f, "House")
         Answering(RenameTo("Main"), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
@@ -168,6 +173,7 @@ Public Class EditorJobTests
         SelectBuilding(f, "Garage")
         Answering(AddressOf Yes, Sub() f.DeleteBuildingToolStripMenuItem.PerformClick())
         Assert.Equal({"Main"}, Names(Saved("Smith")))
+        Assert.Equal({0L, 0L}, {Query("brinoRel.mdb", "SELECT COUNT(*) FROM Openings WHERE Building='Garage'"), Query("brinoRel.mdb", "SELECT COUNT(*) FROM Fixtures WHERE Building='Garage'")})
         f.Dispose()
     End Sub
 
@@ -254,20 +260,50 @@ Public Class EditorJobTests
     End Sub
 
     <Fact>
-    Public Sub RoomBuildingAndEstimateAreRenamedWithTheirFixtures()
+    Public Sub RoomBuildingAndEstimateAreRenamedWithTheirDoorsFixturesAndUnsavedChanges()
         MakeEstimate("Smith")
         Furnish()
+        ' A door between the kitchen and its offset, one copy in each under one index, as frmOffset adds it.
+        Dim offset As clsRoom = myRoom.colOffsets(1)
+        myRoom.AddOpening(offset.AddOpening("", "2", "7", 3, "Kitchen", "Door"), "2", "7", 3, offset.Name, "Door")
+        offset.MarkAsDirty() : myRoom.MarkAsDirty() : SaveAllData()
         Dim f As frmMain = Opened("Smith", "Kitchen")
+        myRoom.colFixtures.Add(myRoom.AddFixture("Stove", "2", "3", "3", 1), "Stove") : myRoom.MarkAsDirty() ' not saved
         Answering(RenameTo("Galley"), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Galley"}, RoomNames(b))
-        Assert.Equal({2, 1}, {b.Rooms("Galley").colTasks.Count, b.Rooms("Galley").colFixtures.Count})
+        Dim g As clsRoom = b.Rooms("Galley")
+        Assert.Equal({2, 2}, {g.colTasks.Count, g.colFixtures.Count})
+        Assert.Equal({"Galley - 1|Galley|2", "Galley|Exterior|1"}, Indexes(g))
+        Assert.Equal({"Galley - 1|Exterior|1", "Galley - 1|Galley|2"}, Indexes(g.colOffsets(1)))
 
+        SelectRoom(f, "Galley")
+        myRoom.colFixtures.Add(myRoom.AddFixture("Vise", "2", "3", "3", 1), "Vise") : myRoom.MarkAsDirty() ' not saved
         SelectBuilding(f, "House")
         Answering(RenameTo("Main"), Sub() f.RenameBuildingToolStripMenuItem.PerformClick())
+        Assert.Equal(0L, Query("brinoRel.mdb", "SELECT COUNT(*) FROM Rooms WHERE Building='House'"))
         RenameProject("Smith", "Jones") ' as the estimate list's rename calls it
         b = Saved("Jones").Buildings(1)
-        Assert.Equal({"Main", "1"}, {b.Name, b.Rooms("Galley").colFixtures.Count.ToString()})
+        Assert.Equal({"Main", "3"}, {b.Name, b.Rooms("Galley").colFixtures.Count.ToString()})
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAFixtureKeepsTheRoomsOtherUnsavedFixture()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Bath")
+        For Each name In {"Dresser", "Bed"}
+            Answering(Answer(Sub(d)
+                                 Dim x = CType(d, frmFixtures)
+                                 x.txtFixtureName.Text = name : x.txtFLength.Text = "6" : x.txtFDepth.Text = "2" : x.txtFHeight.Text = "4"
+                                 x.btnOK.PerformClick()
+                             End Sub), Sub() Click(f.btnAddFixture))
+        Next
+        f.lvwFixtures.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Dresser").Selected = True
+        Answering(AddressOf Yes, Sub() Click(f.btnDeleteFixture))
+        Assert.Equal({"Bed"}, f.lvwFixtures.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Dim bath As clsRoom = CType(Saved("Smith").Buildings(1), clsBuilding).Rooms("Bath")
+        Assert.Equal("Bed", bath.colFixtures.Cast(Of clsFixture).Single().Name)
         f.Dispose()
     End Sub
 

@@ -96,19 +96,6 @@ Public Class PriceListJobTests
         Return p.dgvCodes.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Tag)).OrderBy(Function(c) c).ToArray()
     End Function
 
-    ''' <summary>One value from a database in the data folder (brinoRel.mdb or a price list), for checks.</summary>
-    Private Shared Function Query(ByVal file As String, ByVal sql As String, ParamArray ByVal args() As Object) As Object
-        Using cn As New SqliteConnection("Data Source=" & myPath.Replace("\", "/") & "/" & file)
-            cn.Open()
-            Using cmd As New SqliteCommand(sql, cn)
-                For Each a In args
-                    cmd.Parameters.AddWithValue(Nothing, a)
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>The text of a message box (Mono keeps it in a private field of its form).</summary>
     Private Shared Function MessageOf(ByVal d As Form) As String
         Dim f = d.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
