@@ -439,8 +439,8 @@ Partial Module modDB
     End Sub
 
     ''' <summary>
-    ''' Deletes the building, its levels, and its rooms and tasks in that order. Each step exits on
-    ''' error without undoing earlier deletes.
+    ''' Deletes the building, its levels, and their rooms, tasks, openings and fixtures in that
+    ''' order. Each step exits on error without undoing earlier deletes.
     ''' </summary>
     Public Sub DeleteBuilding(ByVal ProjectName As String, ByVal Building As String)
         Dim SQL As String = ""
@@ -455,47 +455,18 @@ Partial Module modDB
                 MsgBox("Unable to open database" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
                 Exit Sub
             End Try
-            Try
-                ' "Building|%" matches only level rows of this building, so "A" removes "A" and
-                ' "A|2" but not "AB".
-                SQL = "DELETE FROM Buildings WHERE ProjectName=? AND (Building LIKE ? OR Building=?)"
-
-                cmd = New OleDbCommand(SQL, cn)
-                cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                ' Positional binding: the pattern fills the LIKE "?" and the exact name fills the
-                ' "=?", so the order of these two lines matters.
-                cmd.Parameters.AddWithValue("@BuildingLevels", Building & "|%")
-                cmd.Parameters.AddWithValue("@Building", If(Building, ""))
-                cmd.ExecuteNonQuery()
-
-
-            Catch ex As Exception
-                MsgBox("Failed to delete Building" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                Exit Sub
-            End Try
-
-            Try
-                SQL = "DELETE FROM Rooms WHERE ProjectName=? AND (Building LIKE ? OR Building=?)"
-
-                cmd = New OleDbCommand(SQL, cn)
-                cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                cmd.Parameters.AddWithValue("@BuildingLevels", Building & "|%")
-                cmd.Parameters.AddWithValue("@Building", If(Building, ""))
-                cmd.ExecuteNonQuery()
-
-
-            Catch ex As Exception
-                MsgBox("Failed to delete Building" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                Exit Sub
-            End Try
-
-            ' The rooms' items, openings and fixtures go with them.
-            For Each Table As String In {"Tasks", "Openings", "Fixtures"}
+            ' The building and its levels go first, then their rooms and the rooms' items, openings
+            ' and fixtures.
+            For Each Table As String In {"Buildings", "Rooms", "Tasks", "Openings", "Fixtures"}
                 Try
+                    ' "Building|%" matches only level rows of this building, so "A" removes "A" and
+                    ' "A|2" but not "AB".
                     SQL = "DELETE FROM " & Table & " WHERE ProjectName=? AND (Building LIKE ? OR Building=?)"
 
                     cmd = New OleDbCommand(SQL, cn)
                     cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
+                    ' Positional binding: the pattern fills the LIKE "?" and the exact name fills the
+                    ' "=?", so the order of these two lines matters.
                     cmd.Parameters.AddWithValue("@BuildingLevels", Building & "|%")
                     cmd.Parameters.AddWithValue("@Building", If(Building, ""))
                     cmd.ExecuteNonQuery()

@@ -80,20 +80,16 @@ Public Module Driving
 
     ''' <summary>One value from a database in the data folder (brinoRel.mdb or a price list), for checks.</summary>
     Public Function Query(ByVal file As String, ByVal sql As String, ParamArray ByVal args() As Object) As Object
-        Using cn As New SqliteConnection("Data Source=" & myPath.Replace("\", "/") & "/" & file)
-            cn.Open()
-            Using cmd As New SqliteCommand(sql, cn)
-                For Each a In args
-                    cmd.Parameters.AddWithValue(Nothing, a)
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Return Scalar("Data Source=" & myPath.Replace("\", "/") & "/" & file, sql, args)
     End Function
 
     ''' <summary>Reads or writes the cloud database beside the program, for set-up and checks.</summary>
     Public Function Cloud(ByVal sql As String, ParamArray args() As Object) As Object
-        Using cn As New SqliteConnection(modCloud.SQLConnectionString)
+        Return Scalar(modCloud.SQLConnectionString, sql, args)
+    End Function
+
+    Private Function Scalar(ByVal connection As String, ByVal sql As String, ByVal args() As Object) As Object
+        Using cn As New SqliteConnection(connection)
             cn.Open()
             Using cmd As New SqliteCommand(sql, cn)
                 For Each a In args
