@@ -24,7 +24,7 @@ Public Class frmRename
             End If
 
 
-            If txtFrom.Text = txtTo.Text Then Me.Dispose()
+            If txtFrom.Text = txtTo.Text Then Me.Dispose() : Exit Sub
 
             Dim s As String = txtTo.Text
 
@@ -53,7 +53,7 @@ Public Class frmRename
                 MsgBox("A room cannot have a blank name", MsgBoxStyle.Exclamation, "Room name cannot be spaces")
                 Exit Sub
             End If
-            If txtFrom.Text = txtTo.Text Then Me.Dispose()
+            If txtFrom.Text = txtTo.Text Then Me.Dispose() : Exit Sub
 
             Dim l = 0
             For Each r As clsRoom In myBuilding.Rooms

@@ -158,8 +158,10 @@ Module modDB
         'good god this will be complicated
         'change the RoomName (example South Exposure 1st Floor - 223 - A to South Exposure 332 - A)
         'make sure the opening index gets changed too
-        strSQL = "SELECT * FROM Openings WHERE ProjectName='" & ProjectName & "' AND Building='" & Building & "' AND RoomName LIKE '" & Replace(NewName, "'", "''") & "%'"
+        'the rows of other rooms whose door leads into this room (OpensTo, renamed above) share the index
+        strSQL = "SELECT * FROM Openings WHERE ProjectName='" & ProjectName & "' AND Building='" & Building & "' AND (RoomName LIKE '" & Replace(NewName, "'", "''") & "%' OR OpensTo=?)"
         cmd = New OleDbCommand(strSQL, myConn)
+        cmd.Parameters.AddWithValue("@NewName", NewName)
         myReader = cmd.ExecuteReader(CommandBehavior.Default)
 
 
@@ -177,6 +179,8 @@ Module modDB
             strOpening1 = Split(strOpening(0), " - ")
             If strOpening1(0) = RoomName And UBound(strOpening1) > 0 Then
               strNewOpening = NewName & " - " & strOpening1(1) & "|"
+            Else
+              strNewOpening = strOpening(0) & "|"
             End If
           End If
 
@@ -198,7 +202,7 @@ Module modDB
 
           End If
 
-          ' The third part of the index is always kept as it was, as is a second part naming neither room.
+          ' The third part of the index is always kept as it was, as is a first or second part naming neither room.
           strNewOpening = strNewOpening & strOpening(2)
 
           Try

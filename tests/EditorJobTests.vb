@@ -288,6 +288,51 @@ Public Class EditorJobTests
         f.Dispose()
     End Sub
 
+    ''' <summary>Adds a door or, when index is given, widens that door to 3, through the room's Add or Edit button.</summary>
+    Private Shared Sub Door(ByVal f As frmMain, ByVal opensTo As String, Optional ByVal index As String = Nothing)
+        f.Enabled = True ' as MonoDialogs does on Application.Idle after a dialog, which the test host does not start
+        For Each i As ListViewItem In f.lvwOpenings.Items
+            i.Selected = CType(i.Tag, clsOpening).Index = index
+        Next
+        Answering(Answer(Sub(d)
+                             Dim o = CType(d, frmOpening)
+                             o.rdoDoor.Checked = True
+                             o.cboOpensTo.Text = opensTo
+                             If index IsNot Nothing Then o.txtLength.Text = "3" : Raise(o.txtLength, "OnValidated", EventArgs.Empty)
+                             o.btnOK.PerformClick()
+                         End Sub), Sub() Click(If(index Is Nothing, f.btnAddOpening, f.btnEditOpening)))
+    End Sub
+
+    <Fact>
+    Public Sub RenamedRoomKeepsOneCopyOfEachDoorToAnotherRoomAndItsOwnNameRenamesNothing()
+        MakeEstimate("Smith")
+        Dim f As frmMain = Opened("Smith", "Kitchen")
+        Door(f, "Bath")
+        SelectRoom(f, "Bath")
+        Door(f, "Kitchen")
+        SelectRoom(f, "Kitchen")
+        SaveAllData()
+        Dim tables As String = "SELECT group_concat(r) FROM (SELECT RoomName || ifnull(Parent, '') AS r FROM Rooms UNION ALL SELECT RoomName || OpensTo || OpeningIndex FROM Openings UNION ALL SELECT RoomName FROM Tasks)"
+        Dim before As Object = Query("brinoRel.mdb", tables)
+        Answering(RenameTo("Kitchen"), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
+        Assert.Equal(before, Query("brinoRel.mdb", tables))
+
+        Answering(RenameTo("Galley"), Sub() f.RenameThisRoomToolStripMenuItem.PerformClick())
+        Dim doors As String() = {"Bath|Galley|2", "Galley|Bath|1"}
+        SelectRoom(f, "Galley")
+        Assert.Equal(doors, Indexes(myRoom))
+        Door(f, "Bath", doors(1))
+        SelectRoom(f, "Bath")
+        Door(f, "Galley", doors(0))
+        SaveAllData()
+        Dim b As clsBuilding = Saved("Smith").Buildings(1)
+        For Each room As clsRoom In b.Rooms
+            Assert.Equal(doors, Indexes(room))
+            Assert.All(room.colOpenings.Cast(Of clsOpening), Sub(o) Assert.Equal("3", o.eWidth))
+        Next
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub DeletingAFixtureKeepsTheRoomsOtherUnsavedFixture()
         MakeEstimate("Smith")
