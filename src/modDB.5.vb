@@ -314,59 +314,14 @@ Partial Module modDB
                     If UBound(U) > 0 Then NewB = NewB & "|" & U(1)
                 End If
 
-                'Rename in Buildings table
-                Try
-                    SQL = "UPDATE Buildings SET Building=?" & _
-                         " WHERE ProjectName=? AND Building=?"
-
-                    cmd = New OleDbCommand(SQL, cn)
-                    ' Parameter order must follow the "?" order: new name, project, old name.
-                    cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
-                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                    cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
-                    cmd.ExecuteNonQuery()
-
-                Catch ex As Exception
-                    MsgBox("Failed to rename building - Buildings table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                    Exit Sub
-                End Try
-
-                Try
-                    SQL = "UPDATE Rooms SET Building=?" & _
-                         " WHERE ProjectName=? AND Building=?"
-
-                    cmd = New OleDbCommand(SQL, cn)
-                    cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
-                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                    cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
-                    cmd.ExecuteNonQuery()
-
-                Catch ex As Exception
-                    MsgBox("Failed to rename building - Rooms table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                    Exit Sub
-                End Try
-
-                Try
-                    SQL = "UPDATE Openings SET Building=?" & _
-                         " WHERE ProjectName=? AND Building=?"
-
-                    cmd = New OleDbCommand(SQL, cn)
-                    cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
-                    cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
-                    cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
-                    cmd.ExecuteNonQuery()
-
-                Catch ex As Exception
-                    MsgBox("Failed to rename building - Openings table" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                    Exit Sub
-                End Try
-
-                For Each Table As String In {"Tasks", "Fixtures"}
+                'Rename in the Buildings, Rooms, Openings, Tasks and Fixtures tables
+                For Each Table As String In {"Buildings", "Rooms", "Openings", "Tasks", "Fixtures"}
                     Try
                         SQL = "UPDATE " & Table & " SET Building=?" & _
                              " WHERE ProjectName=? AND Building=?"
 
                         cmd = New OleDbCommand(SQL, cn)
+                        ' Parameter order must follow the "?" order: new name, project, old name.
                         cmd.Parameters.AddWithValue("@NewBuilding", If(NewB, ""))
                         cmd.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
                         cmd.Parameters.AddWithValue("@OldBuilding", If(OldB, ""))
