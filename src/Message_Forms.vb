@@ -38,8 +38,8 @@ Public Class frmTextMessage
         Try
             ' The customer number is padded to five digits, so 42 gives "ID:00042 " before the
             ' message text.
-            Dim mail As New System.Net.Mail.MailMessage(STMP(3), strTo, "iScope Support", "ID:" & Format(mySettings.CustomerNo, "00000") & " " & txtMessage.Text)
-            Dim smtp As New SmtpClient
+            Using mail As New System.Net.Mail.MailMessage(STMP(3), strTo, "iScope Support", "ID:" & Format(mySettings.CustomerNo, "00000") & " " & txtMessage.Text)
+            Using smtp As New SmtpClient
             Dim Credentials As New NetworkCredential(STMP(3), STMP(4))
             smtp.Host = STMP(0)
             smtp.DeliveryMethod = SmtpDeliveryMethod.Network
@@ -49,6 +49,8 @@ Public Class frmTextMessage
             smtp.UseDefaultCredentials = False
             smtp.Credentials = Credentials
             smtp.Send(mail)
+            End Using
+            End Using
         Catch ex As Exception
             MsgBox("Email failed" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Email Error")
             btnSendMessage.Enabled = True
@@ -110,12 +112,14 @@ Public Class frmVideo
                     MsgBox("Video is not available", MsgBoxStyle.Exclamation, "Cannot find online video")
                     Exit Sub
                 End If
-                Dim vid As New frmVideoOnline
+                Using vid As New frmVideoOnline
                 vid.WebBrowser1.Navigate(New Uri(OnLineLink))
                 vid.ShowDialog()
                 ' Disposed here because closing a form shown with ShowDialog does not dispose it.
                 vid.Dispose()
+                End Using
             Catch ex As Exception
+                MsgBox("Error loading video - " & ex.Message, MsgBoxStyle.Exclamation, "Video Error")
             End Try
         End If
 
