@@ -18,7 +18,9 @@ Public Class ZoomBox
             Case 3
                 Me.Size = New Size(640, 545)
         End Select
+        Dim oldImage As System.Drawing.Image = Me.PictureBox1.Image
         Me.PictureBox1.Image = System.Drawing.Image.FromFile(sPath)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Me.lblFileName.Text = Title
         Me.Hide()
         Me.Show(frm)
