@@ -224,12 +224,12 @@ Public Class clsRoom
 
                         WC = W + C
 
-                        ' This is the average end-wall height plus the rise above the tall wall,
-                        ' scaled by the far run: 9.5 + (3 / 12) * 8 = 11.5, so V = 12 * 10 * 11.5
+                        ' This is the end-wall profile area divided by the length: (12.5 * 4 + 11 *
+                        ' 8) / 12 = 11.5, so V = 12 * 10 * 11.5
                         ' = 1380. With decLength = 0, Single division gives infinity or NaN rather
                         ' than an exception, so the Catch does not stop it.
-                        l = (decHeight + decHeightTallWall) / 2  'flatten the tall wall to short wall
-                        l = l + ((decHeightToPeak - decHeightTallWall) / decLength) * (decLength - decShortWallToPeak)  'the wall is now flat
+                        l = ((decHeightTallWall + decHeightToPeak) / 2) * decShortWallToPeak  'end area from the tall wall to the peak
+                        l = (l + ((decHeightToPeak + decHeight) / 2) * (decLength - decShortWallToPeak)) / decLength  'the wall is now flat
 
                         V = decLength * decWidth * l  'area to volume
 

@@ -205,6 +205,18 @@ Public Class EditorJobTests
         Application.DoEvents()
         Assert.StartsWith("Y", myRoom.ExteriorWalls)
         Assert.EndsWith("XX", myRoom.ExteriorWalls)
+
+        ' A peak 2 above both 8 walls holds 9 on average, wherever the peak stands.
+        Answering(Answer(Sub(d)
+                             Dim c = CType(d, frmCeilingType)
+                             c.txtHeightTallWall.Text = "8" : c.txtHeightToPeak.Text = "10" : c.txtShortWallToPeak.Text = "2"
+                             c.btnOK.PerformClick()
+                         End Sub), Sub()
+                                       f.cboCeilingType.Text = "Peaked"
+                                       Raise(f.cboCeilingType, "OnValidated", EventArgs.Empty)
+                                   End Sub)
+        f.btnDimsOK.PerformClick()
+        Assert.Equal(12.0F * 8 * 9, myRoom.V)
         f.Dispose()
     End Sub
 
