@@ -123,8 +123,8 @@ Public Class frmAddEstimate
         myProject.SalesTaxApplyBoth = myProjectToCopy.SalesTaxApplyBoth
         myProject.UserNotes = myProjectToCopy.UserNotes
         myProject.PropertyType = myProjectToCopy.PropertyType
-        ' When copying, the source's status replaces the Template status set from chkTemplate.
-        myProject.Status = myProjectToCopy.Status
+        ' When copying, the source's status is used unless chkTemplate asks for a template.
+        If Not chkTemplate.Checked Then myProject.Status = myProjectToCopy.Status
         myProject.TotalValue = myProjectToCopy.TotalValue
 
         ' The copy does not take the source's serial number.
@@ -205,8 +205,9 @@ Public Class frmAddEstimate
     Private Sub lstEstimates_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstEstimates.SelectedIndexChanged
         If lstEstimates.SelectedItems.Count > 1 Then
             Dim i As Integer
-            For i = 1 To lstEstimates.Items.Count - 1
-                lstEstimates.SelectedItems.Remove(lstEstimates.Items(i))
+            Dim keep As Object = lstEstimates.SelectedItems(0)
+            For i = 0 To lstEstimates.Items.Count - 1
+                If Not lstEstimates.Items(i).Equals(keep) Then lstEstimates.SelectedItems.Remove(lstEstimates.Items(i))
             Next
         End If
 
