@@ -41,6 +41,7 @@ Partial Class frmAddRoom
             ' highest index of 7, three rooms get 8, 9 and 10.
             Dim RoomIndex As Integer = modDB.HighestRoomIndex(myProject.ProjectName, myBuilding.Name)
             For Each dgvr As DataGridViewRow In dgvRooms.Rows
+                If dgvr.IsNewRow Then Continue For
                 sRoomName = Trim(dgvr.Cells(0).Value)
                 ' Blank rows, such as the grid's new-row placeholder, are skipped and take no
                 ' index.
@@ -67,6 +68,7 @@ Partial Class frmAddRoom
                                 ' A replaced room keeps its own index rather than taking the next
                                 ' free one.
                                 InsertRoom(myProject.ProjectName, myBuilding.Name, oRoom.Index, sRoomName, oRoom)
+                                RoomIndex = RoomIndex - 1
                             Else
                                 'Save the room (insert new index) - this is a new room in this bldg
                                 InsertRoom(myProject.ProjectName, myBuilding.Name, RoomIndex + 1, sRoomName, oRoom)
@@ -246,13 +248,13 @@ Partial Class frmAddRoom
             pnlWindows.Height = pnlDoors.Height
             pnlOpenings.Height = pnlDoors.Height
         Else
+            pnlDoors.Height = (grpOpenings.Height / 4) + 10
+            pnlWindows.Height = pnlDoors.Height
+            pnlOpenings.Height = pnlDoors.Height
             pnlWindows.Left = pnlDoors.Left
             pnlWindows.Top = pnlDoors.Top + pnlDoors.Height + 20
             pnlOpenings.Left = pnlDoors.Left
             pnlOpenings.Top = pnlWindows.Top + pnlWindows.Height + 20
-            pnlDoors.Height = (grpOpenings.Height / 4) + 10
-            pnlWindows.Height = pnlDoors.Height
-            pnlOpenings.Height = pnlDoors.Height
         End If
         grpOffsets.Height = grpOpenings.Height
         grpOffsets.Width = grpOpenings.Width
@@ -287,7 +289,7 @@ Partial Class frmAddRoom
         lstExteriorWalls.Left = pnlDims.Left
         ' This list has a fixed height and does not scale with the form.
         lstExteriorWalls.Height = 125
-        btnCancel.Left = (Me.Right - btnCancel.Width) - 20
+        btnCancel.Left = (Me.Width - btnCancel.Width) - 20
     End Sub
 
 End Class
