@@ -344,8 +344,8 @@ Partial Public Class frmAddRoom
                         If dgvR.Cells(3).Value IsNot Nothing Then R.eHeight = CStr(dgvR.Cells(3).Value)
 
                         ' CeilingType -1 (the default) leaves ceiling data alone. Any other value
-                        ' is written to the room of every named row in the grid.
-                        If CeilingType >= 0 Then
+                        ' is written to the room of the grid's current row.
+                        If CeilingType >= 0 AndAlso dgvR Is dgvRooms.CurrentRow Then
                             R.CeilingType = CeilingType
                             R.decHeight = Height
                             R.eHeight = Height
@@ -387,7 +387,7 @@ Partial Public Class frmAddRoom
             For Each R As clsRoom In colNewRooms
                 Dim Found As Boolean = False
                 For Each dgvR As DataGridViewRow In dgvRooms.Rows
-                    If UCase(R.Name) <> UCase(Trim(dgvR.Cells(0).Value)) Then
+                    If UCase(R.Name) = UCase(Trim(dgvR.Cells(0).Value)) Then
                         Found = True
                         Exit For
                     End If
