@@ -296,7 +296,7 @@ Public Class frmApplyMacro
 
             ' Marks that the check already changed, so the NodeMouseClick that follows a checkbox
             ' click does not toggle it a second time.
-            NodeState = NODESTATE_DONE
+            If e.Action = TreeViewAction.ByMouse Then NodeState = NODESTATE_DONE
             Dim pnk() As String = Split(CStr(e.Node.Parent.Tag), "|")
             Dim knp() As String = Split(CStr(e.Node.Tag), "|")
             For Each p As clsMacro In modMain.colMacros
