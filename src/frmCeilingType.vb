@@ -35,8 +35,8 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure1.Text = ToImperial(decHeight)
         Else
-            ' Only the box and its label are reset here; decHeight is not assigned, so it keeps
-            ' whatever it held before.
+            ' The box, its label and decHeight are all reset to zero here.
+            decHeight = 0
             Me.txtHeightShortWall.Text = "0"
             Me.lblMeasure1.Text = ToImperial(0)
         End If
@@ -48,6 +48,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure2.Text = ToImperial(decHeightTallWall)
         Else
+            decHeightTallWall = 0
             Me.txtHeightTallWall.Text = "0"
             Me.lblMeasure2.Text = ToImperial(0)
         End If
@@ -59,6 +60,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure3.Text = ToImperial(decHeightToPeak)
         Else
+            decHeightToPeak = 0
             Me.txtHeightToPeak.Text = "0"
             Me.lblMeasure3.Text = ToImperial(0)
         End If
@@ -70,6 +72,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure4.Text = ToImperial(decShortWallToPeak)
         Else
+            decShortWallToPeak = 0
             Me.txtShortWallToPeak.Text = "0"
             Me.lblMeasure4.Text = ToImperial(0)
         End If
@@ -101,6 +104,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure1.Text = ToImperial(decHeight)
         Else
+            decHeight = 0
             Me.txtHeightShortWall.Text = "0"
             Me.lblMeasure1.Text = ToImperial(0)
         End If
@@ -119,6 +123,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure2.Text = ToImperial(decHeightTallWall)
         Else
+            decHeightTallWall = 0
             Me.txtHeightTallWall.Text = "0"
             Me.lblMeasure2.Text = ToImperial(0)
         End If
@@ -137,6 +142,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure3.Text = ToImperial(decHeightToPeak)
         Else
+            decHeightToPeak = 0
             Me.txtHeightToPeak.Text = "0"
             Me.lblMeasure3.Text = ToImperial(0)
         End If
@@ -155,6 +161,7 @@ Public Class frmCeilingType
             End If
             Me.lblMeasure4.Text = ToImperial(decShortWallToPeak)
         Else
+            decShortWallToPeak = 0
             Me.txtShortWallToPeak.Text = "0"
             Me.lblMeasure4.Text = ToImperial(0)
         End If
