@@ -1,5 +1,7 @@
 Public Class frmCompanyInfo
 
+    Private mRemovedImagePath As String = ""
+
     Private Sub frmCompanyInfo_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' populate the cboCode combo
         PopulateCombo()
@@ -26,12 +28,17 @@ Public Class frmCompanyInfo
 
         ' Clearing the items fires this with index -1.
         If cboCode.SelectedIndex = -1 Then Exit Sub
+        mRemovedImagePath = ""
 
         If cboCode.SelectedIndex = 0 Then
             btnDelete.Visible = False
             txtCode.Text = ""
             txtName.Text = ""
             txtInfo.Text = ""
+            txtPDFSuffix.Text = ""
+            chkIncludeDollarValue.Checked = False
+            chkIncludeStreetAddress.Checked = False
+            chkIncludeBillTo.Checked = False
             lnkImage.Text = ""
             picImage.Image = Nothing
         Else
@@ -63,9 +70,12 @@ Public Class frmCompanyInfo
                     Try
                         Dim w As Integer = 0
                         Dim H As Integer = 0
-                        Dim fs As New IO.FileStream(c.ImagePath, IO.FileMode.Open, IO.FileAccess.Read)
-                        Dim img As Image = Image.FromStream(fs)
-                        fs.Close()
+                        Dim img As Image
+                        Using fs As New IO.FileStream(c.ImagePath, IO.FileMode.Open, IO.FileAccess.Read)
+                            Using src As Image = Image.FromStream(fs)
+                                img = New Bitmap(src)
+                            End Using
+                        End Using
                         w = img.Width
                         H = img.Height
                         Dim resize As Double = 0
@@ -87,7 +97,7 @@ Public Class frmCompanyInfo
                         picImage.Image = img
                         img = Nothing
                     Catch
-
+                        picImage.Image = Nothing
                     End Try
                     ' The path is shown even if loading failed, so Save writes it back unchanged.
                     lnkImage.Text = c.ImagePath
@@ -127,6 +137,15 @@ Public Class frmCompanyInfo
         SaveCompany(txtCode.Text, txtName.Text, txtInfo.Text, lnkImage.Text, txtPDFSuffix.Text, _
                     IIf(chkIncludeDollarValue.Checked, 1, 0), IIf(chkIncludeStreetAddress.Checked, 1, 0), _
                     IIf(chkIncludeBillTo.Checked, 1, 0))
+
+        If Len(mRemovedImagePath) > 0 AndAlso Not String.Equals(mRemovedImagePath, lnkImage.Text, StringComparison.OrdinalIgnoreCase) Then
+            Try
+                My.Computer.FileSystem.DeleteFile(mRemovedImagePath)
+            Catch ex As Exception
+
+            End Try
+        End If
+        mRemovedImagePath = ""
 
         ' Reloads the collection so other forms see the saved values.
         LoadCompanies()
@@ -185,19 +204,22 @@ Public Class frmCompanyInfo
             ' probably already exists
         End Try
 
+        Dim samePath As Boolean = String.Equals(IO.Path.GetFullPath(dlgImage.FileName), _
+            IO.Path.GetFullPath(myPath & "\Pictures\" & dlgImage.SafeFileName), StringComparison.OrdinalIgnoreCase)
+
         ' delete any existing image with this name
 
         Try
             ' Files are keyed only by file name, so a different source with the same name replaces
             ' an image that other companies may also point to.
-            My.Computer.FileSystem.DeleteFile(myPath & "\Pictures\" & dlgImage.SafeFileName)
+            If Not samePath Then My.Computer.FileSystem.DeleteFile(myPath & "\Pictures\" & dlgImage.SafeFileName)
         Catch ex As Exception
             ' no file to delete ?
         End Try
 
         ' copy the image
         Try
-            FileCopy(dlgImage.FileName, myPath & "\Pictures\" & dlgImage.SafeFileName)
+            If Not samePath Then FileCopy(dlgImage.FileName, myPath & "\Pictures\" & dlgImage.SafeFileName)
         Catch ex As Exception
             MsgBox("iScope failed to copy your chosen image into the iScope folder" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "File Copy Error")
             Exit Sub
@@ -207,9 +229,11 @@ Public Class frmCompanyInfo
 
         Try
             ' load the new image
-            Dim fs As New IO.FileStream(myPath & "\Pictures\" & dlgImage.SafeFileName, IO.FileMode.Open, IO.FileAccess.Read)
-            picImage.Image = Image.FromStream(fs)
-            fs.Close()
+            Using fs As New IO.FileStream(myPath & "\Pictures\" & dlgImage.SafeFileName, IO.FileMode.Open, IO.FileAccess.Read)
+                Using src As Image = Image.FromStream(fs)
+                    picImage.Image = New Bitmap(src)
+                End Using
+            End Using
             picImage.SizeMode = PictureBoxSizeMode.Zoom
         Catch ex As Exception
             MsgBox("Failed to load your chosen image" & vbNewLine & _
@@ -225,13 +249,9 @@ Public Class frmCompanyInfo
 
     Private Sub btnRemoveImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveImage.Click
         picImage.Image = Nothing
-        Try
-            ' Deletes the copy in the Pictures folder now, before any Save; other companies
-            ' pointing at the same file lose it too.
-            My.Computer.FileSystem.DeleteFile(lnkImage.Text)
-        Catch ex As Exception
-
-        End Try
+        ' The copy in the Pictures folder is deleted when the company is saved; other companies
+        ' pointing at the same file lose it too.
+        If Len(lnkImage.Text) > 0 Then mRemovedImagePath = lnkImage.Text
         lnkImage.Text = ""
     End Sub
 
