@@ -19,8 +19,8 @@ Public Class frmDBBackup
 
         Dim backUpName As String
         Try
-            ' The yyMMdd date and hhmmss time give a new name each second.
-            backUpName = "iScope5_BackUp_" & Format(Now(), "yyMMdd") & "_" & Format(Now(), "hhmmss") & ".mdb"
+            ' The yyMMdd date and HHmmss time give a new name each second.
+            backUpName = "iScope5_BackUp_" & Format(Now(), "yyMMdd") & "_" & Format(Now(), "HHmmss") & ".mdb"
 
             ' This File.Copy does not overwrite, so an existing name fails and is reported below.
             System.IO.File.Copy(myPath & "\" & DBName, dlgFolder.SelectedPath & "\" & backUpName)
