@@ -112,7 +112,9 @@ Public Class frmDBRestore
                 ExtractZipFile(sFile, "", myPath)
                 ' Assumes the zip holds an .mdb with the same base name.
                 fiRestore = New IO.FileInfo(Replace(sFile, ".zip", ".mdb"))
-            Catch
+            Catch ex As Exception
+                MsgBox("iScope could not load the cloud backup: " & ex.Message, MsgBoxStyle.Exclamation, "Restore")
+                fiRestore = Nothing
             End Try
         Else
             ' get selected backup
@@ -123,8 +125,8 @@ Public Class frmDBRestore
             End Try
         End If
 
-        ' Still Nothing when the cloud download or extraction failed, since those errors are
-        ' swallowed.
+        ' Still Nothing when the cloud download or extraction failed; the error has already
+        ' been shown.
         If fiRestore Is Nothing Then
             Exit Sub
         End If
