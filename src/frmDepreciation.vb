@@ -69,8 +69,8 @@ Public Class frmDepreciation
                     Try
                         ' Codes are de-duplicated by Section and Code, so each code appears once
                         ' however many rooms use it. The stored text is split on "|" again below.
-                        If Not cCodes.Contains(t.Section & t.Code) Then
-                            cCodes.Add(t.Section & "|" & t.Code & "|" & t.Definition, t.Section & t.Code)
+                        If Not cCodes.Contains(t.Section & "|" & t.Code) Then
+                            cCodes.Add(t.Section & "|" & t.Code & "|" & t.Definition, t.Section & "|" & t.Code)
                         End If
                     Catch
                     End Try
@@ -168,7 +168,7 @@ Public Class frmDepreciation
 
         ' Entire Estimate (index 0) needs no selection. The room and code modes need at least one
         ' selected row.
-        If lvwCodes.SelectedItems.Count = 0 And lvwRooms.SelectedItems.Count = 0 And cboApplyTo.SelectedIndex > 0 Then
+        If (cboApplyTo.SelectedIndex = 1 And lvwRooms.SelectedItems.Count = 0) Or (cboApplyTo.SelectedIndex = 2 And lvwCodes.SelectedItems.Count = 0) Then
             MsgBox("No items selected from the list")
             Exit Sub
         End If
