@@ -28,14 +28,17 @@ Public Class frmEditTasks
                 If txtQuantifier.Text.Contains(",") Then
                     txtQuantifier.Text = Format(ToDecimal(txtQuantifier.Text), "0.00")
                 End If
-                ' A zero or negative plain number clears the quantifier and exits, so txtQty and
-                ' both totals keep their earlier values.
+                ' A zero or negative plain number clears the quantifier, zeroes txtQty and both
+                ' totals, and exits.
                 If CSng(txtQuantifier.Text) > 0 Then
                     ' Values above the spinner's Maximum of 999999 throw here. The empty Catch
                     ' then skips to the formula evaluation below.
                     QtyUpDown.Value = CDec(txtQuantifier.Text)
                 Else
                     txtQuantifier.Text = ""
+                    txtQty.Text = Format(0, "0.00")
+                    txtMaterialCost.Text = Format(0, "0.00")
+                    txtLaborCost.Text = Format(0, "0.00")
                     Exit Sub
                 End If
             End If
@@ -209,7 +212,7 @@ Public Class frmEditTasks
                 ' A chosen row's second column is pasted over the selection, or appended when
                 ' nothing is selected.
                 Me.txtResult.SelectedText = f.lvwCalcs.SelectedItems(0).SubItems(1).Text
-            Else
+            ElseIf f.lvwCalcs.SelectedItems.Count > 0 Then
                 Me.txtResult.Text = Me.txtResult.Text & f.lvwCalcs.SelectedItems(0).SubItems(1).Text
             End If
             Me.txtResult.SelectionStart = Me.txtResult.Text.Length
