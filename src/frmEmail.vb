@@ -43,8 +43,8 @@ Public Class frmEmail
         Try
             Dim frmReport As New frmPrint
 
-            ' A stored index outside the combo's item range throws; the outer Try swallows it and
-            ' the form just closes.
+            ' A stored index outside the combo's item range throws; the outer Catch reports it
+            ' before the form closes.
             frmReport.cboPicturesPerPage.SelectedIndex = myPreferences.ReportsPicturesPerPage
             frmReport.chkIncludeCosts.Checked = myPreferences.ReportsShowCosts
             Try
@@ -61,12 +61,22 @@ Public Class frmEmail
                 MsgBox("Your Estimate has been prepared as a PDF report and can be found here:" & vbCrLf & vbCrLf & PDFname & vbCrLf & vbCrLf & "You will have to attach it to your email manually", MsgBoxStyle.Information, "PDF created")
             End If
             btnSend.Enabled = False
-            ' Only address 1 decides whether anything is sent; the text of boxes 2 and 3 is passed
-            ' as copies whatever their check state.
-            If txtEmail1.TextLength > 0 And txtEmail1.Text.Contains("@") And chkEmail1.Checked = True Then
-                SendEmail(txtEmail1.Text, txtEmail2.Text, txtEmail3.Text, PDFname)
+            ' Only ticked boxes holding an address are used; the first of them is the recipient and
+            ' any others are passed as copies.
+            Dim addresses As New System.Collections.Generic.List(Of String)
+            If txtEmail1.TextLength > 0 And txtEmail1.Text.Contains("@") And chkEmail1.Checked = True Then addresses.Add(txtEmail1.Text)
+            If txtEmail2.TextLength > 0 And txtEmail2.Text.Contains("@") And chkEmail2.Checked = True Then addresses.Add(txtEmail2.Text)
+            If txtEmail3.TextLength > 0 And txtEmail3.Text.Contains("@") And chkEmail3.Checked = True Then addresses.Add(txtEmail3.Text)
+            If addresses.Count > 0 Then
+                While addresses.Count < 3
+                    addresses.Add("")
+                End While
+                SendEmail(addresses(0), addresses(1), addresses(2), PDFname)
+            Else
+                MsgBox("None of the ticked boxes holds a valid email address, so nothing was sent", MsgBoxStyle.Exclamation)
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox("The estimate could not be sent:" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
