@@ -16,9 +16,9 @@ Public Class frmExcelImport
     Private Sub btnChooseFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChooseFile.Click
         If (dlgExcel.ShowDialog() <> DialogResult.OK) Then Exit Sub
 
-        ' EndsWith here is case-sensitive, so only lowercase ".xls" and ".xlsx" extensions are
-        ' accepted. ".xlsx" does not end with ".xls", so both checks are needed.
-        If dlgExcel.FileName.EndsWith(".xls") = True Or dlgExcel.FileName.EndsWith(".xlsx") = True Then
+        ' EndsWith here ignores case, so ".xls" and ".xlsx" extensions are accepted in any
+        ' case. ".xlsx" does not end with ".xls", so both checks are needed.
+        If dlgExcel.FileName.EndsWith(".xls", System.StringComparison.OrdinalIgnoreCase) = True Or dlgExcel.FileName.EndsWith(".xlsx", System.StringComparison.OrdinalIgnoreCase) = True Then
 
         Else
             MsgBox("Selected file is not Excel (does not end with '.xlsx' or '.xls')")
@@ -229,7 +229,7 @@ Public Class frmExcelImport
                 excelconn.Open()
             Catch ex As Exception
                 MsgBox("Unable to open Excel sheet" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Import Codes List Error")
-                Return ImportedOK
+                Return False
             End Try
             Dim Sql As String = "select * from [" & WorkSheet & "]"
 
@@ -267,8 +267,7 @@ Public Class frmExcelImport
                                         ' The first three characters are the section and the rest
                                         ' is the code, so "ABC123" gives "ABC" and "123". A value
                                         ' of exactly three characters gives an empty code. A
-                                        ' shorter value makes the Mid length negative, which Mid
-                                        ' rejects with an exception.
+                                        ' shorter value also gives an empty code.
                                         cImportData.ColumnData = Mid(dr(0), 1, 3)
                                     End If
 
@@ -278,10 +277,9 @@ Public Class frmExcelImport
                                     If IsDBNull(dr(0)) = True Then
                                         cImportData.ColumnData = " "
                                     Else
-                                        ' This keeps everything after the third character. The
-                                        ' length is the total length minus the three section
-                                        ' characters.
-                                        cImportData.ColumnData = Mid(dr(0), 4, Len(dr(0)) - 3)
+                                        ' This keeps everything after the third character, or
+                                        ' nothing when there is no fourth character.
+                                        cImportData.ColumnData = Mid(dr(0), 4)
                                     End If
 
                                     colData.Add(cImportData)
@@ -419,6 +417,7 @@ Public Class frmExcelImport
                 Return ImportedOK
 
             Catch ex As Exception
+                ImportedOK = False
                 MsgBox("Error loading Excel file " & ex.Message)
             End Try
 
@@ -471,7 +470,7 @@ Public Class frmExcelImport
                 excelconn.Open()
             Catch ex As Exception
                 MsgBox("Unable to open Excel sheet" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Import Codes List Error")
-                Return ImportedOK
+                Return False
             End Try
             Dim Sql As String = "select * from [" & WorkSheet & "]"
 
@@ -518,6 +517,7 @@ Public Class frmExcelImport
                 Return ImportedOK
 
             Catch ex As Exception
+                ImportedOK = False
                 MsgBox("Error loading Excel file " & ex.Message)
             End Try
 
