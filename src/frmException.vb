@@ -30,8 +30,9 @@ Public Class frmException
             Dim oNetCred As System.Net.NetworkCredential
             Dim mailClient As SmtpClient
             ' Create and configure mail client.
-            Dim oMessage As New MailMessage(CheckArray(3), bAns, "iScope Exception from User " & mySettings.CustomerNo, txtDetail.Text)
+            Using oMessage As New MailMessage(CheckArray(3), bAns, "iScope Exception from User " & mySettings.CustomerNo, txtDetail.Text)
             mailClient = New SmtpClient
+            Using mailClient
             oNetCred = New System.Net.NetworkCredential(CheckArray(3), CheckArray(4))
 
             mailClient.Host = CheckArray(0)
@@ -41,6 +42,8 @@ Public Class frmException
             mailClient.UseDefaultCredentials = False
             mailClient.Credentials = oNetCred
             mailClient.Send(oMessage)
+            End Using
+            End Using
         Catch ex As Exception
             MsgBox("Email failed" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Email Error")
             btnSendError.Enabled = True
