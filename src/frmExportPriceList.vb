@@ -12,6 +12,7 @@ Public Class frmExportPriceList
         End If
         If dlgTargetFile.ShowDialog <> Windows.Forms.DialogResult.OK Then
             Me.Dispose()
+            Exit Sub
         End If
         txtExportPath.Text = dlgTargetFile.FileName
 
@@ -50,6 +51,7 @@ Public Class frmExportPriceList
 
         ' This runs on Shown, so the save dialog opens after the form is on screen.
         GetTargetPath()
+        If Me.IsDisposed Then Exit Sub
         CountTotalItems()
         iCount = 0
         prgCount.Value = 0
@@ -122,7 +124,7 @@ Public Class frmExportPriceList
                     sString = ""
                     sString = SQLreader("Section") & ","
                     sString &= SQLreader("Code") & ","
-                    Dim sTextString As String = SQLreader("Definition")
+                    Dim sTextString As String = SQLreader("Definition").ToString
                     ' Line breaks are removed so each code stays on one CSV line. No space is put
                     ' in their place, so "Strip" + CRLF + "wall" becomes "Stripwall".
                     If sTextString.Contains(vbCrLf) Or sTextString.Contains(vbLf) Or sTextString.Contains(vbCr) Then
@@ -130,19 +132,19 @@ Public Class frmExportPriceList
                         sTextString = Replace(sTextString, vbLf, "")
                         sTextString = Replace(sTextString, vbCr, "")
                     End If
-                    Dim S1 As String = SQLreader("Sub1")
+                    Dim S1 As String = SQLreader("Sub1").ToString
                     If S1.Contains(vbCrLf) Or S1.Contains(vbLf) Or S1.Contains(vbCr) Then
                         S1 = Replace(S1, vbCrLf, "")
                         S1 = Replace(S1, vbLf, "")
                         S1 = Replace(S1, vbCr, "")
                     End If
-                    Dim S2 As String = SQLreader("Sub2")
+                    Dim S2 As String = SQLreader("Sub2").ToString
                     If S2.Contains(vbCrLf) Or S2.Contains(vbLf) Or S2.Contains(vbCr) Then
                         S2 = Replace(S2, vbCrLf, "")
                         S2 = Replace(S2, vbLf, "")
                         S2 = Replace(S2, vbCr, "")
                     End If
-                    Dim S3 As String = SQLreader("sub3")
+                    Dim S3 As String = SQLreader("sub3").ToString
                     If S3.Contains(vbCrLf) Or S3.Contains(vbLf) Or S3.Contains(vbCr) Then
                         S3 = Replace(S3, vbCrLf, "")
                         S3 = Replace(S3, vbLf, "")
