@@ -92,6 +92,9 @@ Public Class frmImportCraftsman
                 dr.Close()
                 dr = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Database Error")
+                btnImport.Enabled = True
+                btnBrowse.Enabled = True
                 Exit Sub
             End Try
 
@@ -133,7 +136,7 @@ Public Class frmImportCraftsman
                         If sTitleU.Contains(" INSTALL") Or sTitleU.StartsWith("INSTALL") Then sType = "I"
                         ' A material-only row (all three labour prices zero and a positive
                         ' material price) becomes "M" whatever words the title holds.
-                        If dr("NewLaborPrice") = 0 And dr("ExistingLaborPrice") = 0 And dr("RemoveLaborPrice") = 0 And dr("MaterialPrice") > 0 Then
+                        If (IsDBNull(dr("NewLaborPrice")) OrElse dr("NewLaborPrice") = 0) AndAlso (IsDBNull(dr("ExistingLaborPrice")) OrElse dr("ExistingLaborPrice") = 0) AndAlso (IsDBNull(dr("RemoveLaborPrice")) OrElse dr("RemoveLaborPrice") = 0) AndAlso (Not IsDBNull(dr("MaterialPrice")) AndAlso dr("MaterialPrice") > 0) Then
                             sType = "M"
                         End If
                     End If
@@ -249,6 +252,9 @@ Public Class frmImportCraftsman
                 dr.Close()
                 dr = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Database Error")
+                btnImport.Enabled = True
+                btnBrowse.Enabled = True
                 Exit Sub
             End Try
         End Using
@@ -360,6 +366,9 @@ Public Class frmImportCraftsman
                 dr.Close()
                 dr = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Database Error")
+                btnImport.Enabled = True
+                btnBrowse.Enabled = True
                 Exit Sub
             End Try
 
@@ -417,6 +426,7 @@ Public Class frmImportCraftsman
                 reader.Close()
                 reader = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Database Error")
                 Exit Sub
             End Try
 
@@ -477,6 +487,7 @@ Public Class frmImportCraftsman
                 reader.Close()
                 reader = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Database Error")
                 Exit Sub
             End Try
         End Using
