@@ -102,7 +102,7 @@ Public Class frmImportPriceList
         'back up DB
         Dim sBackUpFile As String
         Try
-            sBackUpFile = "iScope_BackUp_" & Format(Now(), "yyMMdd") & "_" & Format(Now(), "hhmmss") & ".mdb"
+            sBackUpFile = "iScope_BackUp_" & Format(Now(), "yyMMdd") & "_" & Format(Now(), "HHmmss") & ".mdb"
             ' The backup is taken before anything is deleted; if the copy fails, the import stops
             ' with the database untouched. File.Copy does not overwrite, so a second import within
             ' the same second fails here.
@@ -127,6 +127,7 @@ Public Class frmImportPriceList
         objFileReader.HasFieldsEnclosedInQuotes = True
         Dim sFields() As String
 
+        Try
         While Not objFileReader.EndOfData()
             Try
                 sFields = objFileReader.ReadFields()
@@ -165,7 +166,7 @@ Public Class frmImportPriceList
                             End If
 
                             If Not UpdateCode(sSection, CTX, Definition, LBUCTX, UBCTX, UBUCTX, Measure, Process, Quantifier, UnitCost, LaborCost, CrewGroupUCTXTXCode, CombineCode, Units, False, sFields14) Then
-                                lstErrors.Items.Add("Database Update for code " & sFields(0) & " failed")
+                                lstErrors.Items.Add("Database Update for code " & sFields(1) & " failed")
                                 iErrors = iErrors + 1
                             End If
 
@@ -179,6 +180,9 @@ Public Class frmImportPriceList
             Catch ex As MalformedLineException
                 lstErrors.Items.Add("Import line cannot be parsed")
                 iErrors = iErrors + 1
+            Catch ex As InvalidCastException
+                lstErrors.Items.Add("Import line for code " & sFields(1) & " has an invalid value")
+                iErrors = iErrors + 1
             End Try
 
             iCount = iCount + 1
@@ -189,6 +193,9 @@ Public Class frmImportPriceList
                 Exit While
             End If
         End While
+        Finally
+            objFileReader.Close()
+        End Try
 
 
         grpHeader.Enabled = True
