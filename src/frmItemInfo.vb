@@ -25,7 +25,7 @@ Public Class frmItemInfo
         Next
         KeyWords = Replace(KeyWords, " & ", " and ")
         KeyWords = Replace(KeyWords, "&", " and ")
-        myWebBrowser.Navigate("http://google.com/images?q=" & KeyWords)
+        myWebBrowser.Navigate("http://google.com/images?q=" & Uri.EscapeDataString(KeyWords))
     End Sub
     Public KeyWords As String = ""
 End Class
