@@ -11,6 +11,7 @@ Public Class frmLogon
             Dim bytesHased() As Byte = Algorithm.ComputeHash(bytesToHash)
             hashed = Convert.ToBase64String(bytesHased)
         Catch
+            Throw
         End Try
         Return hashed
     End Function
