@@ -23,9 +23,9 @@ Public Class frmMacros
         For Each aMacro In colMacros
             If aMacro.ID = 1 And aMacro.Group = lvwMacroGroups.SelectedItems(0).Text Then
                 'Only macros (id=1) not list items
-                lvwMacros.Items.Add(aMacro.Name)
-                ' index is the row just added, which holds because the list was cleared first.
-                lvwMacros.Items(index).SubItems.Add(aMacro.Shortcut)
+                Dim newItem As ListViewItem = lvwMacros.Items.Add(aMacro.Name)
+                ' newItem is the row just added, wherever the sorter placed it.
+                newItem.SubItems.Add(aMacro.Shortcut)
                 index += 1
             End If
         Next
@@ -50,8 +50,8 @@ Public Class frmMacros
             ' QuickButtons is never listed, so it cannot be selected, renamed, deleted or exported
             ' here. The Move To and Copy To menus skip it too.
             If aGroup.Name = "QuickButtons" Then Continue For
-            lvwMacroGroups.Items.Add(aGroup.Name)
-            lvwMacroGroups.Items(index).SubItems.Add(aGroup.Shortcut)
+            Dim newItem As ListViewItem = lvwMacroGroups.Items.Add(aGroup.Name)
+            newItem.SubItems.Add(aGroup.Shortcut)
             index += 1
         Next
     End Sub
@@ -542,7 +542,7 @@ Public Class frmMacros
     ''' <summary>
     ''' AddMacroToExport is called once per macro with the same path, so the old file is deleted
     ''' first. There is no ID filter, so every entry of the group with a selected name is written. A
-    ''' failure ends silently, with no message.
+    ''' failure ends with an error message.
     ''' </summary>
     Private Sub ExportMacrosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMacrosToolStripMenuItem.Click
         Dim lv As ListViewItem
@@ -559,6 +559,7 @@ Public Class frmMacros
             Next
         Catch ex As Exception
             'Error in output
+            MsgBox("Failed in Macro Export with error " & ex.Message)
             Exit Sub
         End Try
         MsgBox("Macro(s) exported successfully to:" & vbCrLf & dlgExport.FileName, MsgBoxStyle.Information, "Complete")
@@ -596,8 +597,8 @@ Public Class frmMacros
         Me.Enabled = False
         Me.Cursor = Cursors.WaitCursor
 
+        Dim mySR As StreamReader = Nothing
         Try
-            Dim mySR As StreamReader
             mySR = New StreamReader(dlgImport.FileName)
 
             Dim Instr As String
@@ -638,6 +639,7 @@ Public Class frmMacros
         Catch ex As Exception
             Me.Enabled = True
             Me.Cursor = Cursors.Arrow
+            If mySR IsNot Nothing Then mySR.Close()
             MsgBox("Failed in Macro Import with error " & ex.Message)
         End Try
         ' Runs after success and failure alike, so a partly imported file still shows.
