@@ -34,6 +34,7 @@ Partial Public Class frmMain
                     If lvwTasks.Columns(e.ColumnIndex).Width > 0 Then
                         lvwTasks.Columns(e.ColumnIndex).Width = 0
                     End If
+                    Exit Sub
                 ' With depreciation off, the total columns save their widths under the RCV keys,
                 ' so both layouts share one stored width.
                 Case "Mat Ttl"  'Off
@@ -420,6 +421,7 @@ Done:  'Do nothing.
 
         Dim f As New frmOpening
         f.Opening = lvwOpenings.SelectedItems(0).Tag
+        Dim strOldOpensTo As String = f.Opening.OpensTo
         f.RoomName = myRoom.Name
         f.ShowDialog()
 
@@ -429,6 +431,21 @@ Done:  'Do nothing.
             ' linked room, so the pair stays matched.
             myRoom.DeleteOpening(f.Opening.Index)
             myRoom.AddOpening(f.Opening.Index, f.Opening.eWidth, f.Opening.eHeight, f.Opening.Meets, f.Opening.OpensTo, f.Opening.Type)
+
+            If strOldOpensTo <> f.Opening.OpensTo AndAlso strOldOpensTo <> "Exterior" Then
+                For Each OldRoom As clsRoom In myBuilding.Rooms
+                    If OldRoom.Name = strOldOpensTo Then
+                        OldRoom.DeleteOpening(f.Opening.Index)
+                        OldRoom.MarkAsDirty()
+                    End If
+                    For Each OldOffset As clsRoom In OldRoom.colOffsets
+                        If OldOffset.Name = strOldOpensTo Then
+                            OldOffset.DeleteOpening(f.Opening.Index)
+                            OldOffset.MarkAsDirty()
+                        End If
+                    Next
+                Next
+            End If
 
             For Each Room As clsRoom In myBuilding.Rooms
                 If Room.Name = f.Opening.OpensTo Then
