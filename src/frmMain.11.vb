@@ -464,7 +464,7 @@ Partial Public Class frmMain
             Dim f As New frmChooseSection
             ' If the section dialog is cancelled, the code stays MISC but the section is left
             ' unchanged.
-            If f.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            If f.ShowDialog() <> Windows.Forms.DialogResult.OK Then f.Dispose() : Exit Sub
             txtSection.Text = f.cboSection.SelectedItem
             f.Dispose()
         Else
