@@ -16,10 +16,10 @@ Partial Public Class frmMain
         ' The prompt appears if either the save-warning item is showing or the project reports
         ' unsaved changes.
         If SaveWarningToolStripMenuItem.Visible OrElse Dirty Then
-            Select Case MsgBox("Do you want to save your changes?", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Save before Exit?")
+            Select Case MsgBox("Do you want to save your changes?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Save before Exit?")
                 Case MsgBoxResult.Cancel
-                    ' Setting Cancel keeps the form open. The position save and worker cancel
-                    ' below still run.
+                    ' Setting Cancel keeps the form open. The position save below still runs,
+                    ' but the worker is left running.
                     e.Cancel = True
                 Case MsgBoxResult.No
                     ' No discards the changes without saving, but still clears the warning.
@@ -31,7 +31,7 @@ Partial Public Class frmMain
                     SaveCompleteToolStripMenuItem.Visible = True
                     SaveWarningToolStripMenuItem.Visible = False
             End Select
-        Else
+        ElseIf myProject IsNot Nothing Then
             ' The total is written only when nothing is pending, and it is stored as Single.
             myProject.TotalValue = CSng(TotalEstimatePlus)
             myProject.UpdateTotalValue()
@@ -42,7 +42,7 @@ Partial Public Class frmMain
         Try
             ' CancelAsync throws when the worker does not support cancellation. The empty Catch
             ' lets closing go on anyway.
-            If bgwUsageData.IsBusy Then bgwUsageData.CancelAsync()
+            If Not e.Cancel AndAlso bgwUsageData.IsBusy Then bgwUsageData.CancelAsync()
         Catch
         End Try
 
@@ -180,9 +180,12 @@ Partial Public Class frmMain
                     ' and the empty Catch skips it. The formula path still runs.
                     QtyUpDown.Value = CDec(txtQuantifier.Text)
                 Else
-                    ' Zero or a negative number clears the box and exits before the quantity and
-                    ' costs are recalculated, so they keep their old values.
+                    ' Zero or a negative number clears the box, zeroes the quantity and both
+                    ' costs, and exits.
                     txtQuantifier.Text = ""
+                    txtQty.Text = Format(0, "0.00")
+                    txtMaterialCost.Text = Format(0, "0.00")
+                    txtLaborCost.Text = Format(0, "0.00")
                     Exit Sub
                 End If
             End If
@@ -550,7 +553,11 @@ Partial Public Class frmMain
         AddForm.dgvCosts.Rows(0).Cells(1).Value = Format(MaterialCost, "c")
         AddForm.dgvCosts.Rows(0).Cells(2).Value = Format(LaborCost, "c")
         AddForm.dgvCosts.Rows(0).Tag = AddForm.txtCode.Text
-        If AddForm.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        If AddForm.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            AddForm.Dispose()
+            Exit Sub
+        End If
+        AddForm.Dispose()
 
     End Sub
 
