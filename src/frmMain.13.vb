@@ -92,9 +92,9 @@ Partial Public Class frmMain
                 '   The only limitation is that we cannot drag a room/outbuilding to one that is higher up in the tree
                 n = s.SelectedNodesList(0)
                 ns = .TargetNode
-                ' A smaller Level is nearer the root, so this branch covers a shallower source
-                ' placed beside a deeper target.
-                If n.Level < ns.Level Then
+                ' A smaller Level is nearer the root, so this branch covers a source placed
+                ' beside a target on another level, higher up or lower down.
+                If n.Level <> ns.Level Then
                     e.Effect = DragDropEffects.Move & DragDropEffects.None
                 Else
                     Exit Sub
