@@ -225,7 +225,7 @@ Partial Public Class frmMain
                     cControl.Width = pnlCalcOperators.Width * 0.212
                     cControl.Height = pnlCalcOperators.Height * 0.225
                 Else
-                    cControl.Height = pnlCalcOperators.Height * 236
+                    cControl.Height = pnlCalcOperators.Height * 0.236
                 End If
             Next
 
@@ -482,7 +482,7 @@ Partial Public Class frmMain
             frmCodes.ShowDialog()
             If txtResult.SelectedText.Length > 0 And frmCodes.lvwCalcs.SelectedItems.Count > 0 Then
                 txtResult.SelectedText = frmCodes.lvwCalcs.SelectedItems(0).SubItems(1).Text
-            Else
+            ElseIf frmCodes.lvwCalcs.SelectedItems.Count > 0 Then
                 txtResult.Text = txtResult.Text & frmCodes.lvwCalcs.SelectedItems(0).SubItems(1).Text
             End If
             txtResult.SelectionStart = txtResult.Text.Length
