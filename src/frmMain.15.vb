@@ -18,11 +18,11 @@ Partial Public Class frmMain
         If MsgBox("This will delete your '" & cboMacroHotKeys.SelectedItem & "' group and all its macro quick buttons" & vbCrLf & "Continue?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Confirm Delete") <> MsgBoxResult.Yes Then
             Exit Sub
         End If
-        For i = 1 To 5
-            ' Quick button macros are named "Category~Group~n", or "Group~n" when no category is
-            ' selected. For example, button 3 of group "Tiles" in category "Kitchen" is
-            ' "Kitchen~Tiles~3". The loop covers the five quick buttons of the group.
-            Dim Macro As String = IIf(cboMacroHotKeysCategory.SelectedItem.length > 0, cboMacroHotKeysCategory.SelectedItem & "~" & cboMacroHotKeys.SelectedItem & "~" & i, cboMacroHotKeys.SelectedItem & "~" & i)
+        For i = 1 To 10
+            ' Quick button macros are named "Category~Group~n", with an empty category part when no
+            ' category is selected. For example, button 3 of group "Tiles" in category "Kitchen" is
+            ' "Kitchen~Tiles~3". The loop covers the ten quick buttons of the group.
+            Dim Macro As String = cboMacroHotKeysCategory.SelectedItem & "~" & cboMacroHotKeys.SelectedItem & "~" & i
             DeleteMacro("QuickButtons", Macro)
         Next
         ' The macros are removed first, while the combo boxes still name the group. The group
@@ -293,7 +293,10 @@ Partial Public Class frmMain
             oFrm.cboButton.SelectedIndex = Button - 1
         End If
 
-        If oFrm.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        If oFrm.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            oFrm.Dispose()
+            Exit Sub
+        End If
 
         Try
             Dim NotesFlag As Boolean
@@ -374,6 +377,8 @@ Partial Public Class frmMain
             cboMacroHotKeys.SelectedItem = CurrentMacroQK
 
         Catch
+        Finally
+            oFrm.Dispose()
         End Try
     End Sub
 
@@ -399,11 +404,15 @@ Partial Public Class frmMain
     Private Sub RegularMacrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegularMacrosToolStripMenuItem.Click
         Dim f As New frmMacros
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub QuickButtonMacrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportQuickButtonMacrosToolStripMenuItem.Click
         Dim f As New frmExportMacroQuickButton
-        If f.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If f.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            f.Dispose()
+            Exit Sub
+        End If
         Dim BG As Collection
         BG = New Collection
         For i As Integer = 0 To f.lstButtonGroups.CheckedItems.Count - 1
@@ -411,6 +420,7 @@ Partial Public Class frmMain
             ' Visual Basic Collection ignore case.
             BG.Add(f.lstButtonGroups.CheckedItems(i), f.lstButtonGroups.CheckedItems(i))
         Next
+        f.Dispose()
 
         ExportQuickButtonMacros(BG)
     End Sub
@@ -423,19 +433,24 @@ Partial Public Class frmMain
         ' would be added to its previous content. File.Delete does nothing if the file is not
         ' there.
         File.Delete(dlgExport.FileName)
-        For Each Qk As clsMacroQuickKey In colMacroQuickKeys
-            ' A checked entry can be the group name alone or "Category - Group".
-            If colQBExport.Contains(Qk.Group) Or colQBExport.Contains(Qk.Category & " - " & Qk.Group) Then
-                AddQuickButtonToExport(dlgExport.FileName, Qk)
-                ' Each button line is followed by the lines of the macros it names. A macro used
-                ' by two exported buttons is written twice.
-                For Each Mcr As clsMacro In colMacros
-                    If Mcr.Group = Qk.MacroGroup AndAlso Mcr.Name = Qk.MacroName Then
-                        AddMacroToExport(dlgExport.FileName, Mcr)
-                    End If
-                Next
-            End If
-        Next
+        Try
+            For Each Qk As clsMacroQuickKey In colMacroQuickKeys
+                ' A checked entry can be the group name alone or "Category - Group".
+                If colQBExport.Contains(Qk.Group) Or colQBExport.Contains(Qk.Category & " - " & Qk.Group) Then
+                    AddQuickButtonToExport(dlgExport.FileName, Qk)
+                    ' Each button line is followed by the lines of the macros it names. A macro used
+                    ' by two exported buttons is written twice.
+                    For Each Mcr As clsMacro In colMacros
+                        If Mcr.Group = Qk.MacroGroup AndAlso Mcr.Name = Qk.MacroName Then
+                            AddMacroToExport(dlgExport.FileName, Mcr)
+                        End If
+                    Next
+                End If
+            Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Export")
+            Exit Sub
+        End Try
         MsgBox("Quick Buttons exported successfully to:" & vbCrLf & dlgExport.FileName, MsgBoxStyle.Information, "Complete")
     End Sub
 
@@ -449,6 +464,7 @@ Partial Public Class frmMain
         Try
             File.AppendAllText(ExportPath, stringers & vbCrLf)
         Catch ex As Exception
+            Throw
 
         End Try
     End Sub
