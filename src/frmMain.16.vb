@@ -18,8 +18,8 @@ Partial Public Class frmMain
         Me.Enabled = False
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
+        Dim sr As StreamReader = Nothing
         Try
-            Dim sr As StreamReader
             sr = New StreamReader(dlgImport.FileName)
             Do While sr.EndOfStream = False
                 Dim Str As String = sr.ReadLine
@@ -29,9 +29,9 @@ Partial Public Class frmMain
                 If Str.Contains("^") Then
                     Dim words() As String
                     words = Split(Str, "^")
-                    ' Fewer than six "^" fields means the file uses an older layout. The whole
+                    ' Fewer than seven "^" fields means the file uses an older layout. The whole
                     ' import stops here, and rows saved from earlier lines are kept.
-                    If UBound(words) < 5 Then
+                    If UBound(words) < 6 Then
                         MsgBox("This export file is from an earlier version of dalraTec and cannot be imported into this version", MsgBoxStyle.Exclamation, "Cannot import")
                         sr.Close()
                         sr = Nothing
@@ -89,6 +89,7 @@ NextLine:
 
             MsgBox("Quick Buttons successfully imported", MsgBoxStyle.Information, "Complete")
         Catch er As Exception
+            If sr IsNot Nothing Then sr.Close()
             Me.Enabled = True
             Me.Cursor = System.Windows.Forms.Cursors.Arrow
             MsgBox("Failed in Quick Button Import with error " & er.Message)
@@ -237,11 +238,11 @@ NextLine:
         If MsgBox("Continuing will DELETE this Macro Quick Button category plus all its groups and buttons" & vbCrLf & "Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "Confirm DELETE") <> MsgBoxResult.Yes Then Exit Sub
         For Each QKey As clsMacroQuickKey In colMacroQuickKeys
             If QKey.Category = cboMacroHotKeysCategory.Text Then
-                ' Removes the macros stored under "QuickButtons" for buttons 1 to 5. For category
+                ' Removes the macros stored under "QuickButtons" for buttons 1 to 10. For category
                 ' "Kitchen" and group "Cabinets" the names are "Kitchen~Cabinets~1" through
-                ' "Kitchen~Cabinets~5". With an empty category they are "Cabinets~1" and so on.
-                For i As Integer = 1 To 5
-                    Dim S As String = IIf(QKey.Category.Length > 0, QKey.Category & "~" & QKey.Group & "~" & CStr(i), QKey.Group & "~" & CStr(i))
+                ' "Kitchen~Cabinets~10". With an empty category they are "~Cabinets~1" and so on.
+                For i As Integer = 1 To 10
+                    Dim S As String = QKey.Category & "~" & QKey.Group & "~" & CStr(i)
                     DeleteMacro("QuickButtons", S)
                 Next
                 DeleteMacroQuickKey(QKey.Category, "", 0)
@@ -398,6 +399,7 @@ NextLine:
     Private Sub btnAddFixture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFixture.Click
         Dim f As New frmFixtures
         f.ShowDialog()
+        f.Dispose()
         DisplayResults()
     End Sub
 
@@ -412,6 +414,7 @@ NextLine:
             End If
         Next
         f.ShowDialog()
+        f.Dispose()
         DisplayResults()
     End Sub
 
