@@ -80,9 +80,9 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' VB's And does not short-circuit, so every condition in each If below is evaluated. The
-        ' room-cut test reads ftvwProject.SelectedNode.Level on every key press, and any exception
-        ' ends the handler in the empty Catch.
+        ' VB's And does not short-circuit, so every And condition in each If below is evaluated. The
+        ' room-cut test reads ftvwProject.SelectedNode.Level only when a node is selected, and any
+        ' exception ends the handler in the empty Catch.
         Try
             If e.KeyCode = Keys.F1 And TabPage2.Visible Then
                 btnMacro.PerformClick()
@@ -112,7 +112,7 @@ Partial Public Class frmMain
             End If
 
             'cut
-            If e.Control And e.KeyCode = Keys.X And ftvwProject.Focused And ftvwProject.SelectedNode.Level = 1 Then
+            If e.Control And e.KeyCode = Keys.X And ftvwProject.Focused AndAlso ftvwProject.SelectedNode IsNot Nothing AndAlso ftvwProject.SelectedNode.Level = 1 Then
                 DeleteMyRoom()
             End If
 
