@@ -208,7 +208,7 @@ Partial Public Class frmMain
                 ' VB Collection indexes start at 1, so this is the first building.
                 myBuilding = CType(myProject.Buildings.Item(1), clsBuilding)
                 lblRoom.Text = myBuilding.Name
-            Else
+            ElseIf myBuilding Is Nothing Then
                 lblRoom.Text = ""
             End If
         Catch
