@@ -21,7 +21,7 @@ Partial Public Class frmMain
         End Try
 
         ' A unit can only be added under a top-level (building) node.
-        If Me.ftvwProject.SelectedNode.Level <> 0 Then
+        If Me.ftvwProject.SelectedNode Is Nothing OrElse Me.ftvwProject.SelectedNode.Level <> 0 Then
             MsgBox("Select a Building first", MsgBoxStyle.Exclamation, "Add a Unit")
             Exit Sub
         End If
@@ -103,6 +103,7 @@ Partial Public Class frmMain
             SaveCompleteToolStripMenuItem.Visible = True
             SaveWarningToolStripMenuItem.Visible = False
             oFrm.ShowDialog()
+            oFrm.Dispose()
             myProject.Load(True, False)
 
             Call BuildTreeView()
@@ -125,6 +126,7 @@ Partial Public Class frmMain
         ' frmOffset works on the shared myOffset, so myOffset must be set up before the dialog
         ' opens.
         NewOffset.ShowDialog()
+        NewOffset.Dispose()
         DisplayExteriorWalls(myRoom)
     End Sub
 
@@ -139,6 +141,7 @@ Partial Public Class frmMain
             If oRoom.Name = Me.lvwOffsets.SelectedItems(0).Text Then myOffset = oRoom
         Next
         NewOffset.ShowDialog()
+        NewOffset.Dispose()
         DisplayExteriorWalls(myRoom)
     End Sub
 
@@ -169,7 +172,8 @@ Partial Public Class frmMain
             oCalcs.Room = myRoom
             oCalcs.ShowDialog()
             oCalcs.Dispose()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Room Calculations")
         End Try
     End Sub
 
