@@ -53,7 +53,7 @@ Public Class frmManageSharing
                 rdr.Close()
                 rdr = Nothing
             Catch ex As Exception
-
+                MsgBox("The sharing groups could not all be loaded: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Sharing Groups")
             End Try
         End Using
         ' The reload leaves nothing selected, so the action buttons start disabled until
@@ -111,7 +111,7 @@ Public Class frmManageSharing
                 c.Parameters.AddWithValue("@ManagedBy", modMain.mySettings.CustomerNo)
                 c.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox("The group could not be renamed: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Rename Group")
             End Try
         End Using
 
@@ -139,6 +139,7 @@ Public Class frmManageSharing
                 c.Parameters.AddWithValue("@ManagedBy", modMain.mySettings.CustomerNo)
                 c.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("The group could not be deleted: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Delete Group")
             End Try
         End Using
     End Sub
@@ -165,6 +166,7 @@ Public Class frmManageSharing
                 c.Parameters.AddWithValue("@ManagedBy", modMain.mySettings.CustomerNo)
                 c.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("The group could not be created: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Add Group")
             End Try
         End Using
     End Sub
@@ -225,6 +227,7 @@ Public Class frmManageSharing
         ' The group row must exist before its membership is edited. The list is reloaded last so
         ' the member counts include those edits.
         AddSharingGroup(NewName)
+        If Not modCloud.GroupNameExists(NewName, modMain.mySettings.CustomerNo) Then Exit Sub
         EditMemberships(NewName)
         DisplayMemberships()
     End Sub
