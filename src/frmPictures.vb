@@ -62,10 +62,10 @@ Public Class frmPictures
                 btnApply.Enabled = False
             End If
         End If
-        If e.Control And e.KeyCode = Keys.X Then
+        If e.Control And e.KeyCode = Keys.X And Not TypeOf Me.ActiveControl Is TextBox Then
             DeleteImages()
         End If
-        If e.KeyCode = Keys.Delete Then
+        If e.KeyCode = Keys.Delete And Not TypeOf Me.ActiveControl Is TextBox Then
             DeleteImages()
         End If
     End Sub
@@ -174,7 +174,17 @@ Public Class frmPictures
     ''' lost on every rebuild, including each resize.
     ''' </summary>
     Private Sub DisplayImages()
+        Dim oldPanels(Me.pnlFlow.Controls.Count - 1) As Control
+        Me.pnlFlow.Controls.CopyTo(oldPanels, 0)
         Me.pnlFlow.Controls.Clear()
+        For Each oldPnl As Control In oldPanels
+            For Each child As Control In oldPnl.Controls
+                If TypeOf child Is PictureBox AndAlso CType(child, PictureBox).Image IsNot Nothing Then
+                    CType(child, PictureBox).Image.Dispose()
+                End If
+            Next
+            oldPnl.Dispose()
+        Next
         Try
             For Each clsIm As clsImage In colImages
                 Try
@@ -201,12 +211,9 @@ Public Class frmPictures
                             pic.SetBounds(15, 5, 104, 90)
                             pic.SizeMode = PictureBoxSizeMode.Zoom
                             'Image.FromFile will lock file (so it cannot be changed)
-                            Dim fs As System.IO.FileStream = New System.IO.FileStream(fi.FullName, IO.FileMode.Open, IO.FileAccess.Read)
-                            pic.Image = System.Drawing.Image.FromStream(fs)
-                            fs.Close()
+                            pic.Image = LoadOriginalImage(fi.FullName)
 
 
-                            fs = Nothing
                             ' Holds "path|title" for ShowZoom, EditImage, DeleteImages and
                             ' ShrinkImages.
                             pic.Tag = fi.FullName & "|" & clsIm.Title
@@ -355,7 +362,8 @@ Public Class frmPictures
             Dim fs As New System.IO.FileStream(SavePath, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
-        Catch
+        Catch ex As Exception
+            MsgBox("Failed to save picture '" & SavePath & "'" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Save Picture Failed")
         End Try
     End Sub
 
@@ -433,7 +441,7 @@ Public Class frmPictures
                     Next
                 End If
                 LastSelectedImage = Selected
-                Exit Sub
+                Exit Try
             End If
 
             If sender.GetType().Name = "PictureBox" Then
@@ -680,7 +688,6 @@ Public Class frmPictures
                                 Dim parts() As String = Split(child.Tag, "|")
                                 img = LoadOriginalImage(parts(0))
                                 ReduceImage(img, 0.5)
-                                System.IO.File.Delete(parts(0))
                                 SaveResizedImage(img, parts(0))
                             Catch ex As Exception
 
