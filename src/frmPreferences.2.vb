@@ -46,6 +46,13 @@ Partial Public Class frmPreferences
             End If
         End If
 
+        If Not IsNumeric(txtUsagePercent.Text) Or Not IsNumeric(txtRecentDays.Text) Then
+            MsgBox("Usage percent and recent days must be numeric values", MsgBoxStyle.Exclamation, "Data Error")
+            Me.Enabled = True
+            Me.Cursor = Cursors.Arrow
+            Exit Sub
+        End If
+
         If chkAutoBuilding.Checked = True Then
             SavePreference("G1", txtNewProjectBuilding.Text, False)
         Else
