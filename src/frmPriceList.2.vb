@@ -212,7 +212,7 @@ Partial Public Class frmPriceList
                 dr.Close()
                 dr = Nothing
             Catch ex As Exception
-
+                MsgBox("Unable to load all codes" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
 
         End Using
