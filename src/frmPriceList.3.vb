@@ -67,7 +67,7 @@ Partial Public Class frmPriceList
                                     ' comes before the node add, so once "?" exists, the
                                     ' duplicate-key error jumps to the empty Catch and no second
                                     ' "?" node is made.
-                                    If Sub2.Length = 0 Then
+                                    If Trim(Sub2).Length = 0 Then
                                         Sub2 = "?"
                                         colCodes.Add(Sub1 & "|" & Sub2, Sub1 & "|" & Sub2)
                                         tvwCodes.Nodes.Item(Sub1).Nodes.Add(Sub2, Sub2)
@@ -96,7 +96,7 @@ Partial Public Class frmPriceList
                     ' selected section.
                     pnlTreeView.Left = lvwSections.Left + lvwSections.Columns(0).Width
                     pnlTreeView.Width = lvwSections.Columns(1).Width
-                    pnlTreeView.Top = lvwSections.SelectedItems(0).Bounds.Y
+                    If lvwSections.SelectedItems.Count > 0 Then pnlTreeView.Top = lvwSections.SelectedItems(0).Bounds.Y
                     ' Clamped inside the section list. A panel taller than the list is pinned to
                     ' its top and cut to its height.
                     If pnlTreeView.Top + pnlTreeView.Height > lvwSections.Top + lvwSections.Height Then pnlTreeView.Top = lvwSections.Top + lvwSections.Height - pnlTreeView.Height
@@ -112,7 +112,7 @@ Partial Public Class frmPriceList
                 End If
 
             Catch ex As Exception
-
+                MsgBox("Unable to build the code list" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
 
         End Using
@@ -409,6 +409,7 @@ Partial Public Class frmPriceList
             myItemInfo.lblLongDescription.Text = vLongDescription
             myItemInfo.KeyWords = CStr(dgvCodes.SelectedRows(0).Cells(2).Value)
             myItemInfo.ShowDialog()
+            myItemInfo.Dispose()
         End If
 
         If e.KeyCode = Keys.Insert And dgvCodes.SelectedRows.Count > 0 Then
