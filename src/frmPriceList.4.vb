@@ -585,7 +585,7 @@ Partial Public Class frmPriceList
         frm.txtSection.Text = ""
         frm.txtSection.Tag = Nothing
         frm.txtDescription.Text = ""
-        frm.ShowDialog()
+        If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' A new section has no codes, so it is only listed when Show All Codes is checked.
         MsgBox("Your new Section is empty and has no Codes. To show it in the Sections list, please check the 'Show All Codes' option", _
