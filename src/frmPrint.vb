@@ -330,8 +330,8 @@ Public Class frmPrint
             MsgBox("iScope cannot create the PDF report file." & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "If you have the PDF open in another window, please close it and try again", MsgBoxStyle.Exclamation, "Error")
         End Try
 
-        Me.Enabled = True
 PDFDone:
+        Me.Enabled = True
 
         Return mySavedPDFPath
 
@@ -538,6 +538,7 @@ PDFDone:
                         Size = gfx.MeasureString(Mid(PL, iLast, ip - iLast), UserPrintFont)
 
                         If Size.Width > (right_margin - left_margin) Then
+                            If PrevSpace < iLast Then PrevSpace = ip
                             ReDim Preserve PrintLines(iLines)
                             PrintLines(iLines) = Trim(Mid(PL, iLast, PrevSpace - iLast))
                             iLast = PrevSpace + 1
@@ -758,6 +759,7 @@ PDFDone:
         x = left_margin
         y += 40
 
+        If Not imageCompany Is Nothing Then imageCompany.Dispose()
         imageCompany = Nothing
     End Sub
 
@@ -825,7 +827,7 @@ PDFDone:
             If Not Buildings.Contains(B.Name) Then
                 Buildings.Add(B.Name, B.Name)
 
-                If myProject.Buildings.Count > 1 And Buildings.Count > 1 Then
+                If myProject.Buildings.Count > 1 And Buildings.Count > 1 And B.Rooms.Count > 0 Then
 
                     ' FirstPage keeps the page made above for the first building that has rooms,
                     ' instead of closing it blank.
@@ -875,17 +877,17 @@ PDFDone:
                         End If
 
                     Next
-                    ' Only after the last building does the final page get its footer and close.
-                    ' Earlier buildings leave that to the next building's page break.
-                    If myProject.Buildings.Count = Buildings.Count Then
-                        Footer(ThePage, theGraphic)
-                        ThePage.Close()
-                    End If
 
                 End If
             End If
 
         Next
+        ' Only after the last building does the final page get its footer and close.
+        ' Earlier buildings leave that to the next building's page break.
+        If FirstPage = False Then
+            Footer(ThePage, theGraphic)
+            ThePage.Close()
+        End If
 
     End Sub
 
@@ -936,7 +938,7 @@ PDFDone:
 
 
         If R.ShowMeasurementsInReport Then
-            If R.decHeight > 0 And R.decWidth > 0 And R.decHeight > 0 Then
+            If R.decLength > 0 And R.decWidth > 0 And R.decHeight > 0 Then
                 ' Long names push the right-aligned measurements to the next line so they do not
                 ' overlap the name. The length includes the building prefix even when there is
                 ' only one building.
@@ -1172,9 +1174,8 @@ PDFDone:
                 ' print. Both use 6-point italic.
                 If T.NotesInternal Then
                     If chkInternalNotes.Checked Then
-                        T.Notes = "Internal use only : " & T.Notes
                         NewDetailLine(document, gfx, page, RoomName, x, y, True, False)
-                        PrintWithWordWrap(gfx, T.Notes, x, y, FontSmallerItalic)
+                        PrintWithWordWrap(gfx, "Internal use only : " & T.Notes, x, y, FontSmallerItalic)
                     End If
                 Else
                     NewDetailLine(document, gfx, page, RoomName, x, y, True, False)
@@ -1233,7 +1234,8 @@ PDFDone:
             Next
             Dim CurrentLine As Integer = 0
             Line = 0
-            Remainder = ""
+            Remainder = Mid(OriginalDescription, Chars + 1)
+            S(CurrentLine) = Mid(OriginalDescription, 1, Chars)
             Dim SplitLine As Integer
             For SplitLine = Chars To 1 Step -1
                 If Mid(OriginalDescription, SplitLine, 1) = " " Then
@@ -1352,6 +1354,7 @@ PDFDone:
         TotalLabTaxable = 0
         TotalOverhead = 0
         TotalProfit = 0
+        TotalSubjectToOP = 0
         For Each B As clsBuilding In myProject.Buildings
             For Each R As clsRoom In B.Rooms
                 R.Calculate()
@@ -1419,10 +1422,12 @@ PDFDone:
                     If T.Dep > 0 Then
                         fLabDep = T.LabRCV - T.LabACV
                         fMatDep = T.MatRCV - T.MatACV
-                        If myProject.SalesTaxRate > 0 Then
+                        If myProject.SalesTaxRate > 0 And T.ApplyTax Then
                             TotalDepAfterTax += fMatDep + ((T.MatRCV * myProject.SalesTaxRate) / 100 * T.Dep / 100)
                             If myProject.SalesTaxApplyBoth Then
                                 TotalDepAfterTax += fLabDep + ((T.LabRCV * myProject.SalesTaxRate) / 100 * T.Dep / 100)
+                            Else
+                                TotalDepAfterTax += fLabDep
                             End If
                         Else
                             TotalDepAfterTax += fMatDep + fLabDep
@@ -1917,7 +1922,7 @@ PDFDone:
         ' BuildTotals must rebuild it before another report.
         While colCodeTotals.Count <> 0
 
-            STot = New clsReportTotals
+            STot = colCodeTotals(1)
 
             For Each TheTotals In colCodeTotals
 
@@ -2284,10 +2289,12 @@ PDFDone:
     ''' </summary>
     Private Sub btnPDF_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPDF.Click
         Dim sPDFSaved As String
+        Dim bAsked As Boolean = False
 
         For Each B As clsBuilding In myProject.Buildings
             For Each R As clsRoom In B.Rooms
                 If R.IsDirty Then
+                    bAsked = True
                     If MsgBox("Do you want to save your changes before printing ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Save first?") = MsgBoxResult.Yes Then
                         SaveAllData()
                         Exit For
@@ -2296,11 +2303,14 @@ PDFDone:
                     End If
                 End If
             Next
+            If bAsked Then Exit For
         Next
         Me.PicturesOnly = False
         sPDFSaved = MakePDFReport(True)
 
-        If Me.chkOpenPDF.Checked Then
+        If sPDFSaved.Length = 0 Then
+            ' Nothing was saved
+        ElseIf Me.chkOpenPDF.Checked Then
             Try
                 ' Opens the file with its associated program; a failure is ignored.
                 System.Diagnostics.Process.Start(sPDFSaved)

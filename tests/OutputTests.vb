@@ -24,6 +24,16 @@ Public Class OutputTests
         Dim pdf As String = PdfOfSmallEstimate()
         Assert.True(File.Exists(pdf), pdf)
         Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+
+        ' Internal notes print with their label when asked for; the item keeps its own notes.
+        Dim t As clsTask = LoadPriceListItem(P_ConnectionString, "DRY", "DRY12")
+        t.Qty = 1 : t.Notes = "Check joists" : t.NotesInternal = True
+        CType(CType(myProject.Buildings(1), clsBuilding).Rooms("Den"), clsRoom).colTasks.Add(t, "T0")
+        Dim f As New frmPrint
+        f.chkInternalNotes.Checked = True
+        Answering(AddressOf Dismiss, Sub() pdf = f.MakePDFReport(False))
+        Assert.True(File.Exists(pdf), pdf)
+        Assert.Equal("Check joists", t.Notes)
     End Sub
 
     <Fact>
