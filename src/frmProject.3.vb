@@ -199,7 +199,7 @@ Partial Public Class frmProject
         lvwProjects.Top = pnlCloud.Top + pnlCloud.Height
         lvwProjects.Height = Me.Height - 175 - pnlCloud.Height
         pnlCloud.Visible = True
-        cboProjectsType.SelectedIndex = 0
+        If bLoading Then cboProjectsType.SelectedIndex = 0
         lvwCloud.Top = lvwProjects.Top
         lvwCloud.Width = lvwProjects.Width
         lvwCloud.Height = lvwProjects.Height
@@ -253,7 +253,7 @@ Partial Public Class frmProject
             fpw.Hide()
             Dim fL = New frmLogon
             If myPreferences.iScopeLogon = 1 Then fL.grpPassword.Visible = False
-            If fL.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+            If fL.ShowDialog <> Windows.Forms.DialogResult.OK Then fL.Dispose() : Me.Dispose() : Exit Sub
             fL.Dispose()
         End If
 
