@@ -333,6 +333,7 @@ Partial Public Class frmProject
 
         ExportDBPath = myPath & "\" & DBName
         ExportPath = fExprt.txtBackUpPath.Text
+        fExprt.Dispose()
 
         fpwExport = New frmPleaseWait
         fpwExport.Show()
@@ -374,11 +375,11 @@ Partial Public Class frmProject
                     sNewEstimateName = sEstimateName
                 End If
 
-                ' Any answer but Yes ends the whole import, and nothing queued so far is passed to
-                ' bgwImport.
+                ' Any answer but Yes stops the import at this file; estimates queued so far are
+                ' still passed to bgwImport.
                 If ProjectExists(sNewEstimateName) > -1 Then
                     If MsgBox("You already have an Estimate with this name" & vbCrLf & sNewEstimateName & vbCrLf & "Do you want to overwrite it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Import Estimate") <> MsgBoxResult.Yes Then
-                        Exit Sub
+                        Exit For
                     End If
                 End If
 
@@ -398,7 +399,7 @@ Partial Public Class frmProject
                 Dim mdbfiles() As IO.FileInfo = DirSelect.GetFiles("*.mdb")
                 If mdbfiles.Length = 0 Then
                     MsgBox("Import error. No MDB file exists in import file" & vbCrLf & sFile, MsgBoxStyle.Exclamation, "Import failed")
-                    Exit Sub
+                    Exit For
                 Else
                     ' When several MDB files are present, only the first is used.
                     sMDBPath = mdbfiles(0).FullName
@@ -412,7 +413,7 @@ Partial Public Class frmProject
 
                 If sEstimate.Length = 0 Then
                     MsgBox("Import error. The ZIP file does not contain an iScope estimate" & vbCrLf & sFile, MsgBoxStyle.Exclamation, "Import failed")
-                    Exit Sub
+                    Exit For
                 End If
 
                 ' This prompt appears only when no suffix is in use, because the name stored in
@@ -420,13 +421,14 @@ Partial Public Class frmProject
                 If ProjectExists(sEstimate) > -1 Then
                     If sEstimateName = sNewEstimateName Then
                         If MsgBox("You already have an Estimate with this name" & vbCrLf & sEstimate & vbCrLf & "Do you want to overwrite it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Import Estimate") <> MsgBoxResult.Yes Then
-                            Exit Sub
+                            Exit For
                         End If
                     End If
                 End If
 
                 ' From here the name comes from the database rather than the file name, so the
                 ' suffix is applied again.
+                Dim sPromptedName As String = sNewEstimateName
                 sEstimateName = sEstimate
 
                 If Trim(fImp.txtSuffix.Text).Length > 0 Then
@@ -435,12 +437,18 @@ Partial Public Class frmProject
                     sNewEstimateName = sEstimateName
                 End If
 
+                If sNewEstimateName <> sEstimateName AndAlso sNewEstimateName <> sPromptedName AndAlso ProjectExists(sNewEstimateName) > -1 Then
+                    If MsgBox("You already have an Estimate with this name" & vbCrLf & sNewEstimateName & vbCrLf & "Do you want to overwrite it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Import Estimate") <> MsgBoxResult.Yes Then
+                        Exit For
+                    End If
+                End If
+
                 ' This check runs before the folder delete and move below. A name whose folder
                 ' would not sit directly in myPath, such as one containing a path separator,
                 ' aborts the import.
                 If Not IsEstimateFolderInBase(myPath & "\E_" & sNewEstimateName) Then
                     MsgBox("Import error. The estimate name in the import file is not valid" & vbCrLf & sFile, MsgBoxStyle.Exclamation, "Import failed")
-                    Exit Sub
+                    Exit For
                 End If
 
                 Try
@@ -455,7 +463,7 @@ Partial Public Class frmProject
                     IO.Directory.Move(sHoldFolder, myPath & "\E_" & sNewEstimateName)
                 Catch ex As Exception
                     MsgBox("Error in import - directory move failed" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Error")
-                    Exit Sub
+                    Exit For
                 End Try
 
                 ' The MDB path is found again because the files now live in the moved folder.
