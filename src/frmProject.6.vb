@@ -123,10 +123,10 @@ Partial Public Class frmProject
             Next
         End If
 
-        ' Both cloud items are switched on here whatever the cloud selection, then any selected
-        ' cloud row drawn in red turns them off again.
-        DownloadACopyOfThisEstimateToolStripMenuItem.Enabled = True
-        DeleteThisEstimateFromCloudSharingToolStripMenuItem.Enabled = True
+        ' Both cloud items are switched on here when at least one cloud row is selected, then any
+        ' selected cloud row drawn in red turns them off again.
+        DownloadACopyOfThisEstimateToolStripMenuItem.Enabled = IIf(lvwCloud.SelectedItems.Count > 0, True, False)
+        DeleteThisEstimateFromCloudSharingToolStripMenuItem.Enabled = IIf(lvwCloud.SelectedItems.Count > 0, True, False)
         For Each li As ListViewItem In lvwCloud.SelectedItems
             If li.ForeColor = Drawing.Color.Red Then
                 DownloadACopyOfThisEstimateToolStripMenuItem.Enabled = False
