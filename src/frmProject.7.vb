@@ -114,8 +114,8 @@ Partial Public Class frmProject
                     Count = FileStream.Read(buffer, 0, buffer.Length)
                     Do While Count > 0
                         ZipFileStream.Write(buffer, 0, Count)
-                        Count = FileStream.Read(buffer, 0, buffer.Length)
                         CurrentProgress = CurrentProgress + Count
+                        Count = FileStream.Read(buffer, 0, buffer.Length)
                         ' The percentage is bytes counted over the total. For example, 8192 of
                         ' 20480 gives 40.
                         bgwExport.ReportProgress(CInt((CurrentProgress / TotalProgress) * 100))
@@ -127,6 +127,14 @@ Partial Public Class frmProject
                 ZipFileStream.Finish()
                 ZipFileStream.Close()
             Catch ex
+                Try
+                    If FileStream IsNot Nothing Then FileStream.Close()
+                Catch
+                End Try
+                Try
+                    If ZipFileStream IsNot Nothing Then ZipFileStream.Close()
+                Catch
+                End Try
                 ' In Upload mode a report of 100 hides the wait form, so this message box is not
                 ' hidden behind it.
                 bgwExport.ReportProgress(100)
@@ -179,6 +187,7 @@ Partial Public Class frmProject
         Dim Serial As Long
         Dim sqq As String
         Dim CloudProject As clsProject
+        Dim MoveFailures As Integer
 
         Select Case ExportAction
             Case "Export"
@@ -196,11 +205,13 @@ Partial Public Class frmProject
                                 File.Move(s, ExportPath & "\" & fi.Name)
                             End If
                         Catch ex
+                            MoveFailures = MoveFailures + 1
+                            MsgBox("Failed to copy '" & fi.Name & "' to the export folder. Error: " & ex.Message, MsgBoxStyle.Critical, "Export Error")
                         End Try
                     Next
                 End If
-                If colExportFiles.Count > 0 Then
-                    MsgBox(colExportFiles.Count & " estimate(s) have been successfully exported", MsgBoxStyle.Information, "Export complete")
+                If colExportFiles.Count - MoveFailures > 0 Then
+                    MsgBox(colExportFiles.Count - MoveFailures & " estimate(s) have been successfully exported", MsgBoxStyle.Information, "Export complete")
                 Else
                     MsgBox("No estimates have been exported", MsgBoxStyle.Exclamation, "Export failed")
                 End If
@@ -251,6 +262,7 @@ Partial Public Class frmProject
                     frmShare.lvwShareWith.Items(frmShare.lvwShareWith.Items.Count - 1).Tag = SharingUser.ID
                 Next SharingUser
                 If frmShare.ShowDialog <> DialogResult.OK Then
+                    frmShare.Dispose()
                     fpwExport.Dispose()
                     Exit Sub
                 End If
@@ -316,6 +328,7 @@ Partial Public Class frmProject
                             Else
                                 'On to the next user name in the list (ie the next person who the project must be shared with)
                                 sqq = sqq & "|" & SharingUser.ID
+                                i = i + 1
                             End If
                         Next
                     Loop
@@ -595,8 +608,9 @@ Partial Public Class frmProject
         If colImportList.Count > 0 Then
             ImportAction = "Download"
             bgwImport.RunWorkerAsync()
+        Else
+            fpwExport.Dispose()
         End If
-        fpwExport.Dispose()
     End Sub
 
     ''' <summary>
