@@ -181,10 +181,11 @@ Partial Public Class frmProject
 	End Sub
 
 	Private Sub bgwStats_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwStats.DoWork
-		' Runs on a background thread and reads the shared myProject, so that variable must not be
-		' replaced while the worker runs.
-		DeleteSharedStats(myProject.ProjectName)
-		UpdateEstimateSharedData(myProject)
+		' Runs on a background thread, so it takes one reference to the shared myProject and
+		' uses that same estimate for both calls.
+		Dim statsProject As clsProject = myProject
+		DeleteSharedStats(statsProject.ProjectName)
+		UpdateEstimateSharedData(statsProject)
 	End Sub
 
 	Private Sub chkDisplayColumns_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDisplayColumns.SelectedIndexChanged
