@@ -98,7 +98,7 @@ Public Class frmPublish
 
                 Try
                     'Ziplevel is set to 9, which is maximum compression.
-                    Dim Zipper As New ZipOutputStream(File.Create(ZFilename))
+                    Using Zipper As New ZipOutputStream(File.Create(ZFilename))
                     Zipper.SetLevel(9)
 
                     ' VB array bounds are inclusive, so this buffer holds 4097 bytes.
@@ -116,6 +116,7 @@ Public Class frmPublish
                         ZFile.DateTime = DateTime.Now
                         Zipper.PutNextEntry(ZFile)
                         ReadFile = File.OpenRead(Filename)
+                        Using ReadFile
                         SizeRead = 0
                         ' Using a fixed size buffer here makes no noticeable difference for output
                         ' but keeps a lid on memory usage.
@@ -125,11 +126,18 @@ Public Class frmPublish
                             SizeRead = ReadFile.Read(Buffer, 0, Buffer.Length)
                         Loop
                         ReadFile.Close()
+                        End Using
                     Next
                     Zipper.Finish()
                     Zipper.Close()
+                    End Using
                 Catch ex As Exception
+                    lblUploading.Visible = False
+                    Cursor = Cursors.Default
+                    btnClose.Enabled = True
+                    btnPublish.Enabled = True
                     MsgBox("Failed to ZIP up the pictures. Error: " & ex.Message, MsgBoxStyle.Critical, "ZIP Error")
+                    Exit Sub
                 End Try
                 lblUploading.Text = "Publishing pictures ZIP"
                 My.Application.DoEvents()
