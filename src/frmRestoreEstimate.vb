@@ -40,6 +40,7 @@ Public Class frmRestoreEstimate
                 myReader.Close()
                 myReader = Nothing
             Catch ex As Exception
+                MsgBox("Unable to read estimates from backup" + vbCrLf + ex.Message, MsgBoxStyle.Critical, "Database Error")
                 Exit Sub
             End Try
         End Using
@@ -84,10 +85,14 @@ Public Class frmRestoreEstimate
 
             'Take out a safety copy   
             Try
-                Dim sName As String = "iScope5_AutoBackUp_" & Format(Now, "yyMMdd") & "_" & Format(Now, "hhmmss") & ".mdb"
+                Dim sName As String = "iScope5_AutoBackUp_" & Format(Now, "yyMMdd") & "_" & Format(Now, "HHmmss") & ".mdb"
                 File.Copy(myPath & "\" & DBName, myPath & "\" & sName)
             Catch ex As Exception
-                'Ignore backup failure
+                'Do not go on without a safety copy of a database that is there
+                If File.Exists(myPath & "\" & DBName) Then
+                    MsgBox("Unable to take a safety copy of the database. Restore cancelled." + vbCrLf + ex.Message, MsgBoxStyle.Critical, "Error")
+                    Exit Sub
+                End If
             End Try
 
             'Now force restore of the entire database
@@ -118,10 +123,9 @@ Public Class frmRestoreEstimate
 
         'take out a safety copy
         Try
-            ' Format's "hh" is the 12-hour clock, so 14:05:09 gives "020509". A name that already
-            ' exists makes File.Copy throw, which is ignored, and the restore goes on without a
-            ' fresh safety copy.
-            Dim sName As String = "iScope5_AutoBackUp_" & Format(Now, "yyMMdd") & "_" & Format(Now, "hhmmss") & ".mdb"
+            ' A name that already exists makes File.Copy throw, which is ignored, and the restore
+            ' goes on without a fresh safety copy.
+            Dim sName As String = "iScope5_AutoBackUp_" & Format(Now, "yyMMdd") & "_" & Format(Now, "HHmmss") & ".mdb"
             File.Copy(myPath & "\" & DBName, myPath & "\" & sName)
         Catch ex As Exception
             'Ignore backup failure
@@ -150,11 +154,15 @@ Public Class frmRestoreEstimate
             ' Each estimate is exported from the backup, then imported from
             ' myPath\E_<name>\<name>.mdb. For example, "Kitchen" comes back as "Kitchen_Restored".
             If bDoRestore = True Then
-                'Export this Project to a temp Database
-                ExportDatabase(sProject, myPath & "\" & BackUpFile)
+                Try
+                    'Export this Project to a temp Database
+                    ExportDatabase(sProject, myPath & "\" & BackUpFile)
 
-                'Now import it back
-                ImportDatabase(myPath & "\E_" & sProject & "\" & sProject & ".mdb", sProject, sProject & "_Restored")
+                    'Now import it back
+                    ImportDatabase(myPath & "\E_" & sProject & "\" & sProject & ".mdb", sProject, sProject & "_Restored")
+                Catch ex As Exception
+                    k += 1
+                End Try
 
             End If
         Next j
