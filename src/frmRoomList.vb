@@ -161,9 +161,9 @@ Public Class frmRoomList
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' This test reads each list's SelectedItems; when all nine counts are zero, the warning
+        ' This test reads each list's CheckedItems; when all nine counts are zero, the warning
         ' shows, the form stays open and Cancelled keeps its value.
-        If lstRooms1.SelectedItems.Count = 0 And lstRooms2.SelectedItems.Count = 0 And lstRooms3.SelectedItems.Count = 0 And lstRooms4.SelectedItems.Count = 0 And lstRooms5.SelectedItems.Count = 0 And lstRooms6.SelectedItems.Count = 0 And lstRooms7.SelectedItems.Count = 0 And lstRooms8.SelectedItems.Count = 0 And lstRooms9.SelectedItems.Count = 0 Then
+        If lstRooms1.CheckedItems.Count = 0 And lstRooms2.CheckedItems.Count = 0 And lstRooms3.CheckedItems.Count = 0 And lstRooms4.CheckedItems.Count = 0 And lstRooms5.CheckedItems.Count = 0 And lstRooms6.CheckedItems.Count = 0 And lstRooms7.CheckedItems.Count = 0 And lstRooms8.CheckedItems.Count = 0 And lstRooms9.CheckedItems.Count = 0 Then
             MsgBox("You have no rooms selected", MsgBoxStyle.Exclamation, "Select Rooms")
             Exit Sub
         End If
