@@ -36,6 +36,7 @@ Public Class frmRoomNameAutoComplete
             Try
                 objConnection.Open()
             Catch ex As Exception
+                MsgBox("Could not open the database: " & ex.Message, MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End Try
             Try
@@ -55,6 +56,8 @@ Public Class frmRoomNameAutoComplete
                 objReader.Close()
                 objReader = Nothing
             Catch ex As Exception
+                btnApply.Enabled = False
+                MsgBox("Could not load the room list: " & ex.Message, MsgBoxStyle.Critical, Me.Text)
             End Try
         End Using
     End Sub
@@ -66,6 +69,8 @@ Public Class frmRoomNameAutoComplete
             Try
                 objConnection.Open()
             Catch ex As Exception
+                Me.Enabled = True
+                MsgBox("Could not open the database: " & ex.Message, MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End Try
             ' After removing ticked names, colRooms holds only the unticked ones to flag.
@@ -78,6 +83,7 @@ Public Class frmRoomNameAutoComplete
             prgApply.Visible = True
             prgApply.Maximum = colRooms.Count
             prgApply.Value = 0
+            Dim bFailed As Boolean = False
             For Each s As String In colRooms
                 Try
                     sSQL = "UPDATE Rooms SET DisableAutoSuggest = True WHERE RoomName=?"
@@ -85,11 +91,13 @@ Public Class frmRoomNameAutoComplete
                     objUpdateCommand.Parameters.AddWithValue("@RoomName", s)
                     objUpdateCommand.ExecuteNonQuery()
                 Catch ex As Exception
+                    bFailed = True
                 End Try
                 If prgApply.Value < prgApply.Maximum Then prgApply.Value += 1
                 ' Lets the progress bar repaint during the update loop.
                 Application.DoEvents()
             Next
+            If bFailed Then MsgBox("Some rooms could not be updated.", MsgBoxStyle.Exclamation, Me.Text)
         End Using
         Me.Close()
     End Sub
