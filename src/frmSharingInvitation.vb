@@ -13,14 +13,14 @@ Public Class frmSharingInvitation
         Dim iCounter As Integer
 
         ' The list is cleared first so a repeat load adds no duplicates. If the connection or
-        ' query fails, the list stays empty or partial with no message.
+        ' query fails, the list stays empty or partial and a message is shown.
         lstInvites.Items.Clear()
 
         Using Master As New SqlConnection(SQLConnectionString)
             Try
                 Master.Open()
             Catch myerror As Exception
-
+                MsgBox("Your cloud sharing invitations could not be loaded: " & myerror.Message, MsgBoxStyle.Exclamation, "Load failed")
                 Exit Sub
             End Try
             Try
@@ -34,6 +34,7 @@ Public Class frmSharingInvitation
                 MyReader.Close()
                 MyReader = Nothing
             Catch myerror As Exception
+                MsgBox("Your cloud sharing invitations could not be loaded: " & myerror.Message, MsgBoxStyle.Exclamation, "Load failed")
                 Exit Sub
             End Try
         End Using
@@ -50,11 +51,12 @@ Public Class frmSharingInvitation
 
         ' Every listed invite is written back. Checked ones are accepted and unchecked ones
         ' declined, so none stay pending.
+        Try
         For i = 0 To lstInvites.Items.Count - 1
             ' Each item's text is built in DisplayInvitesA as the group name followed by " -
             ' managed by". The first piece is the group name used as the update key, so both
             ' formats must change together.
-            MyStrings = Split(CStr(lstInvites.Items(i)), " - ")
+            MyStrings = Split(CStr(lstInvites.Items(i)), " - managed by ")
             If lstInvites.GetItemChecked(i) = True Then
                 'invite selected to be accepted
                 UpdateInviteA(MyStrings(0), True)
@@ -62,6 +64,10 @@ Public Class frmSharingInvitation
                 UpdateInviteA(MyStrings(0), False)
             End If
         Next
+        Catch myerror As Exception
+            MsgBox("Your cloud sharing invitations could not be updated: " & myerror.Message, MsgBoxStyle.Exclamation, "Update failed")
+            Exit Sub
+        End Try
 
         MsgBox("Your cloud sharing invitations have been updated", MsgBoxStyle.Information, "Update complete")
 
@@ -75,7 +81,7 @@ Public Class frmSharingInvitation
             Try
                 Master.Open()
             Catch myerror As Exception
-                Exit Sub
+                Throw
             End Try
             Try
                 If Accepted = True Then
@@ -90,6 +96,7 @@ Public Class frmSharingInvitation
                 cmd.Parameters.AddWithValue("@UserID", mySettings.CustomerNo)
                 cmd.ExecuteNonQuery()
             Catch myerror As Exception
+                Throw
             End Try
         End Using 'autmatically disposed
     End Sub
