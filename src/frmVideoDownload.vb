@@ -30,7 +30,7 @@ Public Class frmVideoDownload
         Me.prgFiles.Value = Me.iComplete
         For Each file As clsFile In colFiles
             TotalSize = TotalSize + file.Size
-            prgFiles.Maximum = CInt(TotalSize)
+            prgFiles.Maximum = CInt(Math.Min(TotalSize, CLng(Integer.MaxValue)))
         Next
         Me.Timer1.Enabled = True
     End Sub
@@ -94,7 +94,7 @@ DoItAgain:
                 If lAttempts > 0 Then
                     GoTo DoItAgain
                 End If
-                Return ""
+                Return "Failed to download file " & FileName & " : " & ex.Message
             End If
             DownloadFile = "Failed to download file " & FileName & " : " & ex.Message
         End Try
@@ -212,6 +212,7 @@ TryAgain:
             destinationStream = New FileStream(destinationFile, FileMode.Create)
             destinationStream.Write(buffer, 0, totalCount)
             destinationStream.Flush()
+            DecompressFile = True
         Catch ex As Exception
             MsgBox("Failed to decompress file '" & sourceFile & "'. Error: " & ex.Message)
         Finally
