@@ -130,7 +130,7 @@ Module modCloud
         oFile = Nothing
         Try
             oFile = New System.IO.FileStream(ZIPFile, FileMode.Open, FileAccess.Read)
-            ReDim ZIPContents(oFile.Length)
+            ReDim ZIPContents(oFile.Length - 1)
             oFile.Read(ZIPContents, 0, Convert.ToInt32(oFile.Length))
             oFile.Close()
         Catch ex As Exception
@@ -160,7 +160,7 @@ Module modCloud
 
             Try
                 If Inserting = True Then
-                    SQL = "UPDATE iScopeShares SET LastUploadDate='" & Now & "',LastUploadedBy=" & mySettings.CustomerNo & ",DownloadUsers=@DownloadUsers,Zipfile=@BinaryContents WHERE GroupName='" & ShareGroup & "' AND EstimateName='" & EstimateName & "' AND SerialNo=" & Serial
+                    SQL = "UPDATE iScopeShares SET LastUploadDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',LastUploadedBy=" & mySettings.CustomerNo & ",DownloadUsers=@DownloadUsers,Zipfile=@BinaryContents WHERE GroupName='" & ShareGroup & "' AND EstimateName='" & EstimateName & "' AND SerialNo=" & Serial
                     Command = New SqlCommand(SQL, SQLConnection)
                     Command.Parameters.AddWithValue("@DownloadUsers", If(ShareUsers, ""))
                     Command.Parameters.AddWithValue("@BinaryContents", SqlDbType.VarBinary)
@@ -168,7 +168,7 @@ Module modCloud
                     Command.Parameters("@BinaryContents").Value = ZIPContents
                     Command.ExecuteNonQuery()
                 Else
-                    SQL = "INSERT INTO iScopeShares (GroupName,EstimateName,SerialNo,LastUploadDate,LastUploadedBy,DownloadUsers,ZIPfile) VALUES ('" & ShareGroup & "','" & EstimateName & "'," & Serial & ",'" & Now & "'," & mySettings.CustomerNo & ",@DownloadUsers,@BinaryContents)"
+                    SQL = "INSERT INTO iScopeShares (GroupName,EstimateName,SerialNo,LastUploadDate,LastUploadedBy,DownloadUsers,ZIPfile) VALUES ('" & ShareGroup & "','" & EstimateName & "'," & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'," & mySettings.CustomerNo & ",@DownloadUsers,@BinaryContents)"
                     Command = New SqlCommand(SQL, SQLConnection)
                     'Now do the upload:
                     Command = New SqlCommand(SQL, SQLConnection)
@@ -213,7 +213,7 @@ Module modCloud
             End Try
             Try
                 Dim ExportFolder As String = Path.GetFullPath(myPath & "\Exports").TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
-                Dim ExportFile As String = Path.GetFullPath(myPath & "\Exports\" & "E_" & EstimateName & ".zip")
+                Dim ExportFile As String = Path.GetFullPath(myPath & "\Exports\" & "E_" & Replace(EstimateName, "''", "'") & ".zip")
                 If Not ExportFile.StartsWith(ExportFolder, StringComparison.OrdinalIgnoreCase) Then
                     Result = "Failed to download Estimate from cloud storage: the estimate name is not a valid file name"
                     Return Result
@@ -419,7 +419,7 @@ Module modCloud
             End Try
 
             Try
-                SQL = "UPDATE iScopeShares SET LastDownloadDate='" & Now & "',LastDownloadedBy=" & mySettings.CustomerNo & " WHERE GroupName='" & GroupName & "' AND EstimateName='" & EstimateName & "'"
+                SQL = "UPDATE iScopeShares SET LastDownloadDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',LastDownloadedBy=" & mySettings.CustomerNo & " WHERE GroupName='" & GroupName & "' AND EstimateName='" & EstimateName & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.ExecuteNonQuery()
             Catch ex As Exception
@@ -466,7 +466,7 @@ Module modCloud
             oFile = Nothing
             Try
                 oFile = New System.IO.FileStream(PDFFile, FileMode.Open, FileAccess.Read)
-                ReDim PDFBinaryContents(oFile.Length)
+                ReDim PDFBinaryContents(oFile.Length - 1)
                 oFile.Read(PDFBinaryContents, 0, Convert.ToInt32(oFile.Length))
                 oFile.Close()
             Catch ex As Exception
@@ -481,7 +481,7 @@ Module modCloud
             oFile = Nothing
             Try
                 oFile = New System.IO.FileStream(ImagesFile, FileMode.Open, FileAccess.Read)
-                ReDim Imagesbinarycontents(oFile.Length)
+                ReDim Imagesbinarycontents(oFile.Length - 1)
                 oFile.Read(Imagesbinarycontents, 0, Convert.ToInt32(oFile.Length))
                 oFile.Close()
             Catch ex As Exception
@@ -513,7 +513,7 @@ Module modCloud
             Try
                 If Publishinserting = True Then
                     If PDFFile.Length > 0 Then
-                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now & "',PDFFile=@PDFContents WHERE ID=" & Serial
+                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',PDFFile=@PDFContents WHERE ID=" & Serial
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@PDFContents", SqlDbType.VarBinary)
@@ -522,7 +522,7 @@ Module modCloud
                         Command.ExecuteNonQuery()
                     End If
                     If ImagesFile.Length > 0 Then
-                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now & "',Imagesfile=@PictureContents WHERE ID=" & Serial
+                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',Imagesfile=@PictureContents WHERE ID=" & Serial
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@PictureContents", SqlDbType.VarBinary)
@@ -532,7 +532,7 @@ Module modCloud
                     End If
                 Else
                     If PDFFile.Length > 0 Then
-                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,PDFFile) VALUES (" & Serial & ",'" & Now & "','" & DateAdd(DateInterval.Year, 1, Now) & "',@Password,@PDFContents)"
+                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,PDFFile) VALUES (" & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "','" & DateAdd(DateInterval.Year, 1, Now).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@Password,@PDFContents)"
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@Password", If(Password, ""))
@@ -542,7 +542,7 @@ Module modCloud
                         Command.ExecuteNonQuery()
                     End If
                     If ImagesFile.Length > 0 Then
-                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,Imagesfile) VALUES (" & Serial & ",'" & Now & "','" & DateAdd(DateInterval.Year, 1, Now) & "',@Password,@PictureContents)"
+                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,Imagesfile) VALUES (" & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "','" & DateAdd(DateInterval.Year, 1, Now).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@Password,@PictureContents)"
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@Password", If(Password, ""))
@@ -619,7 +619,7 @@ Module modCloud
                 Exit Sub
             End Try
             Try
-                SQL = "DELETE FROM iScopePublished WHERE ExpiryDate<'" & Date.Today & "'"
+                SQL = "DELETE FROM iScopePublished WHERE ExpiryDate<'" & Date.Today.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.ExecuteNonQuery()
             Catch ex2 As Exception
@@ -754,7 +754,7 @@ Module modCloud
                 Exit Function
             End Try
             Try
-                SQL = "SELECT EstimateID FROM Shared_Estimates WHERE ProjectName=@ProjectName AND StreetAddress=@StreetAddress"
+                SQL = "SELECT EstimateID FROM Shared_Estimates WHERE OwnerID=" & OwnerID & " AND ProjectName=@ProjectName AND StreetAddress=@StreetAddress"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
                 Command.Parameters.AddWithValue("@StreetAddress", If(StreetAddress, ""))
@@ -813,7 +813,7 @@ Module modCloud
             End Try
             Dim Inserting As Boolean = False
             Try
-                SQL = "SELECT EstimateID FROM Shared_Tasks WHERE ProjectName=@ProjectName AND Building=@Building AND RoomName=@RoomName AND TaskID=" & TaskID
+                SQL = "SELECT EstimateID FROM Shared_Tasks WHERE EstimateID=" & EstimateID & " AND ProjectName=@ProjectName AND Building=@Building AND RoomName=@RoomName AND TaskID=" & TaskID
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
                 Command.Parameters.AddWithValue("@Building", If(Building, ""))
@@ -826,9 +826,9 @@ Module modCloud
             End Try
             If Inserting = True Then
                 Try
-                    SQL = "UPDATE Shared_Tasks SET Section=@Section,Code=@Code,Process=@Process,Definition=@Definition,Quantifier=@Quantifier,Qty=" & Qty & _
-                                       ",Measure=@Measure,MaterialCostPer=" & MaterialCostPer & ",LaborCostPer=" & LaborCostPer & _
-                                       "," & "UserMaterialCostPer=" & UserMaterialCostPer & ",UserLaborCostPer=" & UserLaborCostPer & ",DepPercentage='" & DepPercentage & "',ApplyTax=@ApplyTax,ApplyOP=@ApplyOP WHERE EstimateID=" & EstimateID & " AND ProjectName=@ProjectName AND Building=@Building AND RoomName=@RoomName AND TaskID=" & TaskID
+                    SQL = "UPDATE Shared_Tasks SET Section=@Section,Code=@Code,Process=@Process,Definition=@Definition,Quantifier=@Quantifier,Qty=" & Qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
+                                       ",Measure=@Measure,MaterialCostPer=" & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",LaborCostPer=" & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
+                                       "," & "UserMaterialCostPer=" & UserMaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",UserLaborCostPer=" & UserLaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",DepPercentage='" & DepPercentage & "',ApplyTax=@ApplyTax,ApplyOP=@ApplyOP WHERE EstimateID=" & EstimateID & " AND ProjectName=@ProjectName AND Building=@Building AND RoomName=@RoomName AND TaskID=" & TaskID
                     Command = New SqlCommand(SQL, SQLConnection)
                     Command.Parameters.AddWithValue("@Section", If(Section, ""))
                     Command.Parameters.AddWithValue("@Code", If(Code, ""))
@@ -846,7 +846,7 @@ Module modCloud
                 End Try
             Else
                 Try
-                    SQL = "INSERT INTO Shared_Tasks (EstimateID,ProjectName,Building,RoomName,TaskID,Section,Code,Process,Definition,Quantifier,Qty,Measure,MaterialCostPer,LaborCostPer,UserMaterialCostPer,UserLaborCostPer,DepPercentage,ApplyTax,ApplyOP) VALUES(" & EstimateID & ",@ProjectName,@Building,@RoomName," & TaskID & ",@Section,@Code,@Process,@Definition,@Quantifier," & Qty & ",@Measure," & MaterialCostPer & "," & LaborCostPer & "," & UserMaterialCostPer & "," & UserLaborCostPer & "," & DepPercentage & ",@ApplyTax,@ApplyOP)"
+                    SQL = "INSERT INTO Shared_Tasks (EstimateID,ProjectName,Building,RoomName,TaskID,Section,Code,Process,Definition,Quantifier,Qty,Measure,MaterialCostPer,LaborCostPer,UserMaterialCostPer,UserLaborCostPer,DepPercentage,ApplyTax,ApplyOP) VALUES(" & EstimateID & ",@ProjectName,@Building,@RoomName," & TaskID & ",@Section,@Code,@Process,@Definition,@Quantifier," & Qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",@Measure," & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & UserMaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & UserLaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & DepPercentage & ",@ApplyTax,@ApplyOP)"
                     Command = New SqlCommand(SQL, SQLConnection)
                     Command.Parameters.AddWithValue("@ProjectName", If(ProjectName, ""))
                     Command.Parameters.AddWithValue("@Building", If(Building, ""))
@@ -1063,7 +1063,7 @@ Module modCloud
             Dim SQL As String
             Dim Command As SqlCommand
             Try
-                SQL = "SELECT UserID FROM iScopeBackups WHERE BackupTime='" & BackupTime & "'"
+                SQL = "SELECT UserID FROM iScopeBackups WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & BackupTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Dim DBReader As SqlDataReader = Command.ExecuteReader(CommandBehavior.Default)
                 BackupExistsInSQL = DBReader.HasRows
@@ -1081,7 +1081,7 @@ Module modCloud
         Dim oFile As System.IO.FileStream = Nothing
         Try
             oFile = New System.IO.FileStream(Replace(F.FullName, ".mdb", ".zip"), FileMode.Open, FileAccess.Read)
-            ReDim ZIPContents(oFile.Length)
+            ReDim ZIPContents(oFile.Length - 1)
             oFile.Read(ZIPContents, 0, Convert.ToInt32(oFile.Length))
             oFile.Close()
         Catch ex As Exception
@@ -1104,7 +1104,7 @@ Module modCloud
                 Exit Function
             End Try
             Try
-                SQL = "INSERT INTO iScopeBackUps (UserID,BackupTime,ZIPFile) VALUES (" & mySettings.CustomerNo & ",'" & BackupTime & "',@BinaryContents)"
+                SQL = "INSERT INTO iScopeBackUps (UserID,BackupTime,ZIPFile) VALUES (" & mySettings.CustomerNo & ",'" & BackupTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@BinaryContents)"
                 'Now do the upload:
                 Dim Command As SqlCommand = New SqlCommand(SQL, SQLConnection)
                 Command.Parameters.AddWithValue("@BinaryContents", SqlDbType.VarBinary)
@@ -1179,7 +1179,7 @@ Module modCloud
 
             End Try
             Try
-                SQL = "SELECT ZipFile FROM iScopeBackUps WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & BackUpTime & "'"
+                SQL = "SELECT ZipFile FROM iScopeBackUps WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & BackUpTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Dim DBReader As SqlDataReader = Command.ExecuteReader(CommandBehavior.Default)
                 Dim fs As FileStream
@@ -1191,11 +1191,11 @@ Module modCloud
                         fs.Write(binaryData, 0, binaryData.Length)
                         fs.Close()
                         fs = Nothing
+                        GetCloudBackup = True
                     End If
                 End While
                 DBReader.Close()
                 DBReader = Nothing
-                GetCloudBackup = True
             Catch ex As Exception
 
             End Try
@@ -1281,7 +1281,7 @@ Module modCloud
                 Return (False)
             End Try
             Try
-                SQL = "DELETE FROM Shared_With WHERE EstimateID NOT IN (SELECT EstimateID FROM Shared_Estimates WHERE OwnerID=" & mySettings.CustomerNo & ")"
+                SQL = "DELETE FROM Shared_With WHERE OwnerID=" & mySettings.CustomerNo
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.ExecuteNonQuery()
             Catch ex As Exception
