@@ -64,7 +64,7 @@ Partial Module modDB
                 rsData.Close()
                 rsData = Nothing
             Catch ex As Exception
-
+                MsgBox("Error in LoadMacroQuickKeys" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -134,7 +134,7 @@ Partial Module modDB
                 rsData.Close()
                 rsData = Nothing
             Catch ex As Exception
-
+                MsgBox("Error in SaveMacroQuickKey" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -159,7 +159,8 @@ Partial Module modDB
                 cmdDB.Parameters.AddWithValue("@NewCategory", If(NewCategory, ""))
                 cmdDB.Parameters.AddWithValue("@OldCategory", If(OldCategory, ""))
                 cmdDB.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in RenameMacroQuickKeyCategory" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
 
@@ -187,8 +188,8 @@ Partial Module modDB
                 cmdDB.Parameters.AddWithValue("@Category", If(Category, ""))
                 cmdDB.Parameters.AddWithValue("@OldGroup", If(OldGroup, ""))
                 cmdDB.ExecuteNonQuery()
-            Catch
-
+            Catch ex As Exception
+                MsgBox("Error in RenameMacroQuickKeyGroup" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -216,9 +217,9 @@ Partial Module modDB
                         If ButtonCount(Category, Group) > 1 Then
                             strSQL = "DELETE FROM QuickKeys WHERE [Category]=? AND [Group]=? AND QuickButtonNumber=" & ButtonNumber
                         Else
-                            ' This has no button-number filter. It is only reached when the group
-                            ' has at most one row.
-                            strSQL = "UPDATE QuickKeys SET QuickButtonText='', QuickButtonNumber=0, MacroGroup='',MacroName='' WHERE [Category]=? AND [Group]=?"
+                            ' It is only reached when the group has at most one row, and the
+                            ' button-number filter keeps it to that button's row.
+                            strSQL = "UPDATE QuickKeys SET QuickButtonText='', QuickButtonNumber=0, MacroGroup='',MacroName='' WHERE [Category]=? AND [Group]=? AND QuickButtonNumber=" & ButtonNumber
                         End If
                     ElseIf Len(Group) > 0 Then
                         strSQL = "DELETE FROM QuickKeys WHERE [Category]=? AND [Group]=?"
@@ -279,8 +280,8 @@ Partial Module modDB
 
                 rsData.Close()
                 rsData = Nothing
-            Catch
-
+            Catch ex As Exception
+                MsgBox("Error in ButtonCount" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
 
