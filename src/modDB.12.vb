@@ -34,8 +34,9 @@ Partial Module modDB
                 If rst.HasRows Then
                     'update
                     Try
-                        ' Memo only chooses the column for an update. The insert below always
-                        ' writes to PrefData, whatever Memo is.
+                        ' Memo chooses the column for this update and the insert below. With Memo the
+                        ' insert also writes an empty PrefData, as the load reads the memo only where
+                        ' PrefData is not null.
                         If Memo Then
                             sSQL = "UPDATE Preferences SET PrefDataMemo='" & PrefData & "' WHERE ID='" & ID & "'"
                         Else
@@ -52,7 +53,11 @@ Partial Module modDB
                 Else
                     'insert
                     Try
-                        sSQL = "INSERT INTO Preferences (ID,PrefData) VALUES ('" & ID & "','" & PrefData & "')"
+                        If Memo Then
+                            sSQL = "INSERT INTO Preferences (ID,PrefData,PrefDataMemo) VALUES ('" & ID & "','','" & PrefData & "')"
+                        Else
+                            sSQL = "INSERT INTO Preferences (ID,PrefData) VALUES ('" & ID & "','" & PrefData & "')"
+                        End If
                         dbCmd = New OleDb.OleDbCommand(sSQL, cn)
                         dbCmd.ExecuteNonQuery()
                     Catch ex As Exception
@@ -62,10 +67,11 @@ Partial Module modDB
                 End If
 
                 ' This is reached only when the select and the write both succeed. Any error from
-                ' the select itself falls into the empty Catch and is not reported.
+                ' the select itself is reported by the Catch below.
                 rst.Close()
                 rst = Nothing
             Catch ex As Exception
+                MsgBox("Error in SavePreference" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -244,17 +250,19 @@ Partial Module modDB
             End Try
 
             Try
-                ' The table is fully rewritten from colStandardFixtures. If this delete fails, the
-                ' error is ignored and the inserts below still run.
+                ' The table is fully rewritten from colStandardFixtures. If this delete fails, a
+                ' message is shown and nothing is written.
                 sSQL = "DELETE FROM StandardFixtures"
                 dbCmd = New OleDb.OleDbCommand(sSQL, cn)
                 dbCmd.ExecuteNonQuery()
 
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in SaveStandardFixtures" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
+                Exit Sub
             End Try
 
-            ' No transaction wraps the rewrite. The first failed insert shows a message and stops,
-            ' so only the fixtures before it are saved.
+            ' No transaction wraps the rewrite. A failed insert shows a message and the rest are
+            ' still saved.
             For Each cf In colStandardFixtures
                 If cf.Deleted = False Then
                     Try
@@ -266,7 +274,6 @@ Partial Module modDB
                         dbCmd.ExecuteNonQuery()
                     Catch ex As Exception
                         MsgBox("Error in SaveStandardFixtures" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
-                        Exit Sub
                     End Try
                 End If
             Next
@@ -327,15 +334,15 @@ Partial Module modDB
                 Dim rst As OleDb.OleDbDataReader = dbCmd.ExecuteReader(CommandBehavior.Default)
                 While rst.Read
                     c = New clsBillTo
-                    ' Each field is assigned straight from the row. A null column cannot convert
-                    ' to a string, so it stops the load with a message.
+                    ' Each field is assigned from the row. A null optional column is read as an
+                    ' empty string.
                     c.Name = rst("BillToName")
-                    c.Address = rst("Address")
-                    c.City = rst("City")
-                    c.State = rst("State")
-                    c.ZIP = rst("ZIP")
-                    c.BusinessPhone = rst("BusinessPhone")
-                    c.CellPhone = rst("CellPhone")
+                    c.Address = rst("Address") & ""
+                    c.City = rst("City") & ""
+                    c.State = rst("State") & ""
+                    c.ZIP = rst("ZIP") & ""
+                    c.BusinessPhone = rst("BusinessPhone") & ""
+                    c.CellPhone = rst("CellPhone") & ""
                     ' Contacts are keyed by name, so a repeated name stops the load at that row.
                     colBillTo.Add(c, c.Name)
                 End While
@@ -393,7 +400,9 @@ Partial Module modDB
 
                 rst.Close()
                 rst = Nothing
-            Catch
+            Catch ex As Exception
+                fpw.Hide()
+                MsgBox("Error in LoadProjects" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
 
@@ -446,12 +455,12 @@ Partial Module modDB
             End Try
 
             Try
-                ' Excluded is written into the SQL as the text True or False. A failed update is
-                ' not reported.
+                ' Excluded is written into the SQL as the text True or False.
                 sSQL = "UPDATE Processes SET Excluded=" & Excluded & " WHERE Code='" & Replace(Code, "'", "''") & "'"
                 dbCmd = New OleDb.OleDbCommand(sSQL, cn)
                 dbCmd.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in UpdateProcessCode" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
 
@@ -476,7 +485,8 @@ Partial Module modDB
                 sSQL = "INSERT INTO QCodes VALUES('" & Replace(QCode, "'", "''") & "','" & Replace(iScopeCode, "'", "''") & "')"
                 dbCmd = New OleDb.OleDbCommand(sSQL, cn)
                 dbCmd.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in AddQCode" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -494,11 +504,12 @@ Partial Module modDB
             End Try
 
             Try
-                ' Rows are matched on the QCode text as passed. Errors are not reported.
+                ' Rows are matched on the QCode text as passed.
                 sSQL = "DELETE FROM QCodes WHERE QCode='" & Replace(QCode, "'", "''") & "'"
                 dbCmd = New OleDb.OleDbCommand(sSQL, cn)
                 dbCmd.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in DeleteQCode" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub

@@ -33,6 +33,7 @@ Public Class ClassTests
                                          f.rdoDepBoth.Checked = True
                                          f.chkAutoBuilding.Checked = True
                                          f.txtNewProjectBuilding.Text = "Barn"
+                                         f.lstCustomerNameLabels.Items.Add("Insured")
                                          f.btnSave.PerformClick()
                                      End Sub)
         LoadPreferences()
@@ -41,6 +42,7 @@ Public Class ClassTests
         Assert.True(myPreferences.DefaultSalesTaxPlus)
         Assert.Equal(2, myPreferences.DepreciationModel)
         Assert.Equal("Barn", myPreferences.NewProjectBuildingName)
+        Assert.EndsWith("Insured", myPreferences.CustomerNameOptions)
 
         Dim again As New frmPreferences
         again.Show()
