@@ -375,8 +375,8 @@ Partial Friend Module modDB
                 Exit Sub
             End Try
 
-            ' Read errors are swallowed, and the source macro is deleted afterwards however many
-            ' items were copied.
+            ' A read or copy error is reported and stops the move before the source macro is
+            ' deleted.
             Try
                 'get macro code items and save to targetgroup
                 strSQL = "SELECT * FROM Macros WHERE MacroGroup=? AND MacroName=? ORDER BY ID"
@@ -398,6 +398,8 @@ Partial Friend Module modDB
                 drd.Close()
                 drd = Nothing
             Catch ex As Exception
+                MsgBox("Error in MoveMacro" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
+                Exit Sub
             End Try
 
             'delete from orig group incase this is a move
@@ -442,7 +444,7 @@ Partial Friend Module modDB
                 drd.Close()
                 drd = Nothing
             Catch ex As Exception
-
+                MsgBox("Error in CopyMacro" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
