@@ -19,13 +19,13 @@ Partial Module modDB
 
         ' Line breaks become "^" and pipes in free text become spaces, so each macro stays one
         ' line of 15 pipe-separated fields.
-        M.Notes = Replace(M.Notes, vbCrLf, "^")
-        sSQL = M.Group & "|" & sShortcut & "|" & M.Name & "|" & M.ID & "|" & M.Section & "|" & M.Code & "|" & M.Process & "|" & Replace(M.Definition, "|", " ") & "|" & M.Quantifier & "|" & M.Measure & "|" & M.MaterialCostPer & "|" & M.LaborCostPer & "|" & Replace(M.Notes, "|", " ") & "|" & Replace(M.NotesInternal, "|", " ") & "|" & M.Shortcut
+        Dim sNotes As String = Replace(M.Notes, vbCrLf, "^")
+        sSQL = M.Group & "|" & sShortcut & "|" & M.Name & "|" & M.ID & "|" & M.Section & "|" & M.Code & "|" & M.Process & "|" & Replace(Replace(M.Definition, vbCrLf, "^"), "|", " ") & "|" & M.Quantifier & "|" & M.Measure & "|" & M.MaterialCostPer & "|" & M.LaborCostPer & "|" & Replace(sNotes, "|", " ") & "|" & Replace(Replace(M.NotesInternal, vbCrLf, "^"), "|", " ") & "|" & M.Shortcut
         Try
-            ' A failed append is ignored, and the caller gets no sign of it.
+            ' A failed append shows a message.
             IO.File.AppendAllText(ExportPath, sSQL & vbCrLf)
         Catch ex As Exception
-
+            MsgBox("Failed to export macro" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Export Error")
         End Try
     End Sub
     Public Sub RenameMacro(ByVal MacroGroup As String, ByVal MacroName As String, ByVal NewName As String)
@@ -49,6 +49,7 @@ Partial Module modDB
                 Dim cmd As New OleDbCommand(sSQL, cn)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Failed to rename Macro" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
 
         End Using
