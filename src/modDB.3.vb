@@ -39,11 +39,13 @@ Partial Module modDB
                             cmdNew.ExecuteNonQuery()
                         Next
                     Catch ex As Exception
+                        MsgBox("Unable to move a quick key record" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Database Error")
                     End Try
                 Loop
                 om.Close()
                 om = Nothing
             Catch ex As Exception
+                MsgBox("Unable to move quick key data" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Database Error")
             End Try
         End Using
     End Sub
@@ -152,7 +154,8 @@ Partial Module modDB
             myProject.Save()
             myProject.TotalValue = TotalEstimatePlus
             myProject.UpdateTotalValue()
-        Catch
+        Catch ex As Exception
+            MsgBox("Unable to save all data" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Save Data Error")
         End Try
         fpw.Hide()
         For i = 0 To 9
@@ -185,17 +188,17 @@ Partial Module modDB
                 Exit Function
             End Try
             Try
-                sql = "SELECT TOP 1 ProjectName FROM Projects WHERE " &
-                  "ProjectName LIKE ? ORDER BY ProjectName DESC"
+                sql = "SELECT ProjectName FROM Projects WHERE " &
+                  "ProjectName LIKE ?"
                 cmd = New OleDbCommand(sql, ncon)
                 cmd.Parameters.AddWithValue("?", ProjectName & "%")
                 Dim om As OleDbDataReader = cmd.ExecuteReader(CommandBehavior.Default)
+                NextProjectSuffix = 1
                 Do While om.Read
-                    Dim RtnArray() As String = Split(om(0), "_")
-                    If UBound(RtnArray) > 0 Then
-                        NextProjectSuffix = RtnArray(1) + 1
-                    Else
-                        NextProjectSuffix = 1
+                    Dim RtnArray() As String = Split(Mid(om(0), Len(ProjectName) + 1), "_")
+                    Dim SuffixNo As Integer
+                    If UBound(RtnArray) = 1 AndAlso RtnArray(0) = "" AndAlso Integer.TryParse(RtnArray(1), SuffixNo) Then
+                        NextProjectSuffix = Math.Max(NextProjectSuffix, SuffixNo + 1)
                     End If
                 Loop
                 om.Close()
