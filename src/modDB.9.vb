@@ -59,8 +59,8 @@ Partial Module modDB
                         ' survives DeleteLogicalDeletes if it is saved again in between.
                         ' StatsShare is stored inverted: True is written as 0 and False as 1.
                         sql = "UPDATE Tasks SET [Section]='" & Section & "',Code='" & Code & "',[Process]='" & Process & "',Definition='" & Definition & "',Quantifier='" & Quantifier & "'," & _
-                            "RandomNumberCalc='" & RandomNumberCalc & "',Qty=" & Qty & ",Measure='" & Measure & "',UserMaterialCostPer=" & UserMaterialCostPer & ",UserLaborCostPer=" & UserLaborCostPer & "," & _
-                            "MaterialCostPer=" & MaterialCostPer & ",LaborCostPer=" & LaborCostPer & ",DepPercentage=" & Dep & "," & _
+                            "RandomNumberCalc='" & RandomNumberCalc & "',Qty=" & Qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",Measure='" & Measure & "',UserMaterialCostPer=" & UserMaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",UserLaborCostPer=" & UserLaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+                            "MaterialCostPer=" & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",LaborCostPer=" & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",DepPercentage=" & Dep & "," & _
                             "Notes='" & Notes & "',NotesInternal=" & IIf(NotesInternal = True, 1, 0) & ",ApplyTax=" & IIf(ApplyTax = True, 1, 0) & ",ApplyOP=" & IIf(ApplyOP = True, 1, 0) & ",StatsShare=" & IIf(StatsShare = True, 0, 1) & ",LogicalDelete=0 " & _
                             "WHERE ProjectName='" & ProjectName & "' AND Building='" & Building & "' AND RoomName='" & RoomName & "' " & _
                             "AND TaskID=" & TaskID
@@ -77,7 +77,7 @@ Partial Module modDB
                         ' is not set here.
                         sql = "INSERT INTO [Tasks] (ProjectName,Building,RoomName,TaskID,[Section],Code,[Process],Definition,[Quantifier],RandomNumberCalc,Qty,[Measure],MaterialCostPer,LaborCostPer,UserMaterialCostPer,UserLaborCostPer,DepPercentage,Notes,NotesInternal,ApplyTax,ApplyOP,StatsShare) " & _
                                 "VALUES ('" & ProjectName & "','" & Building & "','" & RoomName & "'," & TaskID & ",'" & Section & "','" & Code & "'," & _
-                                "'" & Process & "','" & Definition & "','" & Quantifier & "','" & RandomNumberCalc & "'," & Qty & ",'" & Measure & "'," & MaterialCostPer & "," & LaborCostPer & "," & UserMaterialCostPer & "," & UserLaborCostPer & "," & Dep & ",'" & _
+                                "'" & Process & "','" & Definition & "','" & Quantifier & "','" & RandomNumberCalc & "'," & Qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & Measure & "'," & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & UserMaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & UserLaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & Dep & ",'" & _
                                 Notes & "'," & IIf(NotesInternal = True, 1, 0) & "," & IIf(ApplyTax = True, 1, 0) & "," & IIf(ApplyOP = True, 1, 0) & "," & IIf(StatsShare = True, 0, 1) & ")"
                         cmd = New OleDbCommand(sql, con)
                         cmd.ExecuteNonQuery()
