@@ -32,7 +32,15 @@ Partial Module modDB
             engine.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & "C:\iScopeTemp\tmpiScope.mdb", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path & ";Jet OLEDB:Engine Type=5")
 
         Catch ex As Exception
-
+            ' Put the original back in place; the temp folder is kept for this run.
+            Try
+                If File.Exists("C:\iScopeTemp\tmpiScope.mdb") Then
+                    If File.Exists(Path) Then File.Delete(Path)
+                    Rename("C:\iScopeTemp\tmpiScope.mdb", Path)
+                End If
+            Catch
+            End Try
+            Exit Sub
         End Try
 
         Try
