@@ -666,7 +666,10 @@ ExitFunction:
                         If Not IsDBNull(MDBReader.Item(3)) Then
                             Try
                                 Dim CompanyInfo As New System.IO.FileInfo(CStr(MDBReader.Item(3)))
-                                System.IO.File.Copy(EstimateDirectory & "\" & CompanyInfo.Name, CStr(MDBReader.Item(3)))
+                                ' Only into the Pictures folder (the program's, or the C:\iScope5 one that the export strips).
+                                If CompanyInfo.DirectoryName.Equals(System.IO.Path.GetFullPath(myPath & "\Pictures"), StringComparison.OrdinalIgnoreCase) OrElse CompanyInfo.DirectoryName.Equals(System.IO.Path.GetFullPath("C:\iScope5\Pictures"), StringComparison.OrdinalIgnoreCase) Then
+                                    System.IO.File.Copy(EstimateDirectory & "\" & CompanyInfo.Name, CompanyInfo.FullName)
+                                End If
                             Catch ex As Exception
 
                             End Try
@@ -748,7 +751,7 @@ ExitFunction:
                         MDBReaderCheck = MyCommandCheck.ExecuteReader(CommandBehavior.Default)
                         If Not MDBReaderCheck.HasRows Then
                             Try
-                                SQLCheck = "INSERT INTO BillTo VALUES ('" & Replace(MDBReader.Item(0).ToString, "'", "''") & "','" & Replace(MDBReader.Item(1).ToString, "'", "''") & "','" & Replace(MDBReader.Item(2).ToString, "'", "''") & "','" & Replace(MDBReader.Item(3).ToString, "'", "''") & "','" & Replace(MDBReader.Item(4).ToString, "'", "''") & "','" & Replace(MDBReader.Item(5).ToString, "'", "''") & "','" & Replace(MDBReader.Item(6).ToString, "'", "''") & " ')"
+                                SQLCheck = "INSERT INTO BillTo VALUES ('" & Replace(MDBReader.Item(0).ToString, "'", "''") & "','" & Replace(MDBReader.Item(1).ToString, "'", "''") & "','" & Replace(MDBReader.Item(2).ToString, "'", "''") & "','" & Replace(MDBReader.Item(3).ToString, "'", "''") & "','" & Replace(MDBReader.Item(4).ToString, "'", "''") & "','" & Replace(MDBReader.Item(5).ToString, "'", "''") & "','" & Replace(MDBReader.Item(6).ToString, "'", "''") & "')"
                                 MyCommandCheck = New OleDb.OleDbCommand(SQLCheck, myConnectionNew)
                                 MyCommandCheck.ExecuteNonQuery()
                             Catch exx As Exception
@@ -760,7 +763,7 @@ ExitFunction:
                 MDBReader.Close()
                 MDBReader = Nothing
             Catch exwaf As Exception
-                MsgBox(exwaf)
+                MsgBox(exwaf.Message)
 
             End Try
 
