@@ -83,6 +83,7 @@ Module modMain
         Dim Y As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
         Return CStr(X) & " X " & CStr(Y)
     End Function
+    Private WebMailSent As Boolean = False
     ''' <summary>
     ''' An empty SMTP host falls back to the user's default mail client through a mailto link, which
     ''' cannot attach PDFFile.
@@ -90,10 +91,12 @@ Module modMain
     Public Function SendEmail(ToAddress As String, CC1 As String, CC2 As String, PDFFile As String) As Boolean
         If myPreferences.EmailSMTPHost.Length > 0 Then
             SendWebMail(ToAddress, CC1, CC2, PDFFile)
+            Return WebMailSent
         Else
             Try
                 Dim str As String = "mailto:" & ToAddress & "?" & "cc=" & CC1 & IIf(CC2.Length > 0, "," & CC2, "")
                 Process.Start(str)
+                Return True
             Catch
                 MsgBox("dalraTec is unable to automatically launch your email client software" & vbCrLf & "For Technical Support please send an email to support@estimating-help.example", MsgBoxStyle.Exclamation, "Tech Support Email")
             End Try
@@ -105,6 +108,7 @@ Module modMain
         Dim mySSL As Boolean = myPreferences.EmailSSL
         Dim mySMTPUserID As String = myPreferences.EmailSMTPUserID
         Dim mySMTPPassword As String = myPreferences.EmailSMTPPassword
+        WebMailSent = False
         ' The account details arrive as one string with the fields in the order
         ' host|port|SSL|user|password. Fewer than five fields throws here, outside the Try below.
         If myPreferences.EmailUseiScopeAccount Then
@@ -121,7 +125,7 @@ Module modMain
             mySMTPPassword = sa(4)
         End If
         Try
-            Dim mail As New MailMessage()
+            Using mail As New MailMessage()
             Dim netCredential As New NetworkCredential(mySMTPUserID, mySMTPPassword)
 
             ' Set the addresses
@@ -144,12 +148,15 @@ Module modMain
             If CC2.Contains("@") Then mail.CC.Add(CC2)
 
             ' Send the message
-            Dim smtp As New SmtpClient(mySMTPHost)
+            Using smtp As New SmtpClient(mySMTPHost)
             smtp.UseDefaultCredentials = False
             smtp.EnableSsl = mySSL
             smtp.Credentials = netCredential
             smtp.Port = mySMTPPort
             smtp.Send(mail)
+            WebMailSent = True
+            End Using
+            End Using
 
         Catch ex As Exception
             ' Failures are shown to the user and not rethrown, so callers get no signal.
@@ -486,6 +493,7 @@ Module modMain
         Dim sngFraction As Integer = 0
         intFeet = Int(sngDecimal)
         intInches = (sngDecimal - intFeet) * 12
+        If intInches = 12 Then intFeet = intFeet + 1 : intInches = 0
         Return CStr(intFeet) & "," & CStr(intInches)
     End Function
     ''' <summary>
@@ -497,6 +505,7 @@ Module modMain
         Dim sngFraction As Integer = 0
         intFeet = Int(sngDecimal)
         intInches = (sngDecimal - intFeet) * 12
+        If intInches = 12 Then intFeet = intFeet + 1 : intInches = 0
         Return CStr(intFeet) & "' " & CStr(intInches)
     End Function
     ''' <summary>
@@ -511,16 +520,16 @@ Module modMain
         If Len(Input) = 0 Then Return True
         For i = 1 To Len(Input)
             Select Case Mid(Input, i, 1)
-                Case 0
-                Case 1
-                Case 2
-                Case 3
-                Case 4
-                Case 5
-                Case 6
-                Case 7
-                Case 8
-                Case 9
+                Case "0"
+                Case "1"
+                Case "2"
+                Case "3"
+                Case "4"
+                Case "5"
+                Case "6"
+                Case "7"
+                Case "8"
+                Case "9"
                 Case "."
                     iPeriod = iPeriod + 1
                 Case ","
@@ -647,7 +656,7 @@ Module modMain
     Public Function CreateZipArchive(sTargetPath As String, listOfFiles As Collection) As Boolean
         Try
             ' Create a ZipOutputStream to write files to
-            Dim zipOutput As New ZipOutputStream(System.IO.File.Create(sTargetPath))
+            Using zipOutput As New ZipOutputStream(System.IO.File.Create(sTargetPath))
             ' Set the compression level
             zipOutput.SetLevel(9)
             ' Create a 4K buffer to work with
@@ -663,7 +672,7 @@ Module modMain
                 ' Add the entry to the zip file
                 zipOutput.PutNextEntry(entry)
                 ' Open the file to be added
-                Dim fs As System.IO.FileStream = System.IO.File.OpenRead(element)
+                Using fs As System.IO.FileStream = System.IO.File.OpenRead(element)
                 ' Create a temporary variable for reading the file contents
                 Dim sourceBytes As Int32 = 0
                 ' Read the contents of the file into the zip
@@ -677,11 +686,13 @@ Module modMain
                 End While
                 ' Close the current file
                 fs.Close()
+                End Using
             Next
             ' Finish the zip file
             zipOutput.Finish()
             ' Close the zip output stream
             zipOutput.Close()
+            End Using
         Catch
             Return False
         End Try
@@ -730,6 +741,7 @@ Module modMain
                 End Using
             Next
         Catch
+            Throw
         Finally
             If zf IsNot Nothing Then
                 ' Setting this makes Close also close fs, which is otherwise left open.
@@ -782,7 +794,7 @@ Module modMain
             Dim folders As String() = Directory.GetDirectories(path)
             For Each folder As String In folders
                 ' Subfolders reuse the same offset, so their entries keep their relative path.
-                CompressFolder(folder, zipStream, folderOffset)
+                If Not CompressFolder(folder, zipStream, folderOffset) Then Exit Function
             Next
         Catch ex As Exception
             MsgBox("Error encountered during ZIP Compression. " & ex.Message)
