@@ -79,6 +79,7 @@ Module modPriceListDB
                 rdr.Close()
                 rdr = Nothing
             Catch ex As Exception
+                MsgBox("Error in PriceListUpdate" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             End Try
         End Using
     End Sub
@@ -803,8 +804,8 @@ Module modPriceListDB
                         ' CraftsmanGroup is written only on insert; an update leaves it unchanged.
                         S = "UPDATE Codes SET [Section]='" & Replace(Section, "'", "''") & "',Definition='" & Definition & "',Sub1='" & Sub1 & "',Sub2='" & Sub2 & "'," & _
                                 "Sub3='" & Sub3 & "',Included=" & Included & ",Measure='" & Replace(Measure, "'", "''") & "',Process='" & Replace(Process, "'", "''") & "'," & _
-                                "Quantifier='" & Replace(Quantifier, "'", "''") & "',MaterialCostPer=" & MaterialCostPer & "," & _
-                                      "LaborCostPer=" & LaborCostPer & ",CombineCode='" & Replace(CombineCode, "'", "''") & "',IgnoreZIPCodeAdjustment=" & _
+                                "Quantifier='" & Replace(Quantifier, "'", "''") & "',MaterialCostPer=" & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+                                      "LaborCostPer=" & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",CombineCode='" & Replace(CombineCode, "'", "''") & "',IgnoreZIPCodeAdjustment=" & _
                                       IgnoreZIPCodeAdjustment & " WHERE Code='" & Replace(Code, "'", "''") & "'"
                         cmd = New OleDbCommand(S, conn)
                         cmd.ExecuteNonQuery()
@@ -820,7 +821,7 @@ Module modPriceListDB
                             "CraftsmanGroup,CombineCode,Included,Seq,IgnoreZIPCodeAdjustment) VALUES('" & _
                             Replace(Section, "'", "''") & "','" & Replace(Code, "'", "''") & "','" & Definition & "','" & Sub1 & "','" & Sub2 & "','" & Sub3 & "','" & _
                             Replace(Measure, "'", "''") & "','" & Replace(Process, "'", "''") & "','" & _
-                                Replace(Quantifier, "'", "''") & "'," & MaterialCostPer & "," & LaborCostPer & ",'" & Replace(CraftsmanGroup, "'", "''") & "','" & Replace(CombineCode, "'", "''") & "'," & _
+                                Replace(Quantifier, "'", "''") & "'," & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & Replace(CraftsmanGroup, "'", "''") & "','" & Replace(CombineCode, "'", "''") & "'," & _
                                 Included & ",99999," & IgnoreZIPCodeAdjustment & ")"
                         cmd = New OleDbCommand(S, conn)
                         cmd.ExecuteNonQuery()
@@ -875,8 +876,8 @@ Module modPriceListDB
                 Exit Function
             End Try
             Try
-                S = "UPDATE Codes SET MaterialCostPer=" & MaterialCost & _
-                ",LaborCostPer=" & LaborCost & " WHERE [Code]='" & _
+                S = "UPDATE Codes SET MaterialCostPer=" & MaterialCost.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
+                ",LaborCostPer=" & LaborCost.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE [Code]='" & _
                 Replace(Code, "'", "''") & "'"
                 cmd = New OleDbCommand(S, conn)
                 cmd.ExecuteNonQuery()
@@ -905,7 +906,7 @@ Module modPriceListDB
                 Exit Function
             End Try
             Try
-                S = "UPDATE Codes SET MaterialCostPer=MaterialCostPer + (MaterialCostPer * " & MaterialPercentage & " / 100)"
+                S = "UPDATE Codes SET MaterialCostPer=MaterialCostPer + (MaterialCostPer * " & MaterialPercentage.ToString(System.Globalization.CultureInfo.InvariantCulture) & " / 100)"
                 cmd = New OleDbCommand(S, conn)
                 ' Returns the number of rows changed. It returns 0 when the open or the update
                 ' fails, which looks the same as an empty table.
@@ -932,7 +933,7 @@ Module modPriceListDB
                 Exit Function
             End Try
             Try
-                S = "UPDATE Codes SET LaborCostPer=LaborCostPer + (LaborCostPer * " & LaborPercentage & " / 100)"
+                S = "UPDATE Codes SET LaborCostPer=LaborCostPer + (LaborCostPer * " & LaborPercentage.ToString(System.Globalization.CultureInfo.InvariantCulture) & " / 100)"
                 cmd = New OleDbCommand(S, conn)
                 Updated = cmd.ExecuteNonQuery
             Catch ex As Exception
@@ -965,7 +966,7 @@ Module modPriceListDB
             Try
                 ' There is no WHERE clause, so every row of [_Version] gets the same level and
                 ' date.
-                S = "UPDATE [_Version] SET UpdateLevel=" & VersionInt & ",Dated=#" & EffectiveDate & "#"
+                S = "UPDATE [_Version] SET UpdateLevel=" & VersionInt & ",Dated=#" & EffectiveDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 cmd = New OleDbCommand(S, conn)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
@@ -1047,8 +1048,8 @@ Module modPriceListDB
             If CodeUnique(Code) = False Then
                 'Perform an Update
                 Try
-                    S = "UPDATE Codes SET CraftsmanGroup='" & Replace(CraftsmanGroup, "'", "''") & "',MaterialCostPer=" & MaterialCostPer & "," & _
-                          "LaborCostPer=" & LaborCostPer & " WHERE Code='" & Replace(Code, "'", "''") & "'"
+                    S = "UPDATE Codes SET CraftsmanGroup='" & Replace(CraftsmanGroup, "'", "''") & "',MaterialCostPer=" & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+                          "LaborCostPer=" & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Code='" & Replace(Code, "'", "''") & "'"
                     cmd = New OleDbCommand(S, conn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
@@ -1062,7 +1063,7 @@ Module modPriceListDB
                     S = "INSERT INTO Codes ([Section],Code,Definition,Measure,Process,Quantifier,MaterialCostPer,LaborCostPer," & _
                         "CraftsmanGroup) VALUES('" & Replace(CraftsmanGroup, "'", "''") & "','" & Replace(Code, "'", "''") & "','" & Definition & "','" & _
                             Replace(Measure, "'", "''") & "','" & Replace(Process, "'", "''") & "','" & _
-                            Replace(Quantifier, "'", "''") & "'," & MaterialCostPer & "," & LaborCostPer & ",'" & Replace(CraftsmanGroup, "'", "''") & "')"
+                            Replace(Quantifier, "'", "''") & "'," & MaterialCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & LaborCostPer.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & Replace(CraftsmanGroup, "'", "''") & "')"
                     cmd = New OleDbCommand(S, conn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
