@@ -183,9 +183,9 @@ Public Class clsRoom
                 Dim rwa As Single  'rectangle area of the tall wall
 
                 Select Case CeilingType
-                    Case 0 'flat surfaces only
+                    Case eCeilingType.Flat 'flat surfaces only
                         'nothing to do
-                    Case 1  'vaulted
+                    Case eCeilingType.Peaked  'vaulted
                         l = 0
                         ltwmp = 0
                         lclwh = 0
@@ -233,7 +233,7 @@ Public Class clsRoom
 
                         V = decLength * decWidth * l  'area to volume
 
-                    Case 2 'sloped knees
+                    Case eCeilingType.Sloped 'sloped knees
                         l = 0
 
                         ' The ceiling is one plane rising from decHeight to decHeightTallWall over
@@ -259,7 +259,7 @@ Public Class clsRoom
                 'lines might be not real/numeric
             End Try
             'if the room has no openings - then default to the room measurements
-            If CeilingType = 0 Then 'should width pyramid
+            If CeilingType = eCeilingType.Flat Then 'should width pyramid
                 ' The long/short split is set only for flat ceilings. For types 1 and 2, LFLW,
                 ' LFSW and SFSW keep earlier values, and SFLW comes from the case above. When the
                 ' sides are equal, length counts as the long wall.

@@ -245,7 +245,7 @@ Partial Public Class frmAddRoom
 
             Select Case dgvRooms.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                 Case "Flat"
-                    fCeilingType.CeilingType = 0
+                    fCeilingType.CeilingType = eCeilingType.Flat
                     fCeilingType.txtHeightTallWall.Visible = False
                     fCeilingType.lblHeightTallWall.Visible = False
                     fCeilingType.lblMeasure2.Visible = False
@@ -263,7 +263,7 @@ Partial Public Class frmAddRoom
                     fCeilingType.picFlat.Top = fCeilingType.picSloped.Top
                     fCeilingType.picFlat.Left = fCeilingType.picSloped.Left
                 Case "Peaked"
-                    fCeilingType.CeilingType = 1
+                    fCeilingType.CeilingType = eCeilingType.Peaked
                     fCeilingType.txtHeightTallWall.Visible = True
                     fCeilingType.lblHeightTallWall.Visible = True
                     fCeilingType.lblMeasure2.Visible = True
@@ -284,7 +284,7 @@ Partial Public Class frmAddRoom
                     fCeilingType.picPeaked.Top = fCeilingType.picSloped.Top
                     fCeilingType.picPeaked.Left = fCeilingType.picSloped.Left
                 Case "Sloped"
-                    fCeilingType.CeilingType = 2
+                    fCeilingType.CeilingType = eCeilingType.Sloped
                     fCeilingType.txtHeightTallWall.Visible = True
                     fCeilingType.lblHeightTallWall.Visible = True
                     fCeilingType.lblMeasure2.Visible = True
@@ -304,7 +304,7 @@ Partial Public Class frmAddRoom
             fCeilingType.ValidateEntries()
             ' A flat ceiling needs only a height, so no dialog is shown. ValidateEntries fills
             ' decHeight from the fields set above. A cancelled dialog leaves the rooms unchanged.
-            If fCeilingType.CeilingType = 0 Then
+            If fCeilingType.CeilingType = eCeilingType.Flat Then
                 DisplayRoomCount(0, fCeilingType.decHeight, 0, 0, 0)
                 fCeilingType.Dispose()
 

@@ -84,7 +84,7 @@ Partial Public Class frmMain
         ' Flat (type 0) needs no extra heights, so no dialog is shown and the stored wall and peak
         ' values are left as they are.
         If cboCeilingType.Text = "Flat" Then
-            myRoom.CeilingType = 0
+            myRoom.CeilingType = eCeilingType.Flat
             myRoom.MarkAsDirty()
             Exit Sub
         End If
@@ -94,7 +94,7 @@ Partial Public Class frmMain
         ' opens without these settings.
         Select Case cboCeilingType.Text
             Case "Peaked"
-                CeilingTypeDialog.CeilingType = 1
+                CeilingTypeDialog.CeilingType = eCeilingType.Peaked
                 CeilingTypeDialog.txtHeightTallWall.Visible = True
                 CeilingTypeDialog.lblHeightTallWall.Visible = True
                 CeilingTypeDialog.lblMeasure2.Visible = True
@@ -119,7 +119,7 @@ Partial Public Class frmMain
                 CeilingTypeDialog.picPeaked.Left = CeilingTypeDialog.picSloped.Left
 
             Case "Sloped"
-                CeilingTypeDialog.CeilingType = 2
+                CeilingTypeDialog.CeilingType = eCeilingType.Sloped
                 CeilingTypeDialog.txtHeightTallWall.Visible = True
                 CeilingTypeDialog.lblHeightTallWall.Visible = True
                 CeilingTypeDialog.lblMeasure2.Visible = True

@@ -158,7 +158,7 @@ Partial Public Class frmMain
         ' second.
         If sender.text.Contains(" x ") Then
             strSize = Split(sender.text, " x ")
-            myRoom.AddOpening("", strSize(0), strSize(1), 2, "Exterior", "Door")
+            myRoom.AddOpening("", strSize(0), strSize(1), eOp.Door, "Exterior", "Door")
             ' Mark the room dirty and recalculate before redisplaying, so the new opening shows in
             ' the results.
             myRoom.MarkAsDirty()
@@ -173,7 +173,7 @@ Partial Public Class frmMain
         Dim strSize() As String
         If sender.text.Contains(" x ") Then
             strSize = Split(sender.text, " x ")
-            myRoom.AddOpening("", strSize(0), strSize(1), 0, "Exterior", "Window")
+            myRoom.AddOpening("", strSize(0), strSize(1), eOp.Window, "Exterior", "Window")
             myRoom.MarkAsDirty()
             myRoom.Calculate()
             DisplayResults()

@@ -222,7 +222,7 @@ Public Class frmOffset
             Dim p() As String = Split(sender.text, " x ")
             ' p(0) is width and p(1) is height. A standard door meets the floor only (2) and opens
             ' to the exterior.
-            myOffset.AddOpening("", p(0), p(1), 2, "Exterior", "Door")
+            myOffset.AddOpening("", p(0), p(1), eOp.Door, "Exterior", "Door")
             myOffset.MarkAsDirty()
             myOffset.Calculate()
             DisplayResults()
@@ -233,7 +233,7 @@ Public Class frmOffset
         If sender.text.Contains(" x ") Then
             Dim p() As String = Split(sender.text, " x ")
             ' A standard window meets neither floor nor ceiling (0).
-            myOffset.AddOpening("", p(0), p(1), 0, "Exterior", "Window")
+            myOffset.AddOpening("", p(0), p(1), eOp.Window, "Exterior", "Window")
             myOffset.MarkAsDirty()
             myOffset.Calculate()
             DisplayResults()
