@@ -23,7 +23,7 @@ Public Class frmTextMessage
         End If
 
         ' get the smtp server/port details
-        Dim STMP() As String
+        Dim SmtpSettings() As String
         Dim smtpData As String = EmailDetails()
         If smtpData.Length = 0 Then
             MsgBox("iScope cannot access the server right now. Text Messaging is unavailable.", MsgBoxStyle.Information, "No Server Connection")
@@ -33,18 +33,18 @@ Public Class frmTextMessage
         ' Fields by position: 0 host, 1 port, 2 SSL flag, 3 sender address (also the login name),
         ' 4 password. Missing fields or a bad port or flag throw inside the Try below and are
         ' reported as "Email failed".
-        STMP = Split(smtpData, "|")
+        SmtpSettings = Split(smtpData, "|")
 
         Try
             ' The customer number is padded to five digits, so 42 gives "ID:00042 " before the
             ' message text.
-            Using mail As New System.Net.Mail.MailMessage(STMP(3), strTo, "iScope Support", "ID:" & Format(mySettings.CustomerNo, "00000") & " " & txtMessage.Text)
+            Using mail As New System.Net.Mail.MailMessage(SmtpSettings(3), strTo, "iScope Support", "ID:" & Format(mySettings.CustomerNo, "00000") & " " & txtMessage.Text)
             Using smtp As New SmtpClient
-            Dim Credentials As New NetworkCredential(STMP(3), STMP(4))
-            smtp.Host = STMP(0)
+            Dim Credentials As New NetworkCredential(SmtpSettings(3), SmtpSettings(4))
+            smtp.Host = SmtpSettings(0)
             smtp.DeliveryMethod = SmtpDeliveryMethod.Network
-            smtp.Port = CType(STMP(1), Integer)
-            smtp.EnableSsl = CType(STMP(2), Boolean)
+            smtp.Port = CType(SmtpSettings(1), Integer)
+            smtp.EnableSsl = CType(SmtpSettings(2), Boolean)
 
             smtp.UseDefaultCredentials = False
             smtp.Credentials = Credentials

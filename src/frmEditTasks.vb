@@ -94,7 +94,7 @@ Public Class frmEditTasks
         End If
     End Sub
 
-    Private Sub btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn9.Click, btn8.Click, btn7.Click, btn6.Click, btn5.Click, btn4.Click, btn3.Click, btn2.Click, btn1.Click, btn0.Click, btnW.Click, btnWC.Click, btnV.Click, btnSY.Click, btnPF.Click, btnPC.Click, btnOpenBracket.Click, btnM2.Click, btnM4.Click, btnM115.Click, btnM117.Click, btnM110.Click, btnF.Click, btnD2.Click, btnDec.Click, btnComma.Click, btnCloseBracket.Click, btnPlus.Click, btnMinus.Click, btnDiv.Click, btnD4.Click, btnM3.Click, btnD3.Click, btnC.Click, btnMult.Click
+    Private Sub CalculatorButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn9.Click, btn8.Click, btn7.Click, btn6.Click, btn5.Click, btn4.Click, btn3.Click, btn2.Click, btn1.Click, btn0.Click, btnW.Click, btnWC.Click, btnV.Click, btnSY.Click, btnPF.Click, btnPC.Click, btnOpenBracket.Click, btnM2.Click, btnM4.Click, btnM115.Click, btnM117.Click, btnM110.Click, btnF.Click, btnD2.Click, btnDec.Click, btnComma.Click, btnCloseBracket.Click, btnPlus.Click, btnMinus.Click, btnDiv.Click, btnD4.Click, btnM3.Click, btnD3.Click, btnC.Click, btnMult.Click
         ' The button caption is the token that gets inserted, so "*1.15" or "PF" goes into the
         ' formula exactly as the button shows it.
         iCaret = Me.txtResult.SelectionStart

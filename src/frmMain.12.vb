@@ -298,7 +298,7 @@ Partial Public Class frmMain
         BuildTreeView()
     End Sub
 
-    Private Sub SaveToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCompleteToolStripMenuItem.Click
+    Private Sub SaveCompleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCompleteToolStripMenuItem.Click
         SaveAllData()
         UpdateTotals()
         SaveCompleteToolStripMenuItem.Visible = True

@@ -321,7 +321,7 @@ Partial Public Class frmMain
         txtResult.Focus()
     End Sub
 
-    Private Sub btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMult.Click, btnDiv.Click, btnPlus.Click, btnMinus.Click, btn9.Click, btn8.Click, btn7.Click, btn6.Click, btn5.Click, btn4.Click, btn3.Click, btn2.Click, btn1.Click, btn0.Click, btnDec.Click, btnW.Click, btnF.Click, btnC.Click, btnPC.Click, btnPF.Click, btnSY.Click, btnWC.Click, btnV.Click, btnComma.Click, btnCloseBracket.Click, btnOpenBracket.Click, btnM110.Click, btnM117.Click, btnM115.Click, btnD2.Click, btnD3.Click, btnD4.Click, btnM2.Click, btnM3.Click, btnM4.Click
+    Private Sub CalculatorButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMult.Click, btnDiv.Click, btnPlus.Click, btnMinus.Click, btn9.Click, btn8.Click, btn7.Click, btn6.Click, btn5.Click, btn4.Click, btn3.Click, btn2.Click, btn1.Click, btn0.Click, btnDec.Click, btnW.Click, btnF.Click, btnC.Click, btnPC.Click, btnPF.Click, btnSY.Click, btnWC.Click, btnV.Click, btnComma.Click, btnCloseBracket.Click, btnOpenBracket.Click, btnM110.Click, btnM117.Click, btnM115.Click, btnD2.Click, btnD3.Click, btnD4.Click, btnM2.Click, btnM3.Click, btnM4.Click
         iCaret = txtResult.SelectionStart
         If txtResult.SelectedText.Length > 0 Then
             ' The button caption is the text inserted, so changing a caption changes what the

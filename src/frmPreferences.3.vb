@@ -266,7 +266,7 @@ Partial Public Class frmPreferences
         Next
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         Dim response As MsgBoxResult
         ' OkCancel (1) Or AbortRetryIgnore (2) gives style 3, which is YesNoCancel. That is why
         ' the result is compared with Yes, not OK.

@@ -130,7 +130,7 @@ Partial Public Class frmPreferences
 	End Sub
 
 #Region "Report Preferences"
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddCustomerNameLabel.Click
+    Private Sub btnAddCustomerNameLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddCustomerNameLabel.Click
         Try
             Dim sLine As String = InputBox("Enter an alternative label for the 'Customer Name' title on the report")
             If sLine.Length = 0 Then Exit Sub
