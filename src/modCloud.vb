@@ -7,6 +7,11 @@ Module modCloud
 
     Public SQLConnectionString As String = ""
 
+    ''' <summary>A date as the cloud tables store it and compare it, in one form whatever the culture.</summary>
+    Private Function CloudDate(ByVal Value As Date) As String
+        Return Value.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     Public Function CloudSQLOK() As Boolean
 
         CloudSQLOK = False
@@ -160,7 +165,7 @@ Module modCloud
 
             Try
                 If Inserting = True Then
-                    SQL = "UPDATE iScopeShares SET LastUploadDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',LastUploadedBy=" & mySettings.CustomerNo & ",DownloadUsers=@DownloadUsers,Zipfile=@BinaryContents WHERE GroupName='" & ShareGroup & "' AND EstimateName='" & EstimateName & "' AND SerialNo=" & Serial
+                    SQL = "UPDATE iScopeShares SET LastUploadDate='" & CloudDate(Now) & "',LastUploadedBy=" & mySettings.CustomerNo & ",DownloadUsers=@DownloadUsers,Zipfile=@BinaryContents WHERE GroupName='" & ShareGroup & "' AND EstimateName='" & EstimateName & "' AND SerialNo=" & Serial
                     Command = New SqlCommand(SQL, SQLConnection)
                     Command.Parameters.AddWithValue("@DownloadUsers", If(ShareUsers, ""))
                     Command.Parameters.AddWithValue("@BinaryContents", SqlDbType.VarBinary)
@@ -168,7 +173,7 @@ Module modCloud
                     Command.Parameters("@BinaryContents").Value = ZIPContents
                     Command.ExecuteNonQuery()
                 Else
-                    SQL = "INSERT INTO iScopeShares (GroupName,EstimateName,SerialNo,LastUploadDate,LastUploadedBy,DownloadUsers,ZIPfile) VALUES ('" & ShareGroup & "','" & EstimateName & "'," & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'," & mySettings.CustomerNo & ",@DownloadUsers,@BinaryContents)"
+                    SQL = "INSERT INTO iScopeShares (GroupName,EstimateName,SerialNo,LastUploadDate,LastUploadedBy,DownloadUsers,ZIPfile) VALUES ('" & ShareGroup & "','" & EstimateName & "'," & Serial & ",'" & CloudDate(Now) & "'," & mySettings.CustomerNo & ",@DownloadUsers,@BinaryContents)"
                     Command = New SqlCommand(SQL, SQLConnection)
                     'Now do the upload:
                     Command = New SqlCommand(SQL, SQLConnection)
@@ -419,7 +424,7 @@ Module modCloud
             End Try
 
             Try
-                SQL = "UPDATE iScopeShares SET LastDownloadDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',LastDownloadedBy=" & mySettings.CustomerNo & " WHERE GroupName='" & GroupName & "' AND EstimateName='" & EstimateName & "'"
+                SQL = "UPDATE iScopeShares SET LastDownloadDate='" & CloudDate(Now) & "',LastDownloadedBy=" & mySettings.CustomerNo & " WHERE GroupName='" & GroupName & "' AND EstimateName='" & EstimateName & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.ExecuteNonQuery()
             Catch ex As Exception
@@ -513,7 +518,7 @@ Module modCloud
             Try
                 If Publishinserting = True Then
                     If PDFFile.Length > 0 Then
-                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',PDFFile=@PDFContents WHERE ID=" & Serial
+                        SQL = "UPDATE iScopePublished SET PublishDate='" & CloudDate(Now) & "',PDFFile=@PDFContents WHERE ID=" & Serial
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@PDFContents", SqlDbType.VarBinary)
@@ -522,7 +527,7 @@ Module modCloud
                         Command.ExecuteNonQuery()
                     End If
                     If ImagesFile.Length > 0 Then
-                        SQL = "UPDATE iScopePublished SET PublishDate='" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',Imagesfile=@PictureContents WHERE ID=" & Serial
+                        SQL = "UPDATE iScopePublished SET PublishDate='" & CloudDate(Now) & "',Imagesfile=@PictureContents WHERE ID=" & Serial
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@PictureContents", SqlDbType.VarBinary)
@@ -532,7 +537,7 @@ Module modCloud
                     End If
                 Else
                     If PDFFile.Length > 0 Then
-                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,PDFFile) VALUES (" & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "','" & DateAdd(DateInterval.Year, 1, Now).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@Password,@PDFContents)"
+                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,PDFFile) VALUES (" & Serial & ",'" & CloudDate(Now) & "','" & CloudDate(DateAdd(DateInterval.Year, 1, Now)) & "',@Password,@PDFContents)"
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@Password", If(Password, ""))
@@ -542,7 +547,7 @@ Module modCloud
                         Command.ExecuteNonQuery()
                     End If
                     If ImagesFile.Length > 0 Then
-                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,Imagesfile) VALUES (" & Serial & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "','" & DateAdd(DateInterval.Year, 1, Now).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@Password,@PictureContents)"
+                        SQL = "INSERT INTO iScopePublished (ID,PublishDate,ExpiryDate,Password,Imagesfile) VALUES (" & Serial & ",'" & CloudDate(Now) & "','" & CloudDate(DateAdd(DateInterval.Year, 1, Now)) & "',@Password,@PictureContents)"
                         'Now do the upload:
                         Command = New SqlCommand(SQL, SQLConnection)
                         Command.Parameters.AddWithValue("@Password", If(Password, ""))
@@ -619,7 +624,7 @@ Module modCloud
                 Exit Sub
             End Try
             Try
-                SQL = "DELETE FROM iScopePublished WHERE ExpiryDate<'" & Date.Today.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+                SQL = "DELETE FROM iScopePublished WHERE ExpiryDate<'" & CloudDate(Date.Today) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Command.ExecuteNonQuery()
             Catch ex2 As Exception
@@ -1063,7 +1068,7 @@ Module modCloud
             Dim SQL As String
             Dim Command As SqlCommand
             Try
-                SQL = "SELECT UserID FROM iScopeBackups WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & BackupTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+                SQL = "SELECT UserID FROM iScopeBackups WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & CloudDate(BackupTime) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Dim DBReader As SqlDataReader = Command.ExecuteReader(CommandBehavior.Default)
                 BackupExistsInSQL = DBReader.HasRows
@@ -1104,7 +1109,7 @@ Module modCloud
                 Exit Function
             End Try
             Try
-                SQL = "INSERT INTO iScopeBackUps (UserID,BackupTime,ZIPFile) VALUES (" & mySettings.CustomerNo & ",'" & BackupTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',@BinaryContents)"
+                SQL = "INSERT INTO iScopeBackUps (UserID,BackupTime,ZIPFile) VALUES (" & mySettings.CustomerNo & ",'" & CloudDate(BackupTime) & "',@BinaryContents)"
                 'Now do the upload:
                 Dim Command As SqlCommand = New SqlCommand(SQL, SQLConnection)
                 Command.Parameters.AddWithValue("@BinaryContents", SqlDbType.VarBinary)
@@ -1179,7 +1184,7 @@ Module modCloud
 
             End Try
             Try
-                SQL = "SELECT ZipFile FROM iScopeBackUps WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & BackUpTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+                SQL = "SELECT ZipFile FROM iScopeBackUps WHERE UserID=" & mySettings.CustomerNo & " AND BackupTime='" & CloudDate(BackUpTime) & "'"
                 Command = New SqlCommand(SQL, SQLConnection)
                 Dim DBReader As SqlDataReader = Command.ExecuteReader(CommandBehavior.Default)
                 Dim fs As FileStream
