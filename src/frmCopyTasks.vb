@@ -105,10 +105,11 @@ Public Class frmCopyTasks
 
                             'Add new tasks
                             For Each t As clsTask In colCopyTasks
-                                ' Index is the count before adding, so a room holding 3 tasks
-                                ' gives the new task Index 3 and key "T3".
-                                t.Index = room.colTasks.Count
-                                room.colTasks.Add(t, "T" & CStr(t.Index))
+                                ' Each room gets its own copy. Index is the count before adding,
+                                ' so a room holding 3 tasks gives the new task Index 3 and key "T3".
+                                Dim tc As clsTask = t.Copy
+                                tc.Index = room.colTasks.Count
+                                room.colTasks.Add(tc, "T" & CStr(tc.Index))
                             Next
                             room.MarkAsDirty()
                             room.Calculate()

@@ -127,6 +127,24 @@ Public Class HandlerTests
         f.DuplicateTasksToolStripMenuItem.PerformClick()
         Assert.Equal({"DEMHAUL", "DRY12", "DRY12"}, Codes(myRoom))
         Assert.Equal(3, f.lvwTasks.Items.Count)
+
+        ' Copied into two rooms at once, each room gets items of its own, and all are saved.
+        Dim den As New clsRoom With {.Name = "Den", .eLength = "10", .eWidth = "8", .eHeight = "8"}
+        InsertRoom("Smith", "House", 3, "Den", den)
+        SaveAllData()
+        f.Dispose()
+        f = Opened("Smith", "Kitchen")
+        RightClick(f, "DRY12", "DEMHAUL")
+        f.mnuTasks.Close()
+        Answering(Answer(Sub(d)
+                             Dim c = CType(d, frmCopyTasks)
+                             c.lstRooms.SelectedItems.Add("Bath")
+                             c.lstRooms.SelectedItems.Add("Den")
+                             c.btnOK.PerformClick()
+                         End Sub), Sub() f.CopyTasksToAnotherRoomOrEstimateToolStripMenuItem.PerformClick())
+        SaveAllData()
+        Assert.Equal(5L, Query("brinoRel.mdb", "SELECT COUNT(*) FROM Tasks WHERE RoomName='Bath'"))
+        Assert.Equal(2L, Query("brinoRel.mdb", "SELECT COUNT(*) FROM Tasks WHERE RoomName='Den'"))
         f.Dispose()
     End Sub
 
