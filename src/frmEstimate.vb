@@ -209,6 +209,12 @@ Public Class frmEstimate
             Exit Sub
         End If
 
+        'Default Price List
+        If cboPriceList.SelectedIndex = -1 Then
+            MsgBox("Choose a Price List for this Estimate", vbOKOnly + vbExclamation, "Missing Price List")
+            Exit Sub
+        End If
+
         myProject.CustomerName = txtName.Text
         myProject.CustomerNameLabel = cboReportCustomerName.Text
         myProject.Address = txtAddress.Text
@@ -263,12 +269,6 @@ Public Class frmEstimate
             modCloud.DeleteSharedStats(myProject.ProjectName)
         End If
         myProject.ShareStats = chkStats.Checked
-
-        'Default Price List
-        If cboPriceList.SelectedIndex = -1 Then
-            MsgBox("Choose a Price List for this Estimate", vbOKOnly + vbExclamation, "Missing Price List")
-            Exit Sub
-        End If
 
         Try
             myProject.PriceList = cboPriceList.SelectedItem

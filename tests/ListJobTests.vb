@@ -448,6 +448,20 @@ Public Class ListJobTests
                   End Sub)
         Assert.Equal(2L, CLng(Cloud("SELECT COUNT(*) FROM Shared_Tasks WHERE ProjectName=?", name)))
         Assert.Equal(1L, CLng(Cloud("SELECT COUNT(*) FROM Shared_Estimates WHERE ProjectName=?", name)))
+
+        ' Unsharing in the details and saving with no price list chosen is refused before the cloud is touched.
+        myProject = New clsProject With {.ProjectName = name}
+        myProject.Load(True, False)
+        Dim e As New frmEstimate
+        Answering(AddressOf Dismiss, Sub()
+                                         e.Show()
+                                         e.chkStats.Checked = False
+                                         e.cboPriceList.SelectedIndex = -1
+                                         e.btnSave.PerformClick()
+                                     End Sub)
+        Assert.Equal(2L, CLng(Cloud("SELECT COUNT(*) FROM Shared_Tasks WHERE ProjectName=?", name)))
+        Assert.True(myProject.ShareStats)
+        e.Dispose()
         f.Dispose()
     End Sub
 
