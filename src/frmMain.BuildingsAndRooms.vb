@@ -478,9 +478,8 @@ Partial Public Class frmMain
         Else
             ' Selected node is a building
             For Each x In myProject.Buildings
-                ' The prefix match takes the building itself and every "Building|Unit" entry under
-                ' it.
-                If x.Name.StartsWith(Location(0)) Then
+                ' The building itself and every "Building|Unit" entry under it.
+                If x.Name = Location(0) Or x.Name.StartsWith(Location(0) & "|") Then
                     For Each r In x.Rooms
                         r.Calculate()
 

@@ -565,6 +565,16 @@ Public Class EditorJobTests
         Task(myRoom, "DRY12").Qty = 30
         myRoom.MarkAsDirty()
         SaveAllData()
+        ' A building whose name only begins with "House" stays out of House's summary.
+        AddBuilding("Smith", "House 2")
+        InsertRoom("Smith", "House 2", 1, "Shed", New clsRoom With {.Name = "Shed", .eLength = "10", .eWidth = "8", .eHeight = "8"})
+        myProject.Load(True, False)
+        Dim shed As clsRoom = CType(myProject.Buildings(2), clsBuilding).Rooms("Shed")
+        myTask = LoadPriceListItem(P_ConnectionString, "DEM", "DEMHAUL")
+        myTask.Qty = 5
+        shed.colTasks.Add(myTask, "T0")
+        shed.MarkAsDirty()
+        SaveAllData()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         f.myTabs.SelectedIndex = 1
         f.btnSortQty.PerformClick()
