@@ -105,9 +105,10 @@ Partial Public Class frmMain
                     End If
                     ' Rooms now
                     For Each aax In NodeDirDrag.Nodes
-                        ' Third-level nodes are rooms inside a unit, so their expected Tag is
-                        ' "Building|Unit|Room".
-                        sKey = nodexx.Text & "|" & NodeDirDrag.Text & "|" & aax.Text
+                        ' Third-level nodes are rooms inside a unit. Their Tag is matched against
+                        ' their unit's loaded Tag, "Building|Unit|Room", so rooms that moved with
+                        ' their unit, which was renamed above, are not moved again.
+                        sKey = Replace(CStr(NodeDirDrag.Tag), "||", "|") & aax.Text
                         If sKey <> aax.Tag Then
                             ' Has moved - Check for name conflict before saving
                             For Each ax2 In myProject.Buildings
@@ -170,7 +171,7 @@ Partial Public Class frmMain
                         ' Save each Room
                         LocationRoom = Split(aaax.Tag, "|")
                         nR += 1
-                        modDB.UpdateRoomSequence(myProject.ProjectName, LocationStorage(0) & "|" & LocationStorage(1), LocationRoom(2), nR)
+                        modDB.UpdateRoomSequence(myProject.ProjectName, nodexx.Text & "|" & LocationStorage(1), LocationRoom(2), nR)
                     Next
                 Next
             Next

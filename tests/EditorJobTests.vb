@@ -768,6 +768,27 @@ Public Class EditorJobTests
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Kitchen"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
         f.Dispose()
+
+        ' A unit dragged into another building, with its rooms put in a new order, keeps that order there.
+        AddBuilding("Smith", "Garage")
+        AddBuilding("Smith", "House|Flat")
+        For Each room In {"Den", "Loft"}
+            InsertRoom("Smith", "House|Flat", If(room = "Den", 1, 2), room, New clsRoom With {.Name = room, .eLength = "10", .eWidth = "8", .eHeight = "8"})
+        Next
+        f = Opened("Smith", "Kitchen")
+        house = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "House||")
+        Dim flat As Node = house.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "House|Flat||")
+        house.Nodes.Remove(flat)
+        Dim loft As Node = flat.Nodes.Cast(Of Node).Single(Function(n) n.Text = "Loft")
+        flat.Nodes.Remove(loft)
+        flat.Nodes.Insert(0, loft)
+        f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "Garage||").Nodes.Add(flat)
+        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+        Application.DoEvents()
+        b = Saved("Smith").Buildings.Cast(Of clsBuilding).Single(Function(x) x.Name = "Garage|Flat")
+        Assert.Equal({"Loft", "Den"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
+        f.Dispose()
     End Sub
 
     <Fact>
