@@ -82,7 +82,8 @@ Public Class frmManagePriceList
             ' tables, so the copy keeps the same table layout.
             System.IO.File.Copy(myPath & "\" & modMain.P_DBName, myPath & "\P_" & myInput & ".mdb")
         Catch ex As Exception
-
+            MsgBox("The new price list could not be made" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Make a New Price List")
+            Exit Sub
         End Try
         Try
             ' The name and connection string must switch to the new copy before the Delete calls
@@ -143,7 +144,8 @@ Public Class frmManagePriceList
             ' The copy is made from the list chosen in the box, which then chooses the copy.
             System.IO.File.Copy(myPath & "\" & modMain.P_DBName, myPath & "\P_" & myInput & ".mdb")
         Catch ex As Exception
-
+            MsgBox("The price list could not be copied" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Copy '" & cboPriceList.SelectedItem & "' to New Price List")
+            Exit Sub
         End Try
 
         PopulatePriceListCombo()
@@ -176,6 +178,8 @@ Public Class frmManagePriceList
 
             cboPriceList.SelectedIndex = -1
             PopulatePriceListCombo()
+            ' The first list left becomes the active one in place of the deleted file.
+            cboPriceList.SelectedIndex = 0
         End If
 
     End Sub

@@ -246,8 +246,11 @@ Public Class PriceListJobTests
         DataFolder.Fresh()
         Dim dir As String = myPath.Replace("\", "/")
         ' "craftsman" is taken by Craftsman, as Windows file names are, so the copy asks again.
-        Dim names As New Queue(Of String)({"Empty", "craftsman", "Spare"})
+        Dim names As New Queue(Of String)({"Bad/Name", "Empty", "craftsman", "Spare"})
         Manage(Sub(m)
+                   ' A name that can't be a file name makes no list and leaves the active one.
+                   m.btnNewPriceList.PerformClick()
+                   Assert.Equal("P_Craftsman.mdb", P_DBName)
                    m.btnNewPriceList.PerformClick()
                    Assert.Equal("P_Empty.mdb", P_DBName)
                    Assert.Equal("Empty", m.cboPriceList.SelectedItem)
@@ -265,6 +268,7 @@ Public Class PriceListJobTests
         Manage(Sub(m) m.btnDelete.PerformClick(), YesTo("Really DELETE?"))
         Assert.False(File.Exists(dir & "/P_Spare.mdb"))
         Assert.True(File.Exists(dir & "/P_Craftsman.mdb"))
+        Assert.True(File.Exists(dir & "/" & P_DBName))
     End Sub
 
     <Fact>
