@@ -78,8 +78,8 @@ Partial Module modDB
         sSQL = ""
 
         ' Only NewName is escaped up front. OldName is escaped at each use because the raw value
-        ' is still needed for the Depreciation match below. The fixtures' parameters take both
-        ' names as they come.
+        ' is still needed for the Depreciation match below. The fixtures' parameters and the
+        ' folder take the names as they come.
         Dim Values() As String = {NewName, OldName}
         NewName = Replace(NewName, "'", "''")
 
@@ -195,7 +195,8 @@ Partial Module modDB
                                 sSQL = "INSERT INTO Depreciation VALUES ('" & Replace(dr.Item(0).ToString, "'", "''") & "','" & Replace(Replace(dr.Item(1).ToString, "'", "''"), Replace(OldName, "'", "''"), NewName) & "'," & dr.Item(2) & ")"
                                 Command = New OleDbCommand(sSQL, OleDbConnection2)
                                 Command.ExecuteNonQuery()
-                            Catch
+                            Catch ex As Exception
+                                MsgBox("Failed to rename estimate - Depreciation table" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
                             End Try
                         End Using
                     End If
@@ -206,7 +207,7 @@ Partial Module modDB
             End Try
 
             'rename folder
-            RenameFolder(myPath & "\E_" & OldName, myPath & "\E_" & NewName)
+            RenameFolder(myPath & "\E_" & OldName, myPath & "\E_" & Values(0))
 
         End Using
     End Sub

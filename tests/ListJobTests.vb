@@ -133,11 +133,17 @@ Public Class ListJobTests
                       f.RenameThisEstimateToolStripMenuItem.PerformClick()
                   End Sub)
         Assert.Equal({"Cannot Add Estimate"}, told)
-        Answering(Sub(d) Type(d, "Smyth"),
+        ' A depreciation row left by a deleted estimate of the new name stops the rename of Smith's, which is said.
+        told.Clear()
+        Query("brinoRel.mdb", "INSERT INTO Depreciation VALUES ('E','Smith',10),('E','Smyth',5)")
+        Answering(Sub(d)
+                      If d.Text = "Rename Project" Then Type(d, "Smyth") Else told.Add(d.Text) : Dismiss(d)
+                  End Sub,
                   Sub()
                       Choose(f.lvwProjects, "Smith")
                       f.RenameThisEstimateToolStripMenuItem.PerformClick()
                   End Sub)
+        Assert.Equal({"Database Error"}, told)
         Assert.Equal({"Jones", "Smyth"}, Listed(f))
         Assert.Equal({"DEMHAUL", "DRY12"}, Codes("Smyth"))
         Assert.True(Directory.Exists(dir & "/E_Smyth"))
