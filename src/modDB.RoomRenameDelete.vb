@@ -194,7 +194,7 @@ Module modDB
             strOpening2 = Split(strOpening(1), " - ")
             If strOpening2(0) = RoomName And UBound(strOpening2) > 0 Then
               strNewOpening = strNewOpening & NewName & " - " & strOpening2(1) & "|"
-            ElseIf strOpening2(0) = ShortRoomName Then
+            ElseIf strOpening(1) = ShortRoomName Then
               strNewOpening = strNewOpening & ShortNewName & "|"
             Else
               strNewOpening = strNewOpening & strOpening(1) & "|"

@@ -278,6 +278,9 @@ Public Class EditorJobTests
         ' A door between the kitchen and its offset, one copy in each under one index, as frmOffset adds it.
         Dim offset As clsRoom = myRoom.colOffsets(1)
         myRoom.AddOpening(offset.AddOpening("", "2", "7", 3, "Kitchen", "Door"), "2", "7", 3, offset.Name, "Door")
+        ' A second offset, and a door to it from the first, which frmOffset keeps in the first only.
+        myRoom.colOffsets.Add(New clsRoom With {.Name = "Kitchen - 2", .Parent = "Kitchen", .Index = 2, .eLength = "3", .eWidth = "2", .eHeight = "8"}, "Kitchen - 2")
+        offset.AddOpening("", "2", "7", 3, "Kitchen - 2", "Door")
         offset.MarkAsDirty() : myRoom.MarkAsDirty() : SaveAllData()
         Dim f As frmMain = Opened("Smith", "Kitchen")
         myRoom.colFixtures.Add(myRoom.AddFixture("Stove", "2", "3", "3", 1), "Stove") : myRoom.MarkAsDirty() ' not saved
@@ -287,7 +290,7 @@ Public Class EditorJobTests
         Dim g As clsRoom = b.Rooms("Galley")
         Assert.Equal({2, 2}, {g.colTasks.Count, g.colFixtures.Count})
         Assert.Equal({"Galley - 1|Galley|2", "Galley|Exterior|1"}, Indexes(g))
-        Assert.Equal({"Galley - 1|Exterior|1", "Galley - 1|Galley|2"}, Indexes(g.colOffsets(1)))
+        Assert.Equal({"Galley - 1|Exterior|1", "Galley - 1|Galley - 2|3", "Galley - 1|Galley|2"}, Indexes(g.colOffsets("Galley - 1")))
 
         SelectRoom(f, "Galley")
         myRoom.colFixtures.Add(myRoom.AddFixture("Vise", "2", "3", "3", 1), "Vise") : myRoom.MarkAsDirty() ' not saved
