@@ -61,6 +61,13 @@ Public Class EditorJobTests
         Return f
     End Function
 
+    ''' <summary>Raises the tree's DragDrop, as its drop does once the nodes stand where the user left them.</summary>
+    Private Shared Sub Dropped(ByVal f As frmMain)
+        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+        Application.DoEvents()
+    End Sub
+
     Private Shared Sub SelectBuilding(ByVal f As frmMain, ByVal building As String)
         f.ftvwProject.SelectedNode = f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = building & "||")
         Application.DoEvents()
@@ -765,9 +772,7 @@ Public Class EditorJobTests
         Dim bath As Node = house.Nodes.Cast(Of Node).Single(Function(n) n.Text = "Bath")
         house.Nodes.Remove(bath)
         house.Nodes.Insert(0, bath)
-        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
-        Application.DoEvents()
+        Dropped(f)
         Dim b As clsBuilding = Saved("Smith").Buildings(1)
         Assert.Equal({"Bath", "Kitchen"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
         f.Dispose()
@@ -786,9 +791,7 @@ Public Class EditorJobTests
         flat.Nodes.Remove(loft)
         flat.Nodes.Insert(0, loft)
         f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "Garage||").Nodes.Add(flat)
-        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
-        Application.DoEvents()
+        Dropped(f)
         b = Saved("Smith").Buildings.Cast(Of clsBuilding).Single(Function(x) x.Name = "Garage|Flat")
         Assert.Equal({"Loft", "Den"}, b.Rooms.Cast(Of clsRoom).Select(Function(r) r.Name).ToArray())
         f.Dispose()
@@ -804,9 +807,7 @@ Public Class EditorJobTests
         Dim kitchen As Node = house.Nodes.Cast(Of Node).Single(Function(n) n.Text = "Kitchen")
         house.Nodes.Remove(kitchen)
         f.ftvwProject.Nodes.Cast(Of Node).Single(Function(n) n.Tag = "Garage||").Nodes.Add(kitchen)
-        GetType(frmMain).GetMethod("ftvwProject_DragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(f, {f.ftvwProject, New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
-        Application.DoEvents()
+        Dropped(f)
         Dim k As clsRoom = Saved("Smith").Buildings.Cast(Of clsBuilding).Single(Function(b) b.Name = "Garage").Rooms("Kitchen")
         Assert.Equal({2, 1, 1, 1}, {k.colTasks.Count, k.colOpenings.Count, k.colFixtures.Count, k.colOffsets.Cast(Of clsRoom).Single().colOpenings.Count})
         f.Dispose()
